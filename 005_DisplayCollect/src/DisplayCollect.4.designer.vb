@@ -1,0 +1,76 @@
+Imports Infragistics.Win.UltraWinGrid
+
+Partial Class DisplayCollect
+    Inherits DisplayWin.DisplayWin
+
+    Friend WithEvents MenuItemP100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemByMoreThanAmount As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD25 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD50 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD250 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD500 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD1000 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD5000 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD10000 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItemClearHighlights As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItemP5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemD10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAddColumn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UBCloseCustomize As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UGBInstruct As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents UFinst5 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UFInst4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UfInst3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UFInst1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents mnuChangeGrid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UFInst6 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ListingGridMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddRemoveColumnsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveCollectionMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScanImageMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents UGBWait As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents UltraLabel19 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UGDEReports As Infragistics.Win.UltraWinGrid.DocumentExport.UltraGridDocumentExporter
+    Friend WithEvents UBComposer As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UBHideComposer As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel21 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel20 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UBAddContentHeader As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UBAddContTitle As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraOptionSet1 As Infragistics.Win.UltraWinEditors.UltraOptionSet
+    Friend WithEvents UltraPrintPreviewDialog1 As Infragistics.Win.Printing.UltraPrintPreviewDialog
+    Friend WithEvents UBSaveEdits As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UCETValue As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UCETAnalysis As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UCETEstate As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UCETWant As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UCETrailerSummary As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UCETOC As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents UBCreatePDF As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UTEPDFFileName As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UNEPageHeight As Infragistics.Win.UltraWinEditors.UltraNumericEditor
+    Friend WithEvents UNEPageWidth As Infragistics.Win.UltraWinEditors.UltraNumericEditor
+    Friend WithEvents UltraLabel22 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel8 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel23 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UNEOwner As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents RTBText As System.Windows.Forms.RichTextBox
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents UGBMerge As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents UltraLabel17 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel16 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UBMerge As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UGBUpdate As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents UBValidate As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel25 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UCENumismatic As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class PrintLabels
+    Inherits DisplayWin.DisplayWin
+End Class

@@ -1,0 +1,55 @@
+Imports Microsoft.VisualBasic
+Imports System
+Imports DisplayWin.CommonFunctionsDW
+Imports DBSupportV8.DBSupportV8
+Imports Infragistics.Win.UltraWinGrid
+Imports Infragistics.Win.UltraWinTree
+
+Partial Public Class ScreenCustomize
+    Inherits DisplayWin.DisplayWin
+
+    Private Sub UTreeDB_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles UTreeDB.AfterSelect
+        Dim Dbtp As String
+        Dim DbName As String = ""
+        Dbtp = "Coin"
+        If UTreeDB.ActiveNode.Nodes.Count > 0 Then                    ''''''''''''''''''''''return when groupname is clicked
+            Exit Sub
+        End If
+
+        Try
+            Dbtp = UTreeDB.ActiveNode.Text
+            ' A leading "--" marks a collectible that uses the .vss template. The prefix is
+            ' cut off, so "--Stamp" loads "Stamp".
+            If Mid(Dbtp, 1, 2) = "--" Then
+                DEExtension = ".vss"
+                Dbtp = Mid(Dbtp, 3)
+            Else
+                DEExtension = ".vsd"
+            End If
+        Catch ex As Exception
+            ' If the node text can't be read, fall back to coins with the .vsd template.
+            Dbtp = "Coin"
+            DEExtension = ".vsd"
+        End Try
+
+
+        Try
+
+            CollectibleType = Dbtp
+            CurrentCollectible = Dbtp
+            LoadCollectible(Dbtp)
+
+            ' The field lists are refreshed only after LoadCollectible has switched to the
+            ' newly picked type.
+            LoadComboNames() ' load fields combo boxes
+
+            UpdateTypes() 'dont change
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+
+End Class
