@@ -10,7 +10,7 @@ Public Class AutoHelpDB
 	Public Structure AutoHelpDBRecord
 		Dim TopicID As Long
 		<VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Dim TopicName As String
-		<VBFixedArray(16), VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Dim TopicInst() As String
+		<VBFixedArray(16), VBFixedString(128)> Dim TopicInst() As String
 		<VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Dim ActionName As String
 		Dim ActionID As Long
 		Dim ErrorLogID As Long

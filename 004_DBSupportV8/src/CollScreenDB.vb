@@ -24,7 +24,7 @@ Public Class CollScreenDB : Inherits Database.Database
         'Thumbnail Query Information
         <VBFixedArray(5)> Dim CSRQSID() As Integer 'Must all be in same view
         <VBFixedArray(5)> Dim CSRQSOper() As Integer 'Normally Equals
-        <VBFixedArray(5), VBFixedString(32), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Dim CSRQSValue() As String 'Value of field to match
+        <VBFixedArray(5), VBFixedString(32)> Dim CSRQSValue() As String 'Value of field to match
 
         <VBFixedString(6), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=6)> Dim CSRVersion As String 'Should be 5.2
     End Structure
@@ -77,9 +77,9 @@ Public Class CollScreenDB : Inherits Database.Database
         'Total Field Information
         <VBFixedString(12), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=12)> Dim CSRTotalLbl As String 'Function as displayed in Total Class Module
         <VBFixedArray(4)> Dim CSRLinkFields() As Integer 'Up to four fields containing up to three linke operations
-        <VBFixedArray(3), VBFixedString(1), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=1)> Dim CSRLinkOps() As String
+        <VBFixedArray(3), VBFixedString(1)> Dim CSRLinkOps() As String
         <VBFixedArray(4)> Dim CSRLinkConstant() As Boolean
-        <VBFixedArray(3), VBFixedString(32), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Dim CSRLinkFNames() As String
+        <VBFixedArray(3), VBFixedString(32)> Dim CSRLinkFNames() As String
 
         'Version information
         <VBFixedString(8), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=8)> Dim CSRVersion As String  '****5.2 version is 5.2****

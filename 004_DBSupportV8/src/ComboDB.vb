@@ -32,8 +32,8 @@ Public Class ComboDB
         Dim ComboNumFilled As Integer
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=1)> Dim ComboType As String
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Dim ComboParentDesc As String
-        <VBFixedArray(64), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Dim ComboDesc() As String '1st is always desc
-        <VBFixedString(64), VBFixedArray(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Dim ComboValue() As Long
+        <VBFixedArray(64), VBFixedString(64)> Dim ComboDesc() As String '1st is always desc
+        <VBFixedString(64), VBFixedArray(64)> Dim ComboValue() As Long
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Dim ComboExtra As String
     End Structure
 

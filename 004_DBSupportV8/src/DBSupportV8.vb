@@ -34,7 +34,7 @@ Public Class EstateDB
         ''' <summary>
         ''' VBFixedArray(63) means 64 strings of 32 characters each, indexes 0 to 63.
         ''' </summary>
-        <VBFixedString(32), VBFixedArray(63), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Public EsHeirBeneficiaries() As String
+        <VBFixedString(32), VBFixedArray(63)> Public EsHeirBeneficiaries() As String
         'Liquidation record
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public EsLiqType As String
         <VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Public EsLiqContact As String

@@ -31,7 +31,7 @@ Public Class HistoryDB
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Public HCollectName As String
         Public HYear As Integer
         <VBFixedArray(12, 9)> Public HTotals(,) As Double           '13 values:=months, 10 totals for each month
-        <VBFixedString(24), VBFixedArray(9), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=24)> Public HCPars() As String      '10 colums:=Grand Collectables Categories
+        <VBFixedString(24), VBFixedArray(9)> Public HCPars() As String      '10 colums:=Grand Collectables Categories
         <VBFixedString(256), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=256)> Public HExtra As String            'for future development  
     End Structure
     Public Sub DB_HistoryDBInit()

@@ -36,8 +36,8 @@ Public Class ListFormatDB
         ' new for report -----------------------------------------------
         Dim RepNumFields As Integer
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public RepName As String
-        <VBFixedString(80), VBFixedArray(4), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public RepHeader() As String
-        <VBFixedString(80), VBFixedArray(2), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public RepFooter() As String
+        <VBFixedString(80), VBFixedArray(4)> Public RepHeader() As String
+        <VBFixedString(80), VBFixedArray(2)> Public RepFooter() As String
         <VBFixedArray(8)> Public RepColors() As Integer
         <VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Public RepFontName As String
         Dim RepFontBold As Boolean
@@ -48,7 +48,7 @@ Public Class ListFormatDB
         <VBFixedArray(64)> Public RepPLRec() As Integer
         <VBFixedArray(64)> Public RepPLIndex() As Integer
         <VBFixedArray(64)> Public RepPLFormat() As Integer
-        <VBFixedString(24), VBFixedArray(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=24)> Public RepPLCap() As String
+        <VBFixedString(24), VBFixedArray(64)> Public RepPLCap() As String
         <VBFixedArray(64)> Public RepPLFType() As Integer
         <VBFixedArray(64)> Public RepPLComboIndex() As Integer
         <VBFixedArray(64)> Public RepFieldULX() As Single
@@ -57,9 +57,9 @@ Public Class ListFormatDB
         <VBFixedArray(64)> Public RepFieldHeight() As Single
         <VBFixedArray(64)> Public RepAsgField() As Integer
         ' supports designation of label field to a report field
-        <VBFixedString(64), VBFixedArray(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public RepPLCap2() As String
+        <VBFixedString(64), VBFixedArray(64)> Public RepPLCap2() As String
         ' supports two additional lines of caption info
-        <VBFixedString(24), VBFixedArray(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=24)> Public RepFieldFont() As String
+        <VBFixedString(24), VBFixedArray(64)> Public RepFieldFont() As String
         <VBFixedArray(64)> Public RepFieldFontSize() As Integer
         <VBFixedArray(64)> Public RepFieldFontBold() As Boolean
         <VBFixedArray(64)> Public RepFieldFontItalic() As Boolean
@@ -91,8 +91,8 @@ Public Class ListFormatDB
         ' new for report -----------------------------------------------
         Dim RepNumFields As Integer
         <VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public RepName As String
-        <VBFixedString(80), VBFixedArray(4), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public RepHeader() As String
-        <VBFixedString(80), VBFixedArray(2), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public RepFooter() As String
+        <VBFixedString(80), VBFixedArray(4)> Public RepHeader() As String
+        <VBFixedString(80), VBFixedArray(2)> Public RepFooter() As String
         Dim RepIncludeSubs As Boolean
         Dim RepIncludeGrid As Boolean
         <VBFixedArray(8)> Public RepColors() As Integer
@@ -105,7 +105,7 @@ Public Class ListFormatDB
         <VBFixedArray(32)> Public RepPLRec() As Integer
         <VBFixedArray(32)> Public RepPLIndex() As Integer
         <VBFixedArray(32)> Public RepPLFormat() As Integer
-        <VBFixedString(24), VBFixedArray(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=24)> Public RepPLCap() As String
+        <VBFixedString(24), VBFixedArray(32)> Public RepPLCap() As String
         <VBFixedArray(32)> Public RepPLFType() As Integer
         <VBFixedArray(32)> Public RepPLComboIndex() As Integer
         <VBFixedArray(32)> Public RepPLColor() As Integer

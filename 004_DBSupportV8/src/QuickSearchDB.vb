@@ -28,10 +28,10 @@ Public Class QuickSearchDB
         ''' <summary>
         ''' VBFixedArray(16) is an upper bound, so each array holds 17 entries, 0 to 16.
         ''' </summary>
-        <VBFixedArray(16), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public QSSelValue() As String
-        <VBFixedArray(16), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public QSSelValueB() As String
-        <VBFixedArray(16), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public QSFieldName() As String
-        <VBFixedArray(16), VBFixedString(16), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=16)> Public QSOperName() As String
+        <VBFixedArray(16), VBFixedString(64)> Public QSSelValue() As String
+        <VBFixedArray(16), VBFixedString(64)> Public QSSelValueB() As String
+        <VBFixedArray(16), VBFixedString(64)> Public QSFieldName() As String
+        <VBFixedArray(16), VBFixedString(16)> Public QSOperName() As String
 
         '****************************************************************************************
         '******************************* { END CORRESPONDS } ************************************
@@ -153,8 +153,8 @@ Public QRCTrailerValue As Boolean
 <VBFixedArray(64)> Public RepCollectProfit() As Single
 <VBFixedArray(64)> Public RepCollectSold() As Single
 <VBFixedArray(64)> Public RepCollectP4() As Integer
-<VBFixedArray(64), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Public RepCollName() As String
-<VBFixedArray(64), VBFixedString(24), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=24)> Public RepCollExt() As String
+<VBFixedArray(64), VBFixedString(64)> Public RepCollName() As String
+<VBFixedArray(64), VBFixedString(24)> Public RepCollExt() As String
 <VBFixedArray(64)> Public RepCollectP5() As Integer
 <VBFixedArray(64)> Public RepCollectInclude() As Boolean
 <VBFixedArray(64)> Public RepCollectB2() As Boolean

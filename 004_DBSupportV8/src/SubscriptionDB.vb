@@ -28,7 +28,7 @@ Public Class SubscriptionDB
         <VBFixedArray(24)> Public SubComponent() As Boolean
         <VBFixedString(24), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=24)> Public SubKeyCode As String
         <VBFixedString(24), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=24)> Public SubValueKeyCode As String
-        <VBFixedArray(64), VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=64)> Public SubComponentURL() As String
+        <VBFixedArray(64), VBFixedString(32)> Public SubComponentURL() As String
         <VBFixedArray(24)> Public SubComponentLastUpdate() As Date
         <VBFixedArray(24)> Public SubComponentNeverUpdated() As Boolean
         <VBFixedString(2), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=2)> Public SubEncryptScheme As String

@@ -989,7 +989,7 @@ Public Class V5DB0
 		<VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim CollectContainer As String
 		<VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim CollectDisplayFormat As String
 		Dim CollectDisplayMode As Integer
-		<VBFixedArray(4), VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim CollectSortNames() As String
+		<VBFixedArray(4), VBFixedString(32)> Dim CollectSortNames() As String
 		<VBFixedArray(4)> Dim CollectSortNums() As Integer
 		Dim CollectDirection As Long
 		Dim CollectValue As Decimal
@@ -997,8 +997,8 @@ Public Class V5DB0
 		Dim CollectItems As Integer
 		<VBFixedArray(15)> Dim CollectPars() As Double
 		<VBFixedArray(32 - 1)> Dim CollectTotals() As Double
-		<VBFixedArray(32 - 1), VBFixedString(24), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=24)> Dim CollectParameters() As String
-		<VBFixedArray(4), VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim CollectGroupNames() As String
+		<VBFixedArray(32 - 1), VBFixedString(24)> Dim CollectParameters() As String
+		<VBFixedArray(4), VBFixedString(32)> Dim CollectGroupNames() As String
 		Dim CollectDirection1 As Long
 		Dim CollectDirection2 As Long
 		Dim CollectDirection3 As Long
@@ -1032,38 +1032,38 @@ Public Class V5DB0
 		''' Strings longer than the fixed width are cut to it when written, for example anything
 		''' beyond 8 characters here.
 		''' </summary>
-		<VBFixedArray(12 - 1), VBFixedString(8), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=8)> Dim DBIS8() As String
-		<VBFixedArray(12 - 1), VBFixedString(12), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=12)> Dim DBIS12() As String
-		<VBFixedArray(20 - 1), VBFixedString(16), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=16)> Dim DBIS16() As String
-		<VBFixedArray(36 - 1), VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim DBIS32() As String
-		<VBFixedArray(12 - 1), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Dim DBIS64() As String
-		<VBFixedArray(12 - 1), VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Dim DBIS128() As String
-		<VBFixedArray(8 - 1), VBFixedString(256), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=256)> Dim DBIS256() As String
-		<VBFixedArray(6 - 1), VBFixedString(512), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=512)> Dim DBIS512() As String
+		<VBFixedArray(12 - 1), VBFixedString(8)> Dim DBIS8() As String
+		<VBFixedArray(12 - 1), VBFixedString(12)> Dim DBIS12() As String
+		<VBFixedArray(20 - 1), VBFixedString(16)> Dim DBIS16() As String
+		<VBFixedArray(36 - 1), VBFixedString(32)> Dim DBIS32() As String
+		<VBFixedArray(12 - 1), VBFixedString(64)> Dim DBIS64() As String
+		<VBFixedArray(12 - 1), VBFixedString(128)> Dim DBIS128() As String
+		<VBFixedArray(8 - 1), VBFixedString(256)> Dim DBIS256() As String
+		<VBFixedArray(6 - 1), VBFixedString(512)> Dim DBIS512() As String
 		<VBFixedArray(15)> Dim DBICCalc() As Decimal
 		<VBFixedArray(15)> Dim DBICValHistory() As Decimal
 		<VBFixedArray(15)> Dim DBICValDelta() As Decimal
 		<VBFixedArray(15)> Dim DBICValFlag() As Boolean
 		Dim DBBullionValue As Decimal
-		<VBFixedArray(2 - 1), VBFixedString(32), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=32)> Dim DBIBullionPars() As String
+		<VBFixedArray(2 - 1), VBFixedString(32)> Dim DBIBullionPars() As String
 	End Structure
 
 	<Serializable()> Public Structure V5CB1DBRecord
 		'CB1
 		Dim DB1Continue As Integer
 		Dim DB1Type As Integer
-		<VBFixedArray(20 - 1), VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Dim DBIS64Pic() As String
+		<VBFixedArray(20 - 1), VBFixedString(128)> Dim DBIS64Pic() As String
 		<VBFixedString(1024), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1024)> Dim DBISNote As String
 		<VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Dim DBISNotePlus As String
 
-		<VBFixedArray(2), VBFixedString(1024), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1024)> Dim DBIS1024() As String
-		<VBFixedArray(24 - 1), VBFixedString(50), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=50)> Dim DBISAL() As String
+		<VBFixedArray(2), VBFixedString(1024)> Dim DBIS1024() As String
+		<VBFixedArray(24 - 1), VBFixedString(50)> Dim DBISAL() As String
 		<VBFixedArray(24 - 1)> Dim ISAS() As Integer
 		<VBFixedArray(20 - 1)> Dim IArrowX() As Single
 		<VBFixedArray(20 - 1)> Dim IArrowY() As Single
 		<VBFixedArray(20 - 1)> Dim IArrowP() As Integer
 		<VBFixedArray(20 - 1)> Dim IArrowA() As Boolean
-		<VBFixedArray(32 - 1), VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Dim DBIEstate32() As String
+		<VBFixedArray(32 - 1), VBFixedString(64)> Dim DBIEstate32() As String
 		<VBFixedArray(32 - 1)> Dim IEstateBool() As Boolean
 		<VBFixedArray(32 - 1)> Dim IChildren() As Integer
 		<VBFixedArray(32 - 1)> Dim IChildVals() As Long

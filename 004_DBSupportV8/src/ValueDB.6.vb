@@ -19,7 +19,7 @@ Partial Public Class ValueDB
         ''' <summary>
         ''' One character per entry. Longer text is cut and shorter text is padded when written.
         ''' </summary>
-        <VBFixedArray(4, 32)> <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=1)> <VBFixedString(1)> Dim ValueSpec(,) As String
+        <VBFixedArray(4, 32)> <VBFixedString(1)> Dim ValueSpec(,) As String
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> <VBFixedString(32)> Dim ValueExtra As String
     End Structure
     Public Structure V5CurrencyValueRecord

@@ -4,7 +4,7 @@ using Microsoft.VisualBasic;
 namespace ErrorMsg
 {
     //' Displays various messages to the user and records them in the log file
-    public class ErrorMsg
+    public partial class ErrorMsg
     {
         private short MyMsgNumber;
         private short MyInstruct;
