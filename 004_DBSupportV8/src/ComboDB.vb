@@ -187,7 +187,7 @@ Public Class ComboDB
                 FilePut(AssignedFileNum, MyComboDBRec, DBInfo.DBNumRecords - 1)
             Else
                 MyComboDBRec.ComboType = "n"
-                MyComboDBRec.ComboNumFilled = 1
+                MyComboDBRec.ComboNumFilled = 0
                 MyComboDBRec.ComboDesc(0) = comboChoice
                 MyComboDBRec.ComboValue(0) = 0
                 MyComboDBRec.ComboExtra = ""
