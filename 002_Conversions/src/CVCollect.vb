@@ -136,7 +136,7 @@ Public Class CVCollect
                         ' Keeps only the text after the last backslash, which is the category
                         ' folder name. "...\StdDB\World Coin" gives "World Coin".
                         For J = 1 To Len(Category(y))
-                            If Mid(Category(y), J, 1) <> "\" Then
+                            If Mid(Category(y), J, 1) <> IO.Path.DirectorySeparatorChar Then
                                 SubDir = SubDir + Mid(Category(y), J, 1)
                             Else
                                 SubDir = ""
@@ -282,7 +282,7 @@ Public Class CVCollect
                                 For w = 0 To Subcategories.Count - 1
                                     Prefix = ""
                                     For J = 1 To Len(Subcategories(w))
-                                        If Mid(Subcategories(w), J, 1) <> "\" Then
+                                        If Mid(Subcategories(w), J, 1) <> IO.Path.DirectorySeparatorChar Then
                                             Prefix = Prefix + Mid(Subcategories(w), J, 1)
                                         Else
                                             Prefix = ""

@@ -486,10 +486,9 @@ Public Class CVValue
         V7ValueRecord.ValueSpec = New String(4, 32) {}
 
         Try
-            ' The file list comes from this fixed path, while the records are read from
-            ' MyOldDirectory, so each name found here must also exist there. If this folder cannot
+            ' The file list comes from the old folder's values of that year. If this folder cannot
             ' be read, the error is ignored, the list stays empty and nothing is converted.
-            ValueFiles = ArrayList.Adapter(My.Computer.FileSystem.GetFiles("C:\CollectAsst\StdDB\United States Coin\Values\" + YearFile + "\"))
+            ValueFiles = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyOldDirectory + "StdDB\United States Coin\Values\" + YearFile + "\"))
         Catch ex As Exception
 
         End Try

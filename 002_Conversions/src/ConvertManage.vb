@@ -241,6 +241,7 @@ Public Class ConvertManage
                 Else  'create new UsesPrefs file if convert all task and no previous version
                     ' No old preferences were found, so a new file is built from defaults holding
                     ' two identical records.
+                    NewPrefDB.MainDir = MyNewDirectory
                     NewPrefDB.FileName = "UserPrefs"
                     NewPrefDB.FileExt = ".ms8"
                     NewPrefDB.DB_DefaultDBInit()
@@ -513,7 +514,7 @@ Public Class ConvertManage
                 ' Rebuilds each path segment character by character and restarts at every
                 ' backslash, so VideoPtr ends as the file name.
                 For CharPtr = 1 To Len(ListOfDirs.Item(SubDir))
-                    If Mid(ListOfDirs.Item(SubDir), CharPtr, 1) <> "\" Then
+                    If Mid(ListOfDirs.Item(SubDir), CharPtr, 1) <> Path.DirectorySeparatorChar Then
                         VideoPtr = VideoPtr + Mid(ListOfDirs.Item(SubDir), CharPtr, 1)
 
                         ' A file is skipped as soon as any folder in its path, or the start of its
@@ -667,7 +668,7 @@ NextFile:
             For SubDir = 0 To ListOfDirs.Count - 1
                 OldVideoDirName = ""
                 For CharPtr = 1 To Len(ListOfDirs.Item(SubDir))
-                    If Mid(ListOfDirs.Item(SubDir), CharPtr, 1) <> "\" Then
+                    If Mid(ListOfDirs.Item(SubDir), CharPtr, 1) <> Path.DirectorySeparatorChar Then
                         OldVideoDirName = OldVideoDirName + Mid(ListOfDirs.Item(SubDir), CharPtr, 1)
 
                     Else
@@ -687,7 +688,7 @@ NextFile:
 
                         End If
 
-                        FileSystem.FileCopy(ListOfDirs.Item(SubDir), "c:\CollectorAssistant\NewPicDir\" + OldPictureVideoDirName + PictureUserDir)
+                        FileSystem.FileCopy(ListOfDirs.Item(SubDir), MyNewDirectory + "NewPicDir\" + OldPictureVideoDirName + PictureUserDir)
                     End If
                 End If
             Next

@@ -1,0 +1,120 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' Conversion of the earlier version's data, driven through ConvertManage as the start program
+''' drives it in its selective "M" modes, which take OldDirectory.
+''' </summary>
+Public Class ConversionsTests
+    ''' <summary>Writes records into a file made by one of the old classes' Init (header in record 1).</summary>
+    Private Shared Sub PutRecords(db As Database.Database, ParamArray recs() As ValueType)
+        Dim fn As Integer = FreeFile()
+        FileOpen(fn, db.MainDir & db.FileName & db.FileExt, OpenMode.Random, OpenAccess.Default, OpenShare.Shared, db.RealRecLength)
+        For n = 0 To recs.Length - 1
+            If recs(n) IsNot Nothing Then FilePut(fn, recs(n), db.DBInfo.DBNumRecords + n)
+        Next
+        db.DBInfo.DBNumRecords += recs.Length
+        FilePut(fn, db.DBInfo, 1)
+        FileClose(fn)
+    End Sub
+
+    <Fact>
+    Public Sub OldCollectionConvertsToCl8()
+        Using tf As New TestFolder
+            Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
+            Directory.CreateDirectory(tf.Path & "old/Bob/My Collections")
+            Directory.CreateDirectory(tf.Path & "old/Combos")
+            Directory.CreateDirectory(tf.Path & "new/Bob/My Collections")
+
+            Dim old As New DBSupportOld.V5DB0 With {.MainDir = oldDir & "Bob\My Collections\", .FileName = "Coins", .FileExt = ".clu"}
+            old.DB_V5CB0DBInit()
+            Dim hdr As New DBSupportOld.V5DB0.CollectHeaderDBRecord
+            hdr.CollectType = "Coin"
+            hdr.CollectDesc = "My coins"
+            hdr.CollectSortNames = New String(4) {}
+            hdr.CollectSortNums = New Integer(4) {}
+            Dim items As New List(Of ValueType) From {hdr}
+            For Each it In {Tuple.Create("Lincoln cent", "03/15/2001", 125000L), Tuple.Create("Buffalo nickel", "1937", 4500000L)}
+                Dim r0 As New DBSupportOld.V5DB0.V5CB0DBRecord
+                r0.DB0Date = New String(15) {} : r0.DB0Bool = New Boolean(15) {} : r0.DBIL = New Integer(15) {}
+                r0.DBIC = New Long(15) {} : r0.DBICCalc = New Long(15) {}
+                r0.DBIS8 = New String(11) {} : r0.DBIS12 = New String(11) {} : r0.DBIS16 = New String(19) {}
+                r0.DBIS32 = New String(19) {} : r0.DBIS32L = New String(3, 3) {}
+                r0.DBIS64 = New String(3) {} : r0.DBIS128 = New String(3) {} : r0.DBIS256 = New String(5) {}
+                r0.DB0Type = 1
+                r0.DBIS32(0) = it.Item1
+                r0.DB0Date(0) = it.Item2
+                r0.DBIC(0) = it.Item3
+                r0.DBIS32L(0, 1) = "note " & it.Item1
+                Dim r1 As New DBSupportOld.V5DB0.V5CB1DBRecord
+                r1.DBIS64Pic = New String(19) {} : r1.DBISAL = New String(23) {} : r1.ISAS = New Integer(23) {}
+                r1.IArrowX = New Single(19) {} : r1.IArrowY = New Single(19) {} : r1.IArrowP = New Integer(19) {}
+                r1.IArrowA = New Boolean(19) {} : r1.DBIEstate32 = New String(3) {} : r1.IEstateBool = New Boolean(3) {}
+                r1.IChildren = New Integer(8) {}
+                r1.DBISNote = "kept in the album"
+                items.Add(r0)
+                items.Add(r1)
+            Next
+            ' The header goes to record 3, the pairs to 4/5 and 6/7.
+            old.DBInfo.DBNumRecords = 3
+            PutRecords(old, items.ToArray)
+
+            Dim cm As New Conversions.ConvertManage
+            cm.OldDirectory = oldDir
+            cm.NewDirectory = newDir
+            cm.ConvertMode = "Mselect" & "SC"
+            cm.SelectedCollection = "Coins.clu"
+            cm.GblOldDataDirectory = oldDir & "Bob\My Collections\Coins.clu"
+            cm.GblDataDirectory = newDir & "Bob\"
+            cm.ConvertAll()
+
+            Dim cl8 As New DBSupportV8.V5DB0 With {.MainDir = newDir & "Bob\My Collections\", .FileName = "Coins", .FileExt = ".cl8"}
+            Assert.True(File.Exists(tf.Path & "new/Bob/My Collections/Coins.cl8"))
+            cl8.DB_V5CB0DBInit()
+            Assert.Equal(8, cl8.DBInfo.DBNumRecords)
+            cl8.DBFileGetHdr()
+            Assert.Equal("My coins", Trim(cl8.CollectHeaderDBRec.CollectDesc))
+            cl8.DBFileGet(4)
+            Assert.Equal("Lincoln cent", Trim(cl8.V5CB0DBRec.DBIS32(0)))
+            Assert.Equal(New Date(2001, 3, 15), cl8.V5CB0DBRec.DB0Date(0))
+            Assert.Equal(12.5D, cl8.V5CB0DBRec.DBIC(0))
+            Assert.Equal("note Lincoln cent", Trim(cl8.V5CB0DBRec.DBIS32(21)))
+            Assert.Equal("kept in the album", Trim(cl8.V5CB1DBRec.DBISNote))
+            cl8.DBFileGet(6)
+            Assert.Equal("Buffalo nickel", Trim(cl8.V5CB0DBRec.DBIS32(0)))
+            Assert.Equal(New Date(1937, 1, 1), cl8.V5CB0DBRec.DB0Date(0))
+            Assert.Equal(450D, cl8.V5CB0DBRec.DBIC(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OldChoiceListConvertsToCb8()
+        Using tf As New TestFolder
+            Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
+            Directory.CreateDirectory(tf.Path & "old/Combos")
+            Directory.CreateDirectory(tf.Path & "new/Combos")
+            Dim old As New DBSupportOld.ComboDB With {.MainDir = oldDir & "Combos\", .FileName = "Colors", .FileExt = ".cb5"}
+            old.DB_ComboDBInit()
+            Dim recs As New List(Of ValueType)
+            For Each c In {"Red", "Green", "Blue"}
+                recs.Add(New DBSupportOld.ComboDB.ComboDBRecord With {.Desc = c, .ComboValue = recs.Count + 1})
+            Next
+            PutRecords(old, recs.ToArray)
+
+            Dim cm As New Conversions.ConvertManage
+            cm.OldDirectory = oldDir
+            cm.NewDirectory = newDir
+            cm.ConvertMode = "Mselect" & "CL"
+            cm.ConvertAll()
+
+            Dim cb8 As New DBSupportV8.ComboDB With {.MainDir = newDir & "Combos\", .FileName = "Colors", .FileExt = ".cb8"}
+            cb8.DB_ComboDBInit()
+            Assert.Equal(4, cb8.DBInfo.DBNumRecords)
+            cb8.DBFileGet(3)
+            Assert.Equal(2, cb8.ComboDBRec.ComboNumFilled)
+            Assert.Equal({"Red", "Green", "Blue"}, cb8.ComboDBRec.ComboDesc.Take(3).Select(Function(s) Trim(s)).ToArray)
+            Assert.Equal(3L, cb8.ComboDBRec.ComboValue(2))
+        End Using
+    End Sub
+
+End Class
