@@ -47,6 +47,7 @@ Namespace Infragistics.Win
         RaisedSoft = 6
         Rounded1Etched = 7
         WindowsVista = 8
+        Rounded = 9
     End Enum
 
     Public Enum AutoCompleteMode
@@ -128,6 +129,7 @@ Namespace Infragistics.Win
         Public Property ForeColor As Color = Color.Empty
         Public Property ForeColorDisabled As Color = Color.Empty
         Public Property BorderColor As Color = Color.Empty
+        Public Property BorderColor3DBase As Color = Color.Empty
         Public Property BackGradientStyle As GradientStyle
         Public Property BackGradientAlignment As GradientAlignment
         Public Property TextHAlign As HAlign
@@ -184,5 +186,46 @@ Namespace Infragistics.Win
             Return DisplayText
         End Function
     End Class
+
+    ''' <summary>The entries of an option set or a combo; tells its owner when they change.</summary>
+    Public Class ValueListItemsCollection
+        Inherits System.Collections.ObjectModel.Collection(Of ValueListItem)
+        Friend Changed As Action
+        Public Overloads Function Add(ByVal dataValue As Object, ByVal displayText As String) As ValueListItem
+            Dim item As New ValueListItem(dataValue, displayText)
+            Add(item)
+            Return item
+        End Function
+        Public Sub AddRange(ByVal newItems() As ValueListItem)
+            For Each item As ValueListItem In newItems
+                Items.Add(item)
+            Next
+            Changed?.Invoke()
+        End Sub
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As ValueListItem)
+            MyBase.InsertItem(index, item)
+            Changed?.Invoke()
+        End Sub
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            Changed?.Invoke()
+        End Sub
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            Changed?.Invoke()
+        End Sub
+    End Class
+
+    ''' <summary>Puts an Appearance's colours onto a control (the rest is only looked at).</summary>
+    Friend Module AppearanceOnControl
+        Friend Sub Apply(ByVal ctrl As System.Windows.Forms.Control, ByVal app As Appearance)
+            If app Is Nothing Then Return
+            Try
+                If Not app.BackColor.IsEmpty Then ctrl.BackColor = app.BackColor
+            Catch ex As ArgumentException
+            End Try
+            If Not app.ForeColor.IsEmpty Then ctrl.ForeColor = app.ForeColor
+        End Sub
+    End Module
 
 End Namespace
