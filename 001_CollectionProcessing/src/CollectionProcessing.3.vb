@@ -171,7 +171,7 @@ Partial Public Class CollectionProcessing
                 UGBChangePath.Visible = True
                 UBStartProc.Visible = False
             ' No settings change here, so the defaults set above apply.
-            Case "Convert Sets With Subitems"
+            Case "Convert Sets With SubItems"
             Case "Assign Inventory Code-C"
                 MyInventoryAssignMode = "C"
                 UGBProcess.Visible = False

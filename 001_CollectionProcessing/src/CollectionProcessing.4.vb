@@ -132,7 +132,7 @@ Partial Public Class CollectionProcessing
                 ' "Silver.Eagles". An extension that is not three characters long stays in the
                 ' name.
                 For j1 = 1 To Len(nextFile(j))
-                    If Mid(nextFile(j), j1, 1) = "\" Then
+                    If Mid(nextFile(j), j1, 1) Like "[\/]" Then
                         prefix = ""
                     ElseIf Mid(nextFile(j), j1, 1) = "." Then
                         If j1 = Len(nextFile(j)) - 3 Then
@@ -282,6 +282,8 @@ Partial Public Class CollectionProcessing
                     Case "Analysis Tools - Storage"
                         If j = 0 Then
                         End If
+                    Case "Find Text"
+                        If j = 0 Then ProcFindText(0)
 
                 End Select
                 'Now look at the values of the collection.
@@ -311,11 +313,11 @@ Partial Public Class CollectionProcessing
                         ' A Continue For inside this Select continues the record loop, so the item
                         ' is skipped without writing any export line.
                         Case "Insurance Planning"
-                            Continue For
+                            ProcInsurance(i, "InProcess")
                         Case "Convert Sets With SubItems"
                             ProcConvertSets(i, "InProcess")
                         Case "Find Text"
-                            Continue For
+                            ProcFindText(i)
                         Case "Analysis Tools - Want List"
                             ProcAnalyzeWant(I, "InProcess")
                         Case "Analysis Tools - Buy/Sell"
@@ -323,7 +325,7 @@ Partial Public Class CollectionProcessing
                         Case "Analysis Tools - Storage"
                             ProcAnalyzeStorage(I, "InProcess")
                         Case "Merge data with standard database information"
-                            Continue For
+                            ProcMergeStdDB(i)
                         ' These three jobs share ProcRecalculate, which gets the caption to tell
                         ' them apart.
                         Case "Recalculate All Totals", "Apply Value Update", "Calculate Bullion Content"
@@ -843,6 +845,8 @@ Partial Public Class CollectionProcessing
                     Me.Close()
                 Case "Check for consistency of coin numbering"
                     ProcCheckForBadNumbers(i, "Present")
+                Case "Insurance Planning"
+                    ProcInsurance(i, "Present")
                 Case "Change Picture Path"
                 Case "Grand Totals"
                     ProcGrandTotals(i)

@@ -126,7 +126,7 @@ Partial Public Class CollectionProcessing
                     ' "Coins.xlsx" gives "Coins.xlsx" because its dot is not in that position.
                     CollName = ""
                     For i2 As Integer = 1 To Len(nextFile(j1))
-                        If Mid(nextFile(j1), i2, 1) = "\" Then
+                        If Mid(nextFile(j1), i2, 1) Like "[\/]" Then
                             CollName = ""
                         ElseIf Mid(nextFile(j1), i2, 1) = "." Then
                             If i2 = Len(nextFile(j1)) - 3 Then

@@ -206,7 +206,7 @@ Partial Public Class CollectionProcessing
             thisMonth = DateAndTime.Month(Date.Now)
             thisYear = DateAndTime.Year(Date.Now)
 
-            HistoryDB.MainDir = GblDataDirectory & MyGroupFolder & "\history\"
+            HistoryDB.MainDir = GblDataDirectory & MyGroupFolder & "\History\"
             HistoryDB.FileExt = ".hs8"
             HistoryDB.FileName = "CAHistory"
             HistoryDB.DB_HistoryDBInit()
@@ -224,7 +224,7 @@ Partial Public Class CollectionProcessing
                 ' backslash and stops at a dot that begins a three-character extension; other dots
                 ' are kept. "C:\Data\Grp\My.Coins.cl8" gives "My.Coins".
                 For m = 1 To Len(nextFile(k))
-                    If Mid(nextFile(k), m, 1) = "\" Then
+                    If Mid(nextFile(k), m, 1) Like "[\/]" Then
                         thisName = ""
                     ElseIf Mid(nextFile(k), m, 1) = "." Then
                         If m = Len(nextFile(k)) - 3 Then
@@ -343,7 +343,7 @@ Partial Public Class CollectionProcessing
             thisMonth = DateAndTime.Month(Date.Now)
             thisYear = DateAndTime.Year(Date.Now)
 
-            HistoryDB.MainDir = GblDataDirectory & MyGroupFolder & "\history\"
+            HistoryDB.MainDir = GblDataDirectory & MyGroupFolder & "\History\"
             HistoryDB.FileExt = ".hs8"
             HistoryDB.FileName = "CAHistory"
             HistoryDB.DB_HistoryDBInit()
@@ -542,6 +542,8 @@ Partial Public Class CollectionProcessing
                                             Exit Sub
                                         Else
                                             V8CB0Record.DBIS64(IndexValueInfo) = "Coin Value Inconistent with Date/Mint"
+                                            V8CollectDB.DBFilePut(nRec, V8CB0Record, V8CB1Record)
+                                            nCC = nCC + 1
                                             Exit Sub
                                         End If
                                     End If
@@ -551,6 +553,9 @@ Partial Public Class CollectionProcessing
                             Exit Sub
                         End If
                     Case "Present"
+                        ' Tells how many items were marked in their value info, then closes.
+                        MsgBox(nCC & " item(s) marked: Coin Value Inconistent with Date/Mint")
+                        Me.Close()
                 End Select
             End If
         Catch excpt As Exception

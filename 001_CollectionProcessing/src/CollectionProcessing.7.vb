@@ -134,8 +134,50 @@ Partial Public Class CollectionProcessing
         Catch MyErr As Exception
         End Try
     End Sub
+    ''' <summary>The text Find Text looks for in the items' text fields (case ignored).</summary>
+    Public Property FindString As String
+
+    ''' <summary>
+    ''' nRec 0 starts the result list; an item adds one row for each of its text fields that holds
+    ''' FindString: collection, item number, field caption and the field's text.
+    ''' </summary>
     Private Sub ProcFindText(ByVal nRec As Long)
+        Dim X As Integer
+        Dim N As Integer
+        Dim FieldText As String
         Try
+            If nRec = 0 Then
+                UDSResults.Reset()
+                UDSResults.Band.Columns.Add("Collection")
+                UDSResults.Band.Columns.Add("Item")
+                UDSResults.Band.Columns.Add("Field")
+                UDSResults.Band.Columns.Add("Text")
+                Exit Sub
+            End If
+            For X = 0 To UDSCollectible.Rows.Count - 1
+                N = UDSCollectible.Rows(X).GetCellValue(17)
+                Select Case UDSCollectible.Rows(X).GetCellValue(0)
+                    Case 3 : FieldText = V8CB0Record.DBIS8(N)
+                    Case 4 : FieldText = V8CB0Record.DBIS12(N)
+                    Case 5 : FieldText = V8CB0Record.DBIS32(N)
+                    Case 6 : FieldText = V8CB0Record.DBIS64(N)
+                    Case 7 : FieldText = V8CB0Record.DBIS128(N)
+                    Case 8 : FieldText = V8CB0Record.DBIS256(N)
+                    Case 9 : FieldText = V8CB0Record.DBIS512(N)
+                    Case 11 : FieldText = V8CB0Record.DBIS16(N)
+                    Case 30 : FieldText = V8CB1Record.DBIEstate32(N)
+                    Case 33 : FieldText = V8CB1Record.DBISNote
+                    Case 34 : FieldText = V8CB1Record.DBISNotePlus
+                    Case Else : FieldText = ""
+                End Select
+                If Len(FindString) > 0 AndAlso InStr(1, FieldText, FindString, CompareMethod.Text) > 0 Then
+                    UDSResults.Rows.Add()
+                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(0, V8CollectDB.FileName)
+                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(1, Format((nRec - 2) / 2, "#0"))
+                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(2, Trim(UDSCollectible.Rows(X).GetCellValue(1)))
+                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(3, Trim(FieldText))
+                End If
+            Next X
         Catch MyErr As Exception
         End Try
     End Sub
@@ -171,8 +213,87 @@ Partial Public Class CollectionProcessing
             Case "Set-Silver Bullion"
             Case "Set-Platinum Bullion"
             Case Else
+                Return V8CB0Record.DBIL(15)
         End Select
+        ' A set's number is that of the catalogue entry of its type with the same date and
+        ' variety; without one the item keeps the number it has.
+        GetSetID = V8CB0Record.DBIL(15)
+        Try
+            If Not File.Exists(MainDir & "StdDB\United States Coin\" & thisSetType & ".ty8") Then Exit Function
+            V8DatabaseDB.MainDir = MainDir & "StdDB\United States Coin\"
+            V8DatabaseDB.FileExt = ".ty8"
+            V8DatabaseDB.FileName = thisSetType
+            V8DatabaseDB.DB_V5CB0DBInit()
+            For i As Long = 4 To V8DatabaseDB.DBInfo.DBNumRecords - 1 Step 2
+                V8DatabaseDB.DBFileGet(i)
+                tmpV8CB0Record = V8DatabaseDB.V5CB0DBRec
+                If Trim(tmpV8CB0Record.DBIS8(IndexDate)) = thisSetYear And Trim(tmpV8CB0Record.DBIS8(IndexVariety)) = thisSetVariety Then
+                    Return tmpV8CB0Record.DBIL(15)
+                End If
+            Next i
+        Catch MyErr As Exception
+        End Try
     End Function
+
+    ''' <summary>
+    ''' Fills the item's blank text fields from its entry (same catalogue number) in the standard
+    ''' database file of its series, and saves the item.
+    ''' </summary>
+    Private Sub ProcMergeStdDB(ByVal nRec As Long)
+        Dim i As Long
+        Dim k As Integer
+        Try
+            CoinFileName = ValueDB.GetValueFileName(V8CB0Record.DBIL(15), "Coin")
+            If CoinFileName = "" OrElse Not File.Exists(MainDir & "StdDB\United States Coin\" & Trim(CoinFileName) & ".ty8") Then Exit Sub
+            V8DatabaseDB.MainDir = MainDir & "StdDB\United States Coin\"
+            V8DatabaseDB.FileExt = ".ty8"
+            V8DatabaseDB.FileName = Trim(CoinFileName)
+            V8DatabaseDB.DB_V5CB0DBInit()
+            For i = 4 To V8DatabaseDB.DBInfo.DBNumRecords - 1 Step 2
+                V8DatabaseDB.DBFileGet(i)
+                tmpV8CB0Record = V8DatabaseDB.V5CB0DBRec
+                If tmpV8CB0Record.DBIL(15) = V8CB0Record.DBIL(15) Then
+                    For k = 0 To UBound(V8CB0Record.DBIS32)
+                        If k <= UBound(V8CB0Record.DBIS8) AndAlso Trim(V8CB0Record.DBIS8(k)) = "" Then V8CB0Record.DBIS8(k) = tmpV8CB0Record.DBIS8(k)
+                        If k <= UBound(V8CB0Record.DBIS12) AndAlso Trim(V8CB0Record.DBIS12(k)) = "" Then V8CB0Record.DBIS12(k) = tmpV8CB0Record.DBIS12(k)
+                        If k <= UBound(V8CB0Record.DBIS16) AndAlso Trim(V8CB0Record.DBIS16(k)) = "" Then V8CB0Record.DBIS16(k) = tmpV8CB0Record.DBIS16(k)
+                        If Trim(V8CB0Record.DBIS32(k)) = "" Then V8CB0Record.DBIS32(k) = tmpV8CB0Record.DBIS32(k)
+                        If k <= UBound(V8CB0Record.DBIS64) AndAlso Trim(V8CB0Record.DBIS64(k)) = "" Then V8CB0Record.DBIS64(k) = tmpV8CB0Record.DBIS64(k)
+                        If k <= UBound(V8CB0Record.DBIS128) AndAlso Trim(V8CB0Record.DBIS128(k)) = "" Then V8CB0Record.DBIS128(k) = tmpV8CB0Record.DBIS128(k)
+                    Next k
+                    V8CollectDB.DBFilePut(nRec, V8CB0Record, V8CB1Record)
+                    Exit Sub
+                End If
+            Next i
+        Catch MyErr As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' "InProcess" counts an item whose Insured for value is above zero, with its lot value and
+    ''' insured sum; "Present" stores the totals as the user's scheduled insurance and closes.
+    ''' </summary>
+    Private Sub ProcInsurance(ByVal nRec As Long, ByVal Mode As String)
+        Dim IndexInsured As Integer
+        Try
+            Select Case Mode
+                Case "InProcess"
+                    IndexInsured = V8CollDef.GetIndexes("Insured for")
+                    If IndexInsured >= 0 AndAlso V8CB0Record.DBIC(IndexInsured) > 0 Then
+                        tempQtys(0) = tempQtys(0) + 1
+                        tempValsC(0) = tempValsC(0) + V8CB0Record.DBICCalc(IndexLotValue)
+                        tempCosts(0) = tempCosts(0) + V8CB0Record.DBIC(IndexInsured)
+                    End If
+                Case "Present"
+                    DBPrefRec.IScheduledPieces = tempQtys(0)
+                    DBPrefRec.IScheduledAmount = tempValsC(0)
+                    DBPrefRec.IScheduledValue = tempCosts(0)
+                    DBPrefs.DBFilePut(MyUserIndex, DBPrefRec)
+                    Me.Close()
+            End Select
+        Catch MyErr As Exception
+        End Try
+    End Sub
 
 
     ''' <summary>

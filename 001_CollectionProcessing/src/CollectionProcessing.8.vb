@@ -11,7 +11,7 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class CollectionProcessing
   Inherits DisplayWin.DisplayWin
 
-    Public Property Version As Integer
+    ' Version: declared in CollectionProcessing.2.vb (backed by MyVersion)
 
     '-------------------
 

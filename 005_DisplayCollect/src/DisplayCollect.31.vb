@@ -350,6 +350,13 @@ Partial Public Class DisplayCollect
     Partial Private Class MixedSortComparerC
         Implements System.Collections.IComparer
 
+        ' Mixed: the leading number first (Val), then the whole text, so "2a" < "10" and "5a" < "5b".
+        Public Function Compare(ByVal x As Object, ByVal y As Object) As Int32 Implements System.Collections.IComparer.Compare
+            Dim lx As String = CType(x, UltraGridCell).Text
+            Dim ly As String = CType(y, UltraGridCell).Text
+            If Val(lx) <> Val(ly) Then Return If(Val(lx) > Val(ly), 1, -1)
+            Return String.Compare(lx, ly, True)
+        End Function
     End Class
 
 #End Region

@@ -21,7 +21,7 @@ Imports System.Collections.ObjectModel
 Partial Public Class DisplayCollect
     Inherits DisplayWin.DisplayWin
 
-    Private Sub DisplayCollect_LoadA(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DisplayCollect_LoadA(ByVal sender As Object, ByVal e As System.EventArgs) ' run by Timer1_Tick (DisplayCollect.4.vb), once
         Dim DirList As New ArrayList
         Dim DirX As Integer
         Dim DirName As String
@@ -235,8 +235,8 @@ Partial Public Class DisplayCollect
                         UltraGrid1.DisplayLayout.Bands(0).Override.CellMultiLine = DefaultableBoolean.False
                     End If
             End Select
-            ' Set to True for every window title, not only the combined views listed above.
-            VirtualCollection = True
+            ' True for the search and combined views only: a collection's own window is a real one.
+            VirtualCollection = (RealCollectionName = "Search" Or RealCollectionName Like "* Collections (*)")
             Select Case RealCollectionName
                 Case Is = "Selected Collections (Detailed)", "All Collections (Detailed)"
                     UCQuickReport.Text = "Standard-Detailed"
@@ -256,7 +256,7 @@ Partial Public Class DisplayCollect
                 UGBReports.Visible = False
             Else
                 UGBSearchC.Visible = False
-                UGBReports.Visible = True
+                UGBReports.Visible = VirtualCollection ' the report manager opens on the print windows; a collection shows its item detail
                 If Trim(RealCollectionName) = "All Collections (Summary)" Or Trim(RealCollectionName) = "Selected Collections (Summary)" Then
                     SummaryOnly = True
                 Else
@@ -326,9 +326,9 @@ Partial Public Class DisplayCollect
                     UDSQuickSearches.Rows(UDSQuickSearches.Rows.Count - 1).SetCellValue(0, Trim(QRSRecord0.QRName))
                 End If
             Next X
-            ' Searches and detailed views go through the find routine. Summary views load the
-            ' collection header and value tables directly.
-            If MySelectedSearch = "Search" Or SummaryOnly = False Then
+            ' Searches, detailed and summary views go through the find routine. A collection loads
+            ' its header and value tables directly.
+            If MySelectedSearch = "Search" Or VirtualCollection Then
                 If MyCollectibleType = "" Then
                     MyCollectibleType = "Coin"
                 End If

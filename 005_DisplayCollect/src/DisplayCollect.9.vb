@@ -12,13 +12,13 @@ Partial Public Class DisplayCollect
     Inherits DisplayWin.DisplayWin
 
 
-    Dim MVIndex, LotValueIndex, CostIndex, QtyIndex, MyValueInfoIndex,
-        MyValueDateIndex, MyValueSourceIndex,
-        MyWeightIndex,
-        MyCoinageMetalIndex,
-        MyBullionValueIndex,
-        MyCACIndex, MyValueChangeIndex, MyCoinWorldAskIndex, MyCDNAskIndex, MyCDNBidINdex, MyRealValueIndex,
-        MyScarceIndex, MyBullionWeightIndex As Integer
+    Dim MVIndex As Integer ' the rest are declared in DisplayCollect.vb: LotValueIndex, CostIndex, QtyIndex, MyValueInfoIndex,
+'        MyValueDateIndex, MyValueSourceIndex,
+'        MyWeightIndex,
+'        MyCoinageMetalIndex,
+'        MyBullionValueIndex,
+'        MyCACIndex, MyValueChangeIndex, MyCoinWorldAskIndex, MyCDNAskIndex, MyCDNBidINdex, MyRealValueIndex,
+'        MyScarceIndex, MyBullionWeightIndex As Integer
 
     Public Sub LoadCollectible(CollectibleType As String) ' Reads Collectible Screen Definition File and Sets up Search Criteria
         ' These arrays are sized before any record is copied into them. CSRThumbs holds 6 thumbs

@@ -34,6 +34,22 @@ Partial Public Class DisplayCollect
     Public Event IDCoinAndGrade As IDCoinAndGradeEventHandler
     Public Event AddSubItem As AddSubItemEventHandler
     Public Event UpdateInventoryCode As UpdateInventoryCodeEventHandler
+    Public Delegate Sub DisplayBrowserEventHandler(ByVal URL As String)
+    Public Delegate Sub UpdateQuickSearchesEventHandler(ByVal sender As Object)
+    Public Delegate Sub IdentifyCollectibleEventHandler(ByVal sender As Object, ByVal CollectibleType As String)
+    Public Delegate Sub UpdateDestinationEventHandler(ByVal sender As Object, ByVal ItemMenu As String)
+    Public Delegate Sub DisplayValueHistoryEventHandler(ByVal sender As Object, ByVal CoinNum As Long, ByVal CollectibleType As String)
+    Public Delegate Sub UpdateUsersEventHandler(ByVal sender As Object)
+    Public Delegate Sub BigPictureEventHandler(ByVal sender As Object, ByVal PictureFile As String, ByVal PictureNum As Double, ByVal CurrentPicture As Integer, ByVal CollectibleType As String)
+    Public Delegate Sub PrintLabelsEventHandler(ByVal sender As Object, ByVal CollectionName As String, ByVal CollectibleType As String)
+    Public Delegate Sub UpdateStatusEventHandler(ByVal sender As Object, ByVal CollectionName As String, ByVal CollectibleType As String)
+    Public Delegate Sub RenameCollectionEventHandler(ByVal sender As Object, ByVal OldName As String, ByVal NewName As String)
+    Public Delegate Sub UpdateGrandTotalsEventHandler(ByVal sender As Object, ByVal CollectionName As String, ByVal CollectibleType As String)
+    Public Delegate Sub UpdateUBarEventHandler(ByVal GroupFolder As String, ByVal GroupName As String, ByVal CollectionName As String)
+    Public Delegate Sub UpdateSplitterLocationEventHandler(ByVal sender As Object, ByVal GridHeight As Integer, ByVal ValuesVisible As Boolean, ByVal FormHeight As Integer, ByVal FormWidth As Integer)
+    Public Delegate Sub IDCoinAndGradeEventHandler(ByVal sender As Object, ByVal CoinID As String, ByVal Grade As String, ByVal GradeText As String, ByVal nType As Long)
+    Public Delegate Sub AddSubItemEventHandler(ByVal sender As Object)
+    Public Delegate Sub UpdateInventoryCodeEventHandler(ByVal UMax As Long)
 
     'Variables
     Private fieldRef() As Long

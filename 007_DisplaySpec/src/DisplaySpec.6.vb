@@ -21,7 +21,7 @@ Partial Public Class DisplaySpec
                 ' Only the history chart is shown. The start and stop years seed its range.
                 Case "Spot Prices - Historical Chart"
                     'set background and start and end spot value and location
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -39,7 +39,7 @@ Partial Public Class DisplaySpec
                 ' "S" for spot growth needed.
                 Case ("Projected ROI")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion2.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion2.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     'Locate text in app
@@ -59,7 +59,7 @@ Partial Public Class DisplaySpec
 
                 Case ("Projected Asset Value")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion3.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion3.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -82,7 +82,7 @@ Partial Public Class DisplaySpec
                 ' shows as whole dollars.
                 Case ("Asset Value")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion3.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion3.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -106,7 +106,7 @@ Partial Public Class DisplaySpec
                 ' The result is shown as a number with two decimals rather than as dollars.
                 Case ("Return on Investment")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion3.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion3.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -129,7 +129,7 @@ Partial Public Class DisplaySpec
 
                 Case ("Spot Price Growth to Achieve ROI")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion2.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion2.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -150,9 +150,9 @@ Partial Public Class DisplaySpec
                     UGCaution.Visible = False
                     UGBPieCharts.Visible = False
 
-                Case ("Collector's Assistant - Bullion Content")
+                Case ("Collector's Assistant - Bullion Content"), "Bullion Content"
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion3.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion3.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -188,7 +188,7 @@ Partial Public Class DisplaySpec
                     ' 25.
                     currentSpot = 9.0
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion4.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion4.jpg").Replace("\", "/"))
                     UGBBullion.Visible = True
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -211,7 +211,7 @@ Partial Public Class DisplaySpec
                 Case ("Bullion Calculator")
                     currentSpot = 9.0
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion.jpg").Replace("\", "/"))
                     UGBBullion.Visible = True
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False
@@ -228,7 +228,7 @@ Partial Public Class DisplaySpec
 
                 Case ("Crackout Calculator")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = True
                     UGBCalcGrade.Visible = False
@@ -240,7 +240,7 @@ Partial Public Class DisplaySpec
 
                 Case ("Grading Service Calculator")
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion.jpg").Replace("\", "/"))
                     UGBBullion.Visible = False
                     UGBCalcCrackout.Visible = False
                     UGBGraphHistory.Visible = False
@@ -252,7 +252,7 @@ Partial Public Class DisplaySpec
                 Case Else
                     currentSpot = 9.0
                     'set background and controls
-                    Me.BackgroundImage = Image.FromFile(MainDir & "\collageBullion.jpg")
+                    Me.BackgroundImage = Image.FromFile((MainDir & "\collageBullion.jpg").Replace("\", "/"))
                     UGBBullion.Visible = True
                     UGBCalcCrackout.Visible = False
                     UGBCalcGrade.Visible = False

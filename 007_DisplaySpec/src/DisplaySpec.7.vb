@@ -376,7 +376,7 @@ Partial Public Class DisplaySpec
             Dim currentRow As String()
             Dim currentField As String
             Dim parser As FileIO.TextFieldParser
-            parser = My.Computer.FileSystem.OpenTextFieldParser(MainDir & "\CABullion.txt")
+            parser = My.Computer.FileSystem.OpenTextFieldParser(MainDir & "\Bullion Analyzer\CABullion.txt")
             parser.TextFieldType = FileIO.FieldType.Delimited
             parser.Delimiters = New String(0) {Chr(9)}
             Dim intFieldCount As Integer

@@ -44,7 +44,7 @@ Public Class Updates
             gblCustID = -1
             If System.IO.File.Exists(MainDir & "Prodkey.txt") Then
                 Try
-                    Dim MyReader As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser(MainDir & "prodkey.txt")
+                    Dim MyReader As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser(MainDir & "Prodkey.txt")
                     MyReader.TextFieldType = FileIO.FieldType.Delimited
                     MyReader.Delimiters = New String() {vbTab}
                     Try

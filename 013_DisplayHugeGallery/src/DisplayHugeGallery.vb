@@ -187,7 +187,7 @@ Public Class DisplayHugeGallery
             ' the grid is neither sorted nor filtered. Before any row is active, ActiveRow is
             ' Nothing and the Catch leaves the preview unchanged.
             MyPicRow = UltraGrid1.ActiveRow.Index
-            UPBWCPic.Image = Image.FromFile(UltraDataSource1.Rows(MyPicRow).Tag)
+            UPBWCPic.Image = Image.FromFile(UltraDataSource1.Rows(MyPicRow).Tag.Replace("\", "/"))
             thisRec = UltraDataSource1.Rows(MyPicRow).GetCellValue(2)
             ULCaption.Text = UltraDataSource1.Rows(MyPicRow).GetCellValue(1)
 
@@ -419,7 +419,7 @@ Public Class DisplayHugeGallery
                             ' This load comes before Rows.Add, so a missing or unreadable .jpg
                             ' throws into the inner Catch and no half-filled row is left. After
                             ' the loop the preview shows the last match.
-                            UPBWCPic.Image = Image.FromFile(Trim(MainDir) & Trim(fileName) & ".jpg")
+                            UPBWCPic.Image = Image.FromFile((Trim(MainDir) & Trim(fileName) & ".jpg").Replace("\", "/"))
 
                             'add the picture to the datasource
                             UltraDataSource1.Rows.Add()
@@ -428,7 +428,7 @@ Public Class DisplayHugeGallery
                             ' Column 0 is CtryPic (Bitmap) and column 1 is Country, which displays
                             ' the caption. Tag keeps the full path so a click can reload the
                             ' picture.
-                            UltraDataSource1.Rows(MyPicRow).SetCellValue(0, Image.FromFile(Trim(MainDir) & Trim(fileName) & ".jpg"))
+                            UltraDataSource1.Rows(MyPicRow).SetCellValue(0, Image.FromFile((Trim(MainDir) & Trim(fileName) & ".jpg").Replace("\", "/")))
                             UltraDataSource1.Rows(MyPicRow).SetCellValue(1, thisCaption)
                             UltraDataSource1.Rows(MyPicRow).Tag = Trim(MainDir) & Trim(fileName) & ".jpg"
                             UltraDataSource1.Rows(MyPicRow).SetCellValue(2, MyCurrentRec)

@@ -175,7 +175,7 @@ Public Class DisplayGallery
             ' Files are read as MainDir & "binp\" & prefix & three-digit number. For example,
             ' prefix "ins_" and nPic 7 give binp\ins_007.jpg. MainDir must therefore end in a
             ' backslash, and numbers above 999 give four digits.
-            UPBG1.Image = Image.FromFile(Trim(MainDir) & "binp\" & FilePre & Format(nPic, "000") & ".jpg")
+            UPBG1.Image = Image.FromFile((Trim(MainDir) & "binp\" & FilePre & Format(nPic, "000") & ".jpg").Replace("\", "/"))
             Try
                 ' A clipboard that cannot be opened raises an exception. It is swallowed so the
                 ' thumbnails still load.
@@ -189,16 +189,16 @@ Public Class DisplayGallery
             ' pass. Past the last file FromFile throws, the outer Catch ends the load, and the
             ' later slots keep their previous images.
             If nPic < USBGallery.Maximum Then
-                UPBG2.Image = Image.FromFile(Trim(MainDir) & "binp\" & FilePre & Format(nPic + 1, "000") & ".jpg")
+                UPBG2.Image = Image.FromFile((Trim(MainDir) & "binp\" & FilePre & Format(nPic + 1, "000") & ".jpg").Replace("\", "/"))
                 UPBG2.Tag = nPic + 1
                 If nPic < USBGallery.Maximum - 1 Then
-                    UPBG3.Image = Image.FromFile(Trim(MainDir) & "binp\" & FilePre & Format(nPic + 2, "000") & ".jpg")
+                    UPBG3.Image = Image.FromFile((Trim(MainDir) & "binp\" & FilePre & Format(nPic + 2, "000") & ".jpg").Replace("\", "/"))
                     UPBG3.Tag = nPic + 2
                     If nPic < USBGallery.Maximum - 2 Then
-                        UPBG4.Image = Image.FromFile(Trim(MainDir) & "binp\" & FilePre & Format(nPic + 3, "000") & ".jpg")
+                        UPBG4.Image = Image.FromFile((Trim(MainDir) & "binp\" & FilePre & Format(nPic + 3, "000") & ".jpg").Replace("\", "/"))
                         UPBG4.Tag = nPic + 3
                         If nPic < USBGallery.Maximum - 3 Then
-                            UPBG5.Image = Image.FromFile(Trim(MainDir) & "binp\" & FilePre & Format(nPic + 4, "000") & ".jpg")
+                            UPBG5.Image = Image.FromFile((Trim(MainDir) & "binp\" & FilePre & Format(nPic + 4, "000") & ".jpg").Replace("\", "/"))
                             UPBG5.Tag = nPic + 4
                         End If
                     End If
@@ -243,10 +243,10 @@ Public Class DisplayGallery
             ' The mid and right slots load only within MyImageMax. Otherwise they keep the image
             ' they showed before.
             If (npic + 1) <= MyImageMax Then
-                UPBGalMid.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg")
+                UPBGalMid.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg").Replace("\", "/"))
             End If
             If (npic + 2) <= MyImageMax Then
-                UPBGalRight.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg")
+                UPBGalRight.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg").Replace("\", "/"))
             End If
         Catch ex As Exception
 
@@ -256,7 +256,7 @@ Public Class DisplayGallery
     Private Sub UPBGalLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UPBGalLeft.Click
         ' copy the enlarged pic to the clipboard
         Try
-            Clipboard.SetDataObject(UPBGalLeft.Image)
+            Clipboard.SetImage(UPBGalLeft.Image)
         Catch ex As Exception
 
         End Try
@@ -265,7 +265,7 @@ Public Class DisplayGallery
     Private Sub UPBGalMid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UPBGalMid.Click
         ' copy the enlarged pic to the clipboard
         Try
-            Clipboard.SetDataObject(UPBGalMid.Image)
+            Clipboard.SetImage(UPBGalMid.Image)
         Catch ex As Exception
 
         End Try
@@ -274,7 +274,7 @@ Public Class DisplayGallery
     Private Sub UPBGalRight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UPBGalRight.Click
         ' copy the enlarged pic to the clipboard
         Try
-            Clipboard.SetDataObject(UPBGalRight.Image)
+            Clipboard.SetImage(UPBGalRight.Image)
         Catch ex As Exception
 
         End Try

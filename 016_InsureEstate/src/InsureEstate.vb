@@ -239,7 +239,7 @@ Public Class InsureEstate
                 ' Keeps only the text after the last backslash, giving the folder name. For
                 ' example, "C:\Data\Coins" gives "Coins".
                 For Xj = 1 To Len(SubDirList.Item(V8Num))
-                    If Mid(SubDirList.Item(V8Num), Xj, 1) = "\" Then
+                    If Mid(SubDirList.Item(V8Num), Xj, 1) Like "[\/]" Then
                         CurrentCL8FileName = ""
                     Else
                         CurrentCL8FileName = CurrentCL8FileName & Mid(SubDirList.Item(V8Num), Xj, 1)
@@ -331,7 +331,7 @@ Public Class InsureEstate
             For Xj = 0 To SubDirList.Count - 1
                 CollectName = ""
                 For Xi = 1 To Len(SubDirList.Item(Xj))
-                    If Mid(SubDirList.Item(Xj), Xi, 1) = "\" Then
+                    If Mid(SubDirList.Item(Xj), Xi, 1) Like "[\/]" Then
                         CollectName = ""
                     Else
                         CollectName = CollectName & Mid(SubDirList.Item(Xj), Xi, 1)
@@ -374,7 +374,7 @@ Public Class InsureEstate
                     Next Xi
                     DBEstate.MainDir = MyGblDataDirectory
                     DBEstate.FileName = "Estate"
-                    DBEstate.FileExt = "ms8"
+                    DBEstate.FileExt = ".ms8"
                     DBEstate.DB_EstateDBInit()
                     ' The count arrays are never reset between folders, so each pass writes
                     ' cumulative totals. The final pass stores the figures for all folders.

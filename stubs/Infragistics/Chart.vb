@@ -277,7 +277,7 @@ Namespace Infragistics.Win.UltraWinChart
             Dim rows = ds.GetRows(member)
             Dim labelCol = band.Columns.Items.FirstOrDefault(Function(x) x.DataType Is GetType(String))
             Dim cols = band.Columns.Items.Where(Function(x) x IsNot labelCol).Take(If(ChartType = ChartType.PieChart, 1, Integer.MaxValue)).ToList()
-            Dim labelOf = Function(r As UltraDataRow) If(labelCol Is Nothing, "Row " & r.Index, CStr(If(r.GetCellValue(labelCol.Key), "")))
+            Dim labelOf = Function(r As UltraDataRow) If(labelCol Is Nothing, "Row " & r.Index, Convert.ToString(r.GetCellValue(labelCol.Key)))
             Dim swap = Data.SwapRowsAndColumns OrElse ChartType = ChartType.PieChart
             For Each outer In If(swap, cols.Cast(Of Object), rows.Cast(Of Object))
                 Dim s As New ChartSeries With {.Name = If(swap, DirectCast(outer, UltraDataColumn).Key, labelOf(DirectCast(outer, UltraDataRow)))}

@@ -100,6 +100,7 @@ Namespace Infragistics.Win.UltraWinEditors
         End Property
         Public Shadows Property Value As Object
             Get
+                If UserEdit Then ValidateEditText()
                 If MyNumericType = NumericType.Integer Then Return CInt(MyBase.Value)
                 Return CDbl(MyBase.Value)
             End Get

@@ -1,0 +1,117 @@
+Imports System.IO
+
+''' <summary>
+''' The collection window (005_DisplayCollect): opened on a collection (caption = its name), on
+''' "Search" and on the collection summaries; its host-only methods sit in the menu, and its
+''' events store the item counter, rename the file and refresh the list of collections.
+''' </summary>
+Partial Class MainWindow
+    ''' <summary>Each collection's totals as its window last reported them (UpdateGrandTotals).</summary>
+    Private ReadOnly CollectTotals As New Dictionary(Of String, Decimal())
+
+    Private Sub AddDisplayCollect()
+        For Each view As String In New String() {"Search", "All Collections (Summary)", "All Collections (Detailed)", "Selected Collections (Summary)", "Selected Collections (Detailed)"}
+            Dim caption As String = view
+            AddEntry("Collection|" & view, Sub() OpenCollect(GroupOfActive(), caption, If(caption = "Search", "Search", "")))
+        Next
+        AddEntry("Collection|Sort", Sub() ActiveCollect()?.DisplaySortFind("Sort"))
+        AddEntry("Collection|Find", Sub() ActiveCollect()?.DisplaySortFind("Find"))
+        AddEntry("Collection|Add Item", Sub() ActiveCollect()?.AddItemsFromTabs(-2))
+        AddEntry("Collection|Update Collection", Sub() ActiveCollect()?.UpdateCollection())
+        AddEntry("Collection|Links|Attach Link", Sub() ActiveCollect()?.AttachLink(InputBox("Link (web address or file):")))
+        AddEntry("Collection|Links|Modify Link", Sub() ActiveCollect()?.ModifyLink(InputBox("New text of the link:")))
+        AddEntry("Collection|Links|Delete Link", Sub() ActiveCollect()?.DeleteLink(InputBox("Link to delete:")))
+    End Sub
+
+    ''' <summary>The Collections menu's entry: the window of one collection.</summary>
+    Public Sub OpenCollection(ByVal groupName As String, ByVal collectionName As String)
+        OpenCollect(groupName, collectionName, "")
+    End Sub
+
+    ''' <summary>The active collection window, else the first one open.</summary>
+    Public Function ActiveCollect() As DisplayCollect.DisplayCollect
+        Return If(TryCast(ActiveMdiChild, DisplayCollect.DisplayCollect), MdiChildren.OfType(Of DisplayCollect.DisplayCollect).FirstOrDefault())
+    End Function
+
+    Private Function GroupOfActive() As String
+        Return If(ActiveCollect()?.GroupFolder, FirstRun.GroupName)
+    End Function
+
+    ''' <summary>Creates the window with the properties its Load reads, joins its events and shows it.</summary>
+    Public Function OpenCollect(ByVal groupName As String, ByVal caption As String, ByVal search As String) As DisplayCollect.DisplayCollect
+        Dim prefs As New DBSupportV8.Defaults
+        prefs.MainDir = MainDir
+        prefs.DB_DefaultDBInit()
+        prefs.DBFileGet(UserIndex)
+        Dim w As New DisplayCollect.DisplayCollect
+        w.Text = caption
+        w.MainDir = MainDir
+        w.GblMainDirectory = MainDir
+        w.GblDataDirectory = DataDir
+        w.GroupFolder = groupName
+        w.UserIndex = UserIndex
+        w.UserName = Trim(prefs.DefaultDBRec.DefUserName)
+        w.Version = 13
+        w.MonitorDPI = 96
+        w.SelectedSearch = search
+        w.CurrentCollectionInfo = CollectionsOf(groupName, If(File.Exists(Local(DataDir & groupName & "\" & caption & ".cl8")), caption, ""))
+        ' Mono's menu merge takes only menu items at the top: the window's 4-pixel spacer box stays out.
+        For Each m As MenuStrip In w.Controls.OfType(Of MenuStrip)()
+            For Each box As ToolStripTextBox In m.Items.OfType(Of ToolStripTextBox)().ToList()
+                m.Items.Remove(box)
+            Next
+        Next
+        AddHandler w.BigPicture, AddressOf ShowBigPicture
+        AddHandler w.IdentifyCollectible, AddressOf ShowIdentify
+        AddHandler w.PrintLabels, Sub(sender As Object, name As String, collectible As String) ShowPrintLabels(collectible)
+        AddHandler w.DisplayValueHistory, Sub(sender As Object, coinNum As Long, collectible As String) ShowValueHistory(coinNum, collectible)
+        AddHandler w.DisplayBrowser, Sub(url As String) ShowWeb(url)
+        AddHandler w.UpdateInventoryCode, Sub(max As Long)
+                                              Dim p As New DBSupportV8.Defaults
+                                              p.MainDir = MainDir
+                                              p.DB_DefaultDBInit()
+                                              p.DBFileGet(UserIndex)
+                                              Dim r As DBSupportV8.Defaults.DefaultDBRecord = p.DefaultDBRec
+                                              r.DefUniqueItemMax = max
+                                              p.DBFilePut(UserIndex, r)
+                                          End Sub
+        AddHandler w.RenameCollection, Sub(sender As Object, oldName As String, newName As String)
+                                           Dim folder As String = DataDir & groupName & "\"
+                                           File.Move(Local(folder & oldName & ".cl8"), Local(folder & newName & ".cl8"))
+                                           ListCollections()
+                                       End Sub
+        AddHandler w.UpdateGrandTotals, Sub(sender As Object, name As String, collectible As String)
+                                            CollectTotals(name) = New Decimal() {w.TotalValue, w.TotalCost, w.TotalItems}
+                                        End Sub
+        AddHandler w.UpdateUsers, Sub(sender As Object) ListCollections()
+        AddHandler w.UpdateDestination, Sub(sender As Object, itemMenu As String) ListCollections()
+        AddHandler w.UpdateUBar, Sub(fromGroup As String, toGroup As String, name As String) ListCollections()
+        ShowPart(w)
+        Return w
+    End Function
+
+    ''' <summary>The collections of a group (or only the one named), with the totals last reported.</summary>
+    Private Function CollectionsOf(ByVal groupName As String, ByVal only As String) As DBSupportV8.HistoryDB.CollectionInfo
+        Dim names As New List(Of String)
+        For Each f As String In Directory.GetFiles(Local(DataDir & groupName), "*.cl8")
+            If only = "" Or Path.GetFileNameWithoutExtension(f) = only Then names.Add(Path.GetFileNameWithoutExtension(f))
+        Next
+        Dim info As New DBSupportV8.HistoryDB.CollectionInfo
+        info.CollCount = names.Count
+        ReDim info.CollNames(names.Count), info.CollSelected(names.Count), info.CollTotalValues(names.Count), info.CollTotalCost(names.Count), info.CollTotalItems(names.Count)
+        For i As Integer = 1 To names.Count
+            Dim t() As Decimal = Nothing
+            If Not CollectTotals.TryGetValue(names(i - 1), t) Then t = New Decimal(2) {}
+            info.CollNames(i) = names(i - 1)
+            info.CollSelected(i) = True
+            info.CollTotalValues(i) = t(0)
+            info.CollTotalCost(i) = t(1)
+            info.CollTotalItems(i) = t(2)
+        Next
+        Return info
+    End Function
+
+    Private Shared Function Local(ByVal p As String) As String
+        Return p.Replace("\"c, Path.DirectorySeparatorChar)
+    End Function
+End Class

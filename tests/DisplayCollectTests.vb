@@ -1,0 +1,287 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports DBSupportV8
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>
+''' The collection window driven as the start program opens it: a MainWindow on a fresh folder
+''' (first-run data, the "My Collections\My Coins" collection), OpenCollection, then the menu's
+''' calls; the grid and the collection file are read back.
+''' </summary>
+Public Class DisplayCollectTests
+    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
+    Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal ms As Integer = 8000) As Boolean
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            If done() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While Now < until
+        Return done()
+    End Function
+
+    ''' <summary>The collection file opened with the project's record class.</summary>
+    Private Shared Function Items(ByVal t As TestFolder) As V5DB0
+        Dim db As New V5DB0
+        db.MainDir = t.Dir & "MyData\My Collections\"
+        db.FileName = "My Coins"
+        db.FileExt = ".cl8"
+        db.DB_V5CB0DBInit()
+        Return db
+    End Function
+
+    ''' <summary>Adds coins ("type|date|mint") to the collection.</summary>
+    Private Shared Sub AddCoins(ByVal t As TestFolder, ByVal ParamArray coins() As String)
+        Dim db As V5DB0 = Items(t)
+        For Each coin As String In coins
+            Dim p() As String = coin.Split("|"c)
+            db.ClearRecord()
+            Dim r0 As V5DB0.V5CB0DBRecord = db.V5CB0DBRec
+            r0.DBIS32(3) = p(0)
+            r0.DBIS8(1) = p(1)
+            r0.DBIS32(14) = p(2)
+            r0.DBIL(1) = 1
+            db.AddRec(r0, db.V5CB1DBRec)
+        Next
+    End Sub
+
+    ''' <summary>The start program on the test folder (its first run writes the data), with coins in My Coins.</summary>
+    Private Shared Function Start(ByVal t As TestFolder, ByVal ParamArray coins() As String) As Global.Main.MainWindow
+        Dim culture As New Globalization.CultureInfo("en-US")
+        Threading.Thread.CurrentThread.CurrentCulture = culture
+        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
+        host.Show()
+        AddCoins(t, coins)
+        Return host
+    End Function
+
+    ''' <summary>Opens My Coins from the Collections menu's call and waits for its rows.</summary>
+    Private Shared Function OpenMyCoins(ByVal host As Global.Main.MainWindow, ByVal count As Integer) As DisplayCollect.DisplayCollect
+        host.OpenCollection("My Collections", "My Coins")
+        Dim w As DisplayCollect.DisplayCollect = host.ActiveCollect()
+        Pump(Function() Grid(w).Rows.Count >= count AndAlso Not Part(Of Control)(w, "UGBWait").Visible)
+        Return w
+    End Function
+
+    ''' <summary>A control of the window by its designer name.</summary>
+    Private Shared Function Part(Of T As Control)(ByVal w As Form, ByVal name As String) As T
+        Return CType(w.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Function Grid(ByVal w As Form) As UltraGrid
+        Return Part(Of UltraGrid)(w, "UltraGrid1")
+    End Function
+
+    ''' <summary>The grid's rows as "cell|cell|...".</summary>
+    Private Shared Function Rows(ByVal w As Form) As List(Of String)
+        Dim list As New List(Of String)
+        For Each r As UltraGridRow In Grid(w).Rows
+            Dim cells As New List(Of String)
+            For Each c As UltraGridCell In r.Cells
+                cells.Add(c.Text)
+            Next
+            list.Add(String.Join("|", cells))
+        Next
+        Return list
+    End Function
+
+
+    ''' <summary>Calls a handler of the window (what its menu item or button runs).</summary>
+    Private Shared Sub Handler(ByVal w As Form, ByVal name As String, Optional ByVal e As EventArgs = Nothing)
+        w.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, New Object() {w, If(e, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>A menu item of the window by its designer name.</summary>
+    Private Shared Function MenuItem(ByVal w As Form, ByVal name As String) As ToolStripItem
+        Return CType(w.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).GetValue(w), ToolStripItem)
+    End Function
+
+    ''' <summary>Answers every message box (OK unless told) while it lives; counts them.</summary>
+    Private Class Answerer
+        Implements IDisposable
+        Public Count As Integer
+        Public Answer As DialogResult = DialogResult.OK
+        Private ReadOnly Tick As New Timer With {.Interval = 100}
+        Public Sub New()
+            AddHandler Tick.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          If f.GetType().Name.Contains("MessageBox") Then Count += 1 : f.DialogResult = Answer : f.Close()
+                                      Next
+                                  End Sub
+            Tick.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Tick.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Selects a grid row as a click does (active and selected).</summary>
+    Private Shared Sub SelectRow(ByVal w As Form, ByVal i As Integer)
+        Grid(w).Selected.Rows.Clear()
+        Grid(w).ActiveRow = Grid(w).Rows(i)
+        Grid(w).Rows(i).Selected = True
+        Handler(w, "UltraGrid1_AfterSelectChange", New AfterSelectChangeEventArgs(GetType(UltraGridRow)))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The detail field (a one-line entry on the item tabs) showing this text.</summary>
+    Private Shared Function DetailField(ByVal w As Form, ByVal text As String) As Control
+        Return All(w).First(Function(c) (TypeOf c Is Infragistics.Win.UltraWinMaskedEdit.UltraMaskedEdit Or TypeOf c Is Infragistics.Win.UltraWinEditors.UltraTextEditor) AndAlso Trim(c.Text) = text AndAlso c.Parent.Name <> "UGBSearch")
+    End Function
+
+    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    Private Shared Function ItemCount(ByVal t As TestFolder) As Integer
+        Return CInt((Items(t).DBInfo.DBNumRecords - 4) / 2)
+    End Function
+
+    <Fact>
+    Public Sub OpenAndList()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            Assert.Equal("My Coins  (Listing Format - Standard)", w.Text)
+            Assert.Equal(2, Grid(w).Rows.Count)
+            Assert.Contains(Rows(w), Function(r) r.Contains("1881") And r.Contains("Dollar-Morgan"))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditSavesRecord()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            SelectRow(w, 0)
+            Dim field = DetailField(w, "Dollar-Morgan")
+            field.Text = "Dollar-Trade"
+            w.OnFieldChanged(field, EventArgs.Empty)
+            Dim db = Items(t)
+            db.DBFileGet(CInt(Val(Grid(w).Rows(0).Cells(0).Text)))
+            Assert.Equal("Dollar-Trade", Trim(db.V5CB0DBRec.DBIS32(3)))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddItem()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            SelectRow(w, 0)
+            DetailField(w, "1881").Text = "1922"
+            host.ActiveCollect().AddItemsFromTabs(-2)
+            Pump(Function() Grid(w).Rows.Count = 2, 3000)
+            Assert.Equal(2, ItemCount(t))
+            Assert.Equal(2, Grid(w).Rows.Count)
+            Assert.Contains(Rows(w), Function(r) r.Contains("1922"))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAndUndo()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            SelectRow(w, 0)
+            Using a As New Answerer
+                Handler(w, "DeleteToolStripMenuItem_Click")
+                Assert.Equal(1, a.Count)
+            End Using
+            Assert.Equal(1, ItemCount(t))
+            Assert.Equal(1, Grid(w).Rows.Count)
+            Handler(w, "EditsToCurrentItemToolStripMenuItem_Click", New ToolStripItemClickedEventArgs(MenuItem(w, "mnuUndoDels")))
+            Assert.Equal(2, ItemCount(t))
+            Assert.Equal(2, Grid(w).Rows.Count)
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchByCriteria()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = host.OpenCollect("My Collections", "Search", "Search")
+            Pump(Function() Grid(w).Rows.Count >= 2 AndAlso Not Part(Of Control)(w, "UGBWait").Visible)
+            Assert.Equal(2, Grid(w).Rows.Count)
+            Dim box = Part(Of Control)(w, "UGBSearch")
+            Dim label = box.Controls.Cast(Of Control).First(Function(c) c.Text = "Date")
+            Dim field = box.Controls.Cast(Of Control).First(Function(c) TypeOf c Is Infragistics.Win.UltraWinMaskedEdit.UltraMaskedEdit AndAlso c.Top = label.Top AndAlso c.Visible)
+            field.Text = "1921"
+            box.Controls.Cast(Of Control).First(Function(c) TypeOf c Is Infragistics.Win.UltraWinEditors.UltraComboEditor AndAlso c.Top = label.Top).Text = "="
+            Handler(w, "UBFindCollect_Click")
+            Assert.Equal(1, Grid(w).Rows.Count)
+            Assert.Contains("1921", Rows(w)(0))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SortAndSave()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1921|D", "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 2)
+            w.DisplaySortFind("Sort")
+            Part(Of Control)(w, "UCMainSort").Text = "Date"
+            Application.DoEvents()
+            Assert.Contains("1881", Rows(w)(0))
+            Handler(w, "UBUpdateSorts_Click")
+            Dim db = Items(t)
+            db.DBFileGetHdr()
+            Assert.Equal("Date", Trim(db.CollectHeaderDBRec.CollectSortNames(0)))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportToText()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            Handler(w, "ExportToolStripMenuItem_Click")
+            Handler(w, "UltraButton2_Click")
+            Dim lines = File.ReadAllLines(t.Path & "MyData/CAExport.txt")
+            Assert.Equal(2, lines.Length)
+            Assert.Contains("1881", lines(0) & lines(1))
+            Assert.Contains(vbTab, lines(0))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportFromText()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            File.WriteAllText(t.Path & "Program/Import.txt", "Coin Type" & vbTab & "Date" & vbTab & "Mint" & vbCrLf & "Dollar-Peace" & vbTab & "1922" & vbTab & "S" & vbCrLf)
+            Handler(w, "ImportDataFromOtherApplicationsToolStripMenuItem_Click")
+            Handler(w, "UBGetFile_Click")
+            Handler(w, "UBImport_Click")
+            Assert.Equal(2, ItemCount(t))
+            Assert.Contains(Rows(w), Function(r) r.Contains("Dollar-Peace") And r.Contains("1922"))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportWithUnknownHeadingsIsRefused()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            File.WriteAllText(t.Path & "Program/Import.txt", "Colour" & vbTab & "Date" & vbCrLf & "Red" & vbTab & "1922" & vbCrLf)
+            Handler(w, "ImportDataFromOtherApplicationsToolStripMenuItem_Click")
+            Handler(w, "UBGetFile_Click")
+            Using a As New Answerer
+                Handler(w, "UBImport_Click")
+                Assert.Equal(1, a.Count)
+            End Using
+            Assert.Equal(1, ItemCount(t))
+            Assert.Equal(1, Grid(w).Rows.Count)
+            host.Close()
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,120 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinDataSource
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>The galleries and the timeline, opened as the start program's menu opens them.</summary>
+Public Class GalleriesTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ' A control or component of a form, by its designer name.
+    Private Shared Function Part(form As Form, name As String) As Object
+        Return form.GetType().GetProperty(name, Flags).GetValue(form)
+    End Function
+
+    ' Calls a form's event handler as the control would.
+    Private Shared Sub Raise(form As Form, handler As String, Optional sender As Object = Nothing)
+        form.GetType().GetMethod(handler, Flags).Invoke(form, New Object() {If(sender, form), EventArgs.Empty})
+    End Sub
+
+    ' A blank picture whose width tells it apart.
+    Private Shared Sub Picture(file As String, width As Integer)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Using b As New Bitmap(width, 8)
+            b.Save(file, ImageFormat.Jpeg)
+        End Using
+    End Sub
+
+    Private Shared Function Gallery(dir As TestFolder) As DisplayGallery.DisplayGallery
+        For n As Integer = 1 To 3
+            Picture(Path.Combine(dir.Path, "binp", "ins_00" & n & ".jpg"), 10 + n)
+        Next
+        File.WriteAllLines(Path.Combine(dir.Path, "binp", "InsertCaps.txt"), {"001First", "002Second", "003Third"})
+        Dim g As New DisplayGallery.DisplayGallery With {.MainDir = dir.Dir, .ImageMode = 0, .ImageMax = 3, .StartPic = 1,
+            .Captions = 0, .FontSize = 10, .FontColor = Color.Navy}
+        g.Show()
+        Return g
+    End Function
+
+    <Fact>
+    Public Sub GalleryThumbnailsMatchThePictures()
+        Using dir As New TestFolder, g = Gallery(dir)
+            For n As Integer = 1 To 5
+                Dim thumb As Image = CType(Part(g, "UPBG" & n), Object).Image
+                If n <= 3 Then Assert.Equal(10 + n, thumb.Width) Else Assert.Null(thumb)
+            Next
+            Raise(g, "UPBG1_Click", Part(g, "UPBG1"))
+            Assert.Equal("First", Part(g, "ULSharedCap").Text)
+            Assert.Equal(12, CType(Part(g, "UPBGalMid"), Object).Image.Width)
+            Clipboard.Clear()
+            Raise(g, "UPBGalMid_Click")
+            Assert.True(Clipboard.ContainsImage())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GalleryNextAndPreviousStayWithinBounds()
+        Using dir As New TestFolder, g = Gallery(dir)
+            Dim bar As Object = Part(g, "USBGallery")
+            For i As Integer = 1 To 5
+                Raise(g, "UBNext_Click")
+            Next
+            Assert.Equal(3, bar.Value)
+            Assert.Equal("Third", Part(g, "ULGalLeft").Text)
+            For i As Integer = 1 To 5
+                Raise(g, "UBPrev_Click")
+            Next
+            Assert.Equal(1, bar.Value)
+            Assert.Equal("First", Part(g, "ULGalLeft").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HugeGalleryFilterKeepsTheMatchingCards()
+        Using dir As New TestFolder
+            Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")
+            For Each name As String In {"IDT-Cent-Lincoln-o-n-001", "IDT-Cent-Lincoln-r-n-001", "IDT-Nickel-Jefferson-o-n-002", "IDT-Cent-Lincoln-o-g-001", "TON-Dime-Roosevelt-o-n-001"}
+                Picture(Path.Combine(tools, name & ".jpg"), 8)
+            Next
+            File.WriteAllText(Path.Combine(tools, "CDCapsTI.txt"), "")
+            Using g As New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = dir.Dir, .Contents = "Coin Type Identification"}
+                g.Show()
+                Dim cards = CType(Part(g, "UltraDataSource1"), UltraDataSource)
+                Assert.Equal(3, cards.Rows.Count)
+                Part(g, "UCDenom").Text = "Nickel"
+                Raise(g, "UltraButton4_Click")
+                Assert.Equal(1, cards.Rows.Count)
+                Assert.Equal("Nickel-Jefferson Obv", cards.Rows(0).GetCellValue(1))
+                Part(g, "UCDenom").Text = ""
+                Part(g, "optGallery").CheckedIndex = 2
+                Assert.Equal(1, cards.Rows.Count)
+                Assert.Equal("Dime-Roosevelt Obv", cards.Rows(0).GetCellValue(1))
+                Part(g, "optGallery").CheckedIndex = 0
+                Part(g, "UCEGraphics").Checked = True
+                Assert.Equal(1, cards.Rows.Count)
+                Assert.Equal("Cent-Lincoln Obv", cards.Rows(0).GetCellValue(1))
+                Dim grid = CType(Part(g, "UltraGrid1"), UltraGrid)
+                grid.ActiveRow = grid.Rows(0)
+                Raise(g, "UltraGrid1_Click")
+                Assert.Equal("Cent-Lincoln Obv", Part(g, "ULCaption").Text)
+                Assert.NotNull(CType(Part(g, "UPBWCPic"), Object).Image)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TimelineMarkersCarryTheirTooltips()
+        Using t As New DisplayTimeline.DisplayTimeline
+            t.Show()
+            Dim tips As Object = Part(t, "UltraToolTipManager1")
+            Dim markers = t.Controls.Cast(Of Control).Where(Function(c) c.Text.StartsWith("*")).ToList()
+            Assert.Equal(17, markers.Count)
+            Assert.All(markers, Sub(m) Assert.NotEmpty(tips.GetUltraToolTip(m).ToolTipText))
+            Assert.Equal("Photograde by James F. Ruddy is published", tips.GetUltraToolTip(Part(t, "UltraLabel17")).ToolTipText)
+        End Using
+    End Sub
+End Class
