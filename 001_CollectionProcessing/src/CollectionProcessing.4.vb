@@ -106,6 +106,7 @@ Partial Public Class CollectionProcessing
             ' The value database is initialized once for the whole run, before any collection is
             ' opened.
             ValueDB.DB_ValueDBInit()
+            ValueDB.DB_ValueTotalInit()
 
 
             ' With an empty folder, the loop body never runs, but the closing Select after the

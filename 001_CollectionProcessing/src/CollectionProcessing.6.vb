@@ -42,9 +42,9 @@ Partial Public Class CollectionProcessing
             UDSResults.Band.Columns.Add("Grade")
             UDSResults.Rows.Clear()
             If thisCollType = "Paper Money" Or thisCollType = "Currency" Then
-                dirList = ArrayList.Adapter(My.Computer.FileSystem.GetDirectories(GblMainDirectory & "StdDB\United States Currency\Values\"))
+                dirList = ArrayList.Adapter(My.Computer.FileSystem.GetDirectories(GblMainDirectory & "StdDB\United States Currency\values\"))
             Else
-                dirList = ArrayList.Adapter(My.Computer.FileSystem.GetDirectories(GblMainDirectory & "StdDB\United States Coin\Values\"))
+                dirList = ArrayList.Adapter(My.Computer.FileSystem.GetDirectories(GblMainDirectory & "StdDB\United States Coin\values\"))
             End If
             For n = 0 To dirList.Count - 1
                 nextYear = CStr(dirList(n))
@@ -78,7 +78,7 @@ Partial Public Class CollectionProcessing
                 Select Case thisCollType
                     Case "Paper Money"
 
-                        DBValue.MainDir = MyGblMainDirectory & "StdDB\United States Currency\Values\" & Format(nextYear, "0000") & "\"
+                        DBValue.MainDir = MyGblMainDirectory & "StdDB\United States Currency\values\" & Format(nextYear, "0000") & "\"
                         DBValue.FileExt = ".vlu"
                         DBValue.DB_ValueDBCInit()
                         DBValue.DBGetValue(0, Format(thisCoinNum, "General Number"), "all", "Dollar", Weight, Coinage, "PM", False)
