@@ -97,7 +97,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property ExitEditModeOnLeave As Boolean
 
         Public Sub PrintPreview()
-            Using dlg As New PrintPreviewDialog With {.Document = New UltraGridPrintDocument With {.Grid = Me}}
+            Using dlg As New Infragistics.Win.Printing.UltraPrintPreviewDialog With {.Document = New UltraGridPrintDocument With {.Grid = Me}}
                 dlg.ShowDialog()
             End Using
         End Sub
