@@ -142,8 +142,16 @@ Public Class DisplayCollectTests
     Public Sub OpenAndList()
         Using t As New TestFolder
             Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
-            Dim w = OpenMyCoins(host, 2)
+            ' The Collections menu lists the group and its collection; its entry opens the window.
+            Dim group = CType(CType(host.MainMenuStrip.Items(0), ToolStripMenuItem).DropDownItems(0), ToolStripMenuItem)
+            Assert.Equal("My Collections", group.Text)
+            group.DropDownItems(0).PerformClick()
+            Dim w = host.ActiveCollect()
+            Pump(Function() Grid(w).Rows.Count >= 2 AndAlso Not Part(Of Control)(w, "UGBWait").Visible)
             Assert.Equal("My Coins  (Listing Format - Standard)", w.Text)
+            Assert.Equal(host.MainDir, w.GblMainDirectory)
+            Assert.Equal(host.DataDir, w.GblDataDirectory)
+            Assert.Equal("My Collections", w.GroupFolder)
             Assert.Equal(2, Grid(w).Rows.Count)
             Assert.Contains(Rows(w), Function(r) r.Contains("1881") And r.Contains("Dollar-Morgan"))
             host.Close()
