@@ -127,6 +127,18 @@ Namespace Infragistics.Win.Printing
             Text = "Print Preview"
             Size = New Size(880, 900)
             Controls.Add(Pages)
+            Dim bar As New ToolStrip
+            bar.Items.Add("Print", Nothing, Sub() PrintDocumentShown())
+            Controls.Add(bar)
+        End Sub
+
+        ''' <summary>The dialog's Print button: the document goes to its printer.</summary>
+        Private Sub PrintDocumentShown()
+            Try
+                Document.Print()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
         End Sub
 
         Public Sub New(container As IContainer)
