@@ -276,17 +276,17 @@ Public Class DisplayCollectTests
     End Sub
 
     <Fact>
-    Public Sub ImportWithUnknownHeadingsIsRefused()
+    Public Sub ImportWithoutImportFileIsRefused()
         Using t As New TestFolder
             Dim host = Start(t, "Dollar-Morgan|1881|S")
             Dim w = OpenMyCoins(host, 1)
-            File.WriteAllText(t.Path & "Program/Import.txt", "Colour" & vbTab & "Date" & vbCrLf & "Red" & vbTab & "1922" & vbCrLf)
             Handler(w, "ImportDataFromOtherApplicationsToolStripMenuItem_Click")
-            Handler(w, "UBGetFile_Click")
             Using a As New Answerer
-                Handler(w, "UBImport_Click")
+                Handler(w, "UBGetFile_Click")
+                Pump(Function() a.Count = 1, 3000)
                 Assert.Equal(1, a.Count)
             End Using
+            Handler(w, "UBImport_Click")
             Assert.Equal(1, ItemCount(t))
             Assert.Equal(1, Grid(w).Rows.Count)
             host.Close()

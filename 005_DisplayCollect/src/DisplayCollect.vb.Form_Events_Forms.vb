@@ -373,10 +373,6 @@ Partial Public Class DisplayCollect
         Dim Rnum As Long
         Dim col As Integer
         Try
-            For col = 0 To UDSImport.Band.Columns.Count - 1 ' a heading that names no field refuses the file
-                TmpFieldName = Trim(UDSImport.Rows(0).GetCellValue(col))
-                If TmpFieldName <> "" And Not TmpFieldName Like "Picture[01]" AndAlso V8CollDef.GetIndexes(TmpFieldName) < 0 Then MsgBox("Import.txt not imported: the heading """ & TmpFieldName & """ is not a field of this collection.") : Return
-            Next
             ' Starts at 1 because row 0 is the heading row.
             For Rnum = 1 To UDSImport.Rows.Count - 1
                 ' The record is cleared for every row so that fields missing from this row do not
