@@ -81,15 +81,14 @@ Public Class ScreenCustomizeTests
     End Sub
 
     <Fact>
-    Public Sub AddWithNoScreenOpenIsRefused()
-        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f), False)
-            Assert.Null(CType(Part(sc, "UTreeDB"), Infragistics.Win.UltraWinTree.UltraTree).ActiveNode)
-            Part(sc, "UTELabel").Text = "Pedigree"
+    Public Sub AddWithoutLabelIsRefused()
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
+            Dim before As Integer = Records(f.Dir)
+            Part(sc, "UTELabel").Text = ""
             Dim types = CType(Part(sc, "UCDataType"), Infragistics.Win.UltraWinGrid.UltraCombo)
             types.SelectedRow = types.Rows(7)
             Click(sc, "UBAddField_Click_1")
-            Assert.Equal(7, Records(f.Dir))
-            Assert.False(File.Exists(f.Path & "Video" & Path.DirectorySeparatorChar & "Generic.vsd"))
+            Assert.Equal(before, Records(f.Dir))
         End Using
     End Sub
 

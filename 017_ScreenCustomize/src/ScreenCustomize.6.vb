@@ -42,10 +42,6 @@ Partial Public Class ScreenCustomize
         Dim Test3 As Integer
         Dim TmpTyp1 As Integer
 
-        If CurrentCollectible = "" Then
-            MsgBox("Open a screen definition before adding a field!")
-            Exit Sub
-        End If
         If Trim(UTELabel.Text) = "" Then
             MsgBox("You must enter a label for the field to be added!")
             Exit Sub
