@@ -292,4 +292,52 @@ Public Class DisplayCollectTests
             host.Close()
         End Using
     End Sub
+
+    ''' <summary>Types a file name into the next file dialog and presses Enter (xdotool, as a user would).</summary>
+    Private Shared Sub AnswerFileDialog(ByVal name As String)
+        Dim tick As New Timer With {.Interval = 300}
+        AddHandler tick.Tick, Sub()
+                                  If Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name.Contains("DialogForm")) Then
+                                      tick.Dispose()
+                                      Process.Start("xdotool", "type --delay 20 '" & name & "'").WaitForExit()
+                                      Process.Start("xdotool", "key Return").WaitForExit()
+                                  End If
+                              End Sub
+        tick.Start()
+    End Sub
+
+    <Fact>
+    Public Sub AttachRtfNote()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            Using rtb As New RichTextBox With {.Text = "A note"}
+                rtb.SaveFile(t.Path & "note.rtf")
+            End Using
+            SelectRow(w, 0)
+            AnswerFileDialog(t.Path & "note.rtf")
+            Handler(w, "AttachDocumentToolStripMenuItem_Click")
+            Dim db = Items(t)
+            db.DBFileGet(CInt(Val(Grid(w).Rows(0).Cells(0).Text)))
+            Assert.Equal(t.Path & "note.rtf", Trim(db.V5CB1DBRec.DBISNotePlus))
+            Assert.Equal("A note", Part(Of Control)(w, "RTFNote").Text.Trim())
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuickReportToPdf()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            w.ReportSelect(w, New ToolStripItemClickedEventArgs(New ToolStripMenuItem("My Report")))
+            Part(Of Control)(w, "UCQuickReport").Text = "My Report"
+            Handler(w, "UBSaveQuickReport_Click")
+            CType(Part(Of Control)(w, "UCEDetail"), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Checked = True
+            Part(Of Control)(w, "UTEPDFFileName").Text = "Coins"
+            Handler(w, "UBCreatePDF_Click")
+            Assert.True(New FileInfo(t.Path & "Program/Reports/Coins.pdf").Length > 1000)
+            host.Close()
+        End Using
+    End Sub
 End Class

@@ -183,7 +183,7 @@ Partial Public Class DisplayCollect
     Private Sub AttachDocumentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AttachDocumentToolStripMenuItem.Click
         Try
             'Do we currently have a note attached
-            FileDialog.FileName = Trim(V8CB1Record.DBISNotePlus)
+            FileDialog.FileName = Trim(V8CB1Record.DBISNotePlus).Trim(vbNullChar)
             FileDialog.ShowDialog()
             'If the user clicks cancel the file name will come back blank
             If Len(Trim(FileDialog.FileName)) > 3 Then

@@ -25,6 +25,10 @@ Public Module FirstRun
         If Missing(MainDir & "UserPrefs.ms9") Then MakePrefs(MainDir, DataDir)
         ' The collection window reads this help text first; without it the rest of its set-up is skipped.
         If Missing(MainDir & "ReportHelp.rtf") Then File.WriteAllText(Local(MainDir & "ReportHelp.rtf"), "{\rtf1\ansi Reports\par}")
+        ' The QuickReport's PDF starts by reading its header and title texts (the composer rewrites them).
+        For Each part As String In New String() {"Header", "Title"}
+            If Missing(MainDir & "Reports\" & part & ".txt") Then File.WriteAllText(Local(MainDir & "Reports\" & part & ".txt"), "")
+        Next
         If Missing(MainDir & "Video\All.vsd") Then
             MakeScreen(MainDir, "All", New Object() {"Heir", 0, 30, 0, 5, 0, "", ""})
         End If
