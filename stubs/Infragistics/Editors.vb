@@ -173,6 +173,17 @@ Namespace Infragistics.Win.UltraWinEditors
             Items.Changed = AddressOf Build
         End Sub
 
+        ''' <summary>The designer sets size and font after the items: they are laid out again.</summary>
+        Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            If Items.Count > 0 Then Build()
+        End Sub
+
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            If Items.Count > 0 Then Build()
+        End Sub
+
         ''' <summary>Makes one radio button an item: in a row when only one fits in height, else in columns.</summary>
         Private Sub Build()
             Building = True
@@ -180,6 +191,7 @@ Namespace Infragistics.Win.UltraWinEditors
             Dim x As Integer = ItemOrigin.X, y As Integer = ItemOrigin.Y, colWidth As Integer = 0
             For i As Integer = 0 To Items.Count - 1
                 Dim rb As New RadioButton With {.Text = Items(i).DisplayText, .AutoSize = True, .Tag = i, .Checked = (i = MyIndex)}
+                Controls.Add(rb) ' measured in the set's font
                 Dim h As Integer = rb.PreferredSize.Height
                 If Height < 2 * h + ItemOrigin.Y Then
                     rb.Location = New Point(x, y)
@@ -195,7 +207,6 @@ Namespace Infragistics.Win.UltraWinEditors
                     colWidth = Math.Max(colWidth, rb.PreferredSize.Width)
                 End If
                 AddHandler rb.CheckedChanged, AddressOf RadioChanged
-                Controls.Add(rb)
             Next
             Building = False
         End Sub

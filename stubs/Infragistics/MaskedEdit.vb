@@ -35,17 +35,7 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
 
     ''' <summary>The entry box of a field. Text is what the user typed; the mask settings are kept only.</summary>
     Public Class UltraMaskedEdit
-        Inherits TextBox
-        Private MyAppearance As New Appearance
-        Public Property Appearance As Appearance
-            Get
-                Return MyAppearance
-            End Get
-            Set(ByVal value As Appearance)
-                MyAppearance = value
-                Apply(Me, value)
-            End Set
-        End Property
+        Inherits Infragistics.Win.UltraWinEditors.UltraTextEditor
         Public Property EditAs As EditAsType
         Public Property InputMask As String
         Public Property PromptChar As Char = "_"c
@@ -54,19 +44,6 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
         Public Property DisplayMode As MaskMode
         Public Property AutoFillDate As AutoFillDate
         Public Property SpinButtonDisplayStyle As SpinButtonDisplayStyle
-        Public Event ValueChanged As EventHandler
-        Public Property Value As Object
-            Get
-                Return Text
-            End Get
-            Set(ByVal value As Object)
-                Text = If(value Is Nothing, "", value.ToString())
-            End Set
-        End Property
-        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
-            MyBase.OnTextChanged(e)
-            RaiseEvent ValueChanged(Me, e)
-        End Sub
     End Class
 
 End Namespace

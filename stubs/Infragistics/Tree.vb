@@ -163,6 +163,20 @@ Namespace Infragistics.Win.UltraWinTree
             Nodes = New UltraTreeNodesCollection(MyBase.Nodes, Nothing)
         End Sub
 
+        Private Focusing As Boolean
+
+        ''' <summary>The tree does not pick its first node when it gets the focus: no node is active until one is chosen.</summary>
+        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+            Focusing = True
+            MyBase.OnGotFocus(e)
+            Focusing = False
+        End Sub
+
+        Protected Overrides Sub OnBeforeSelect(ByVal e As TreeViewCancelEventArgs)
+            e.Cancel = Focusing
+            MyBase.OnBeforeSelect(e)
+        End Sub
+
         Public Property ActiveNode As UltraTreeNode
             Get
                 Return If(SelectedNode Is Nothing, Nothing, CType(SelectedNode.Tag, UltraTreeNode))
