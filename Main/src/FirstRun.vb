@@ -116,7 +116,7 @@ Public Module FirstRun
     End Sub
 
     ''' <summary>A path as this machine spells it (MONO_IOMAP covers the record files' own opens).</summary>
-    Private Function Local(ByVal path As String) As String
+    Friend Function Local(ByVal path As String) As String
         Return path.Replace("\"c, IO.Path.DirectorySeparatorChar)
     End Function
 

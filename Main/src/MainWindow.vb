@@ -60,7 +60,7 @@ Public Class MainWindow
     ''' <summary>The Collections menu: one submenu a group folder of the data folder, one entry a collection.</summary>
     Friend Sub ListCollections()
         CollectionsMenu.DropDownItems.Clear()
-        For Each groupDir As String In Directory.GetDirectories(DataDir.Replace("\"c, Path.DirectorySeparatorChar))
+        For Each groupDir As String In Directory.GetDirectories(Local(DataDir))
             Dim group As New ToolStripMenuItem(Path.GetFileName(groupDir))
             For Each file As String In Directory.GetFiles(groupDir, "*.cl8")
                 Dim groupName As String = group.Text

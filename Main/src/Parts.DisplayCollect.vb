@@ -110,8 +110,4 @@ Partial Class MainWindow
         Next
         Return info
     End Function
-
-    Private Shared Function Local(ByVal p As String) As String
-        Return p.Replace("\"c, Path.DirectorySeparatorChar)
-    End Function
 End Class

@@ -15,7 +15,7 @@ Partial Class MainWindow
 
     ''' <summary>A gallery of the MainDir\binp pictures with the prefix of its mode (0 display, 1 grading, 2 animate).</summary>
     Friend Function ShowGallery(ByVal mode As Short, ByVal prefix As String) As Form
-        Dim count As Integer = Directory.GetFiles(MainDir.Replace("\"c, Path.DirectorySeparatorChar) & "binp", prefix & "*.jpg").Length
+        Dim count As Integer = Directory.GetFiles(Local(MainDir & "binp"), prefix & "*.jpg").Length
         Return ShowPart(New DisplayGallery.DisplayGallery With {.MainDir = MainDir, .ImageMode = mode, .ImageMax = count,
             .StartPic = 1, .Captions = 0, .FontSize = 10, .FontColor = Color.Navy})
     End Function
@@ -29,7 +29,7 @@ Partial Class MainWindow
 
     ''' <summary>The collection window's BigPicture: the picture in a window of its own at zoom percent.</summary>
     Friend Sub ShowBigPicture(ByVal sender As Object, ByVal picturePath As String, ByVal zoom As Double, ByVal currentPicture As Integer, ByVal currentCollectible As String)
-        Dim picture As Image = Image.FromFile(picturePath.Replace("\"c, Path.DirectorySeparatorChar))
+        Dim picture As Image = Image.FromFile(Local(picturePath))
         Dim box As New PictureBox With {.Image = picture, .SizeMode = PictureBoxSizeMode.StretchImage,
             .Size = New Size(CInt(picture.Width * zoom / 100), CInt(picture.Height * zoom / 100))}
         Dim window As New Form With {.Text = Path.GetFileName(picturePath) & " " & zoom & "%", .AutoScroll = True,
