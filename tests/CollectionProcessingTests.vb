@@ -143,4 +143,27 @@ Public Class CollectionProcessingTests
             host.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub GrandTotalsShowsTheSumOfTwoCollectionsHeaderTotals()
+        Using t As New TestFolder
+            Dim host = Start(t, "1|2|10|15", "3|1|5|4")
+            File.Copy(t.Path & "MyData/My Collections/My Coins.cl8", t.Path & "MyData/My Collections/Silver.cl8")
+            Run(host, "Recalculate All Totals")
+            Dim grid As UltraGrid = CType(Run(host, "Grand Totals").Controls.Find("UltraGrid1", True)(0), UltraGrid)
+            Assert.Equal(4.0, CDbl(grid.Rows(0).Cells("Coins").Value))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportToMobileWritesAnEmptyPurchaseDateEmpty()
+        Using t As New TestFolder
+            Dim host = Start(t, "1|2|10|15")
+            Run(host, "Export To Mobile")
+            Dim lines() As String = File.ReadAllLines(t.Path & "Program/Transfer/CAAllCollectionsFromWindows.csv")
+            Assert.Equal("", lines(1).Split(","c)(Array.IndexOf(lines(0).Split(vbTab(0)), "purchaseDate")))
+            host.Close()
+        End Using
+    End Sub
 End Class

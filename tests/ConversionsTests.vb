@@ -117,4 +117,20 @@ Public Class ConversionsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OldPicturesCopyIntoTheNewPictureFolder()
+        Using tf As New TestFolder
+            Directory.CreateDirectory(tf.Path & "old/RenamePics")
+            File.WriteAllText(tf.Path & "old/RenamePics/1234.jpg", "front")
+            File.WriteAllText(tf.Path & "old/RenamePics/1234a.jpg", "back")
+            Dim cm As New Conversions.ConvertManage
+            cm.OldDirectory = tf.Dir & "old\"
+            cm.NewDirectory = tf.Dir & "new\"
+            cm.ConvertMode = "Mselect" & "PE"
+            cm.ConvertAll()
+            Assert.Equal("front", File.ReadAllText(tf.Path & "new/NewPicDir/1234.a01"))
+            Assert.Equal("back", File.ReadAllText(tf.Path & "new/NewPicDir/1234.b01"))
+        End Using
+    End Sub
+
 End Class

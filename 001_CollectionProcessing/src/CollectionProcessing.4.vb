@@ -353,19 +353,19 @@ Partial Public Class CollectionProcessing
                             Dim tmpDate3 As String = ""
                             Dim tmpDate2 As String = ""
                             ' A failure while formatting leaves the later date strings empty and
-                            ' skips the 12/31/1899 blanking for this item.
+                            ' skips the 12/30/1899 blanking for this item.
                             Try
                                 tmpDate1 = Format(V8CB0Record.DB0Date(1), "MM/dd/yyyy")
                                 tmpDate3 = Format(V8CB0Record.DB0Date(2), "MM/dd/yyyy")
                                 ' Only the four-digit year of DB0Date(3) is exported. For example,
                                 ' a date in 2015 becomes "2015".
                                 tmpDate2 = Format(Year(V8CB0Record.DB0Date(3)), "0000")
-                                ' A date that formats as 12/31/1899 is exported as an empty
+                                ' A date that formats as 12/30/1899 is exported as an empty
                                 ' column.
-                                If Trim(tmpDate1) = "12/31/1899" Then
+                                If Trim(tmpDate1) = "12/30/1899" Then
                                     tmpDate1 = ""
                                 End If
-                                If Trim(tmpDate3) = "12/31/1899" Then
+                                If Trim(tmpDate3) = "12/30/1899" Then
                                     tmpDate3 = ""
                                 End If
                             Catch ex As Exception
@@ -850,7 +850,10 @@ Partial Public Class CollectionProcessing
                     ProcInsurance(i, "Present")
                 Case "Change Picture Path"
                 Case "Grand Totals"
-                    ProcGrandTotals(i)
+                    UDSResults.Reset()
+                    UDSResults.Band.Columns.Add("Coins")
+                    UDSResults.Rows.Add()
+                    UDSResults.Rows(0).SetCellValue(0, gblGrandTotals(0))
                 Case "Assign Inventory Code-C", "Assign Inventory Code-H", "Assign Inventory Code-h", "Assign Inventory Code-U", "Assign Inventory Code-D", "Assign Inventory Code-V"
                     ' The final pass gets an empty prefix, not the last file's prefix.
                     ProcInventoryCode(I, "Present", "")

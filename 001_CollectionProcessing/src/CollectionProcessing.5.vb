@@ -316,12 +316,12 @@ Partial Public Class CollectionProcessing
                             PDate = Format(V8CB0Record.DB0Date(1), "MM/dd/yyyy")
                             PDate2 = Format(V8CB0Record.DB0Date(2), "MM/dd/yyyy")
                             IssueYear = Format(Year(V8CB0Record.DB0Date(3)), "0000")
-                            ' A date that formats as 12/31/1899 is exported as an empty column.
+                            ' A date that formats as 12/30/1899 is exported as an empty column.
                             ' IssueYear gets no such check and is written as formatted.
-                            If Trim(PDate) = "12/31/1899" Then
+                            If Trim(PDate) = "12/30/1899" Then
                                 PDate = ""
                             End If
-                            If Trim(PDate2) = "12/31/1899" Then
+                            If Trim(PDate2) = "12/30/1899" Then
                                 PDate2 = ""
                             End If
                         Catch exc As Exception

@@ -664,6 +664,7 @@ NextFile:
         Dim CharPtr As Integer
         Try
             ListOfDirs = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyOldDirectory + "RenamePics"))
+            Directory.CreateDirectory(MyNewDirectory + "NewPicDir\")
 
             For SubDir = 0 To ListOfDirs.Count - 1
                 OldVideoDirName = ""
