@@ -242,6 +242,28 @@ Public Class DisplayDBTests
     End Sub
 
     <Fact>
+    Public Sub CatalogueShowsTheItemsPicture()
+        Using f As New TestFolder
+            Dim main = MakeData(f)
+            Dim cat = MakeItems(main & "StdDB\United States Coin\", "Dollar-Morgan", ".ty8", {"1884", "O", "2"})
+            cat.DBFileGet(4)
+            Dim r1 = cat.V5CB1DBRec
+            r1.DBIS64Pic(0) = "m1884"
+            cat.DBFilePut(4, cat.V5CB0DBRec, r1)
+            Directory.CreateDirectory(f.Path & "StdDB/United States Coin/Images")
+            Using b As New Bitmap(9, 8)
+                b.Save(f.Path & "StdDB/United States Coin/Images/m1884.a01", Imaging.ImageFormat.Jpeg)
+            End Using
+            Using db = Open(main)
+                SelectCatalogue(db, "Dollar-Morgan.ty8")
+                Grid(db).ActiveRow = Grid(db).Rows(0)
+                Click(db, "UltraGrid1_Click")
+                Assert.Equal(9, Part(db, "UPB1").Image.Width)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdminModifyAppendAndNewYear()
         Using f As New TestFolder, db = New DisplayDB.DisplayDB
             Dim main = MakeData(f)

@@ -74,6 +74,40 @@ Public Class GalleriesTests
     End Sub
 
     <Fact>
+    Public Sub GalleryOpensEnlargedAndNextShowsTheFollowing()
+        Using dir As New TestFolder, g = Gallery(dir)
+            Assert.Equal({11, 12}, {Part(g, "UPBGalLeft").Image.Width, Part(g, "UPBGalMid").Image.Width})
+            Assert.Equal({"First", "Second"}, {Part(g, "ULGalLeft").Text, Part(g, "ULGalMid").Text})
+            Raise(g, "UBNext_Click")
+            Assert.Equal({12, 13}, {Part(g, "UPBGalLeft").Image.Width, Part(g, "UPBGalMid").Image.Width})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HugeGalleryOpensOnItsOwnCards()
+        Using dir As New TestFolder
+            Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")
+            For Each name As String In {"IDT-Dime-Roosevelt-o-n-001", "IDV-Cent-Lincoln-o-n-001", "IDV-Cent-Lincoln-r-n-001", "TON-Dime-Roosevelt-o-n-001"}
+                Picture(Path.Combine(tools, name & ".jpg"), 8)
+            Next
+            File.WriteAllLines(Path.Combine(tools, "CDCapsTI.txt"), {"CELM001A" & vbTab & "Memorial: obverse", "CELM001B" & vbTab & "Memorial: reverse"})
+            ' The caption of each card, keyed by its picture's name.
+            Dim cards = Function(g As Form) CType(Part(g, "UltraDataSource1"), UltraDataSource).Rows.Cast(Of UltraDataRow).ToDictionary(
+                Function(r) Path.GetFileNameWithoutExtension(CStr(r.Tag).Replace("\", "/")), Function(r) CStr(r.GetCellValue(1)))
+            Using g As New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = dir.Dir, .Contents = "Coin Variety Identification"}
+                g.Show()
+                Assert.Equal("Memorial: reverse", cards(g)("IDV-Cent-Lincoln-r-n-001"))
+                Assert.Equal("Memorial: obverse", cards(g)("IDV-Cent-Lincoln-o-n-001"))
+            End Using
+            Using g As New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = dir.Dir, .Contents = "Toned Image Gallery"}
+                g.Show()
+                Part(g, "UCDenom").Text = "Dime"
+                Assert.Equal({"TON-Dime-Roosevelt-o-n-001"}, cards(g).Keys.ToArray())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HugeGalleryFilterKeepsTheMatchingCards()
         Using dir As New TestFolder
             Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")

@@ -224,7 +224,7 @@ Partial Public Class DisplayCollect
                                     ' If the file is missing, the box is cleared rather than
                                     ' keeping the previous item's picture.
                                     If System.IO.File.Exists(s) Then
-                                        CtrlImage.DataImageBox.Image = System.Drawing.Image.FromFile(s)
+                                        CtrlImage.DataImageBox.Image = System.Drawing.Image.FromFile(s.Replace("\", "/"))
                                     Else
                                         CtrlImage.DataImageBox.Image = ""
                                     End If

@@ -225,7 +225,7 @@ Partial Public Class DisplayCollect
                                     FName1 = FName1 & ".b01"
                                 End If
                             End If
-                            DIB.DataImageBox.Image = Image.FromFile(FName1)
+                            DIB.DataImageBox.Image = Image.FromFile(FName1.Replace("\", "/"))
                         Else
                             DIB.DataImageBox.Image = ""
                         End If

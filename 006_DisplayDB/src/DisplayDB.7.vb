@@ -92,7 +92,7 @@ Partial Public Class DisplayDB
                         FieldValue = MyGblMainDirectory & Trim(UltraGrid1.ActiveRow.Cells(1).Text) & "Images\" & FieldValue
                         FieldValue = FieldValue & ".a01"
                     End If
-                    UPB1.Image = Image.FromFile(FieldValue)
+                    UPB1.Image = Image.FromFile(FieldValue.Replace("\", "/"))
                 Catch ex As Exception
                 End Try
                 Try
@@ -111,7 +111,7 @@ Partial Public Class DisplayDB
                         FieldValue = MyGblMainDirectory & Trim(UltraGrid1.ActiveRow.Cells(1).Text) & "Images\" & FieldValue
                         FieldValue = FieldValue & ".b01"
                     End If
-                    UPB2.Image = Image.FromFile(FieldValue)
+                    UPB2.Image = Image.FromFile(FieldValue.Replace("\", "/"))
                 Catch ex As Exception
                 End Try
             End With

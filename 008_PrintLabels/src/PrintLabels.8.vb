@@ -263,6 +263,7 @@ Partial Public Class PrintLabels
                                     fullPath = fullPath & ".d01"
                             End Select
                         End If
+                        fullPath = fullPath.Replace("\", "/")
                         ' end Picture Stuff
                         Select Case mode
                             Case Is = "P"   ' Print All 

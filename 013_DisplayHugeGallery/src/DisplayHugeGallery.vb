@@ -233,10 +233,12 @@ Public Class DisplayHugeGallery
                     DisplayAllPictures(GT, nGraphics, MyDenomination, MyCoinType)
 
                 Case "Coin Variety Identification"
+                    optGallery.CheckedIndex = 1
                     GT = "IDV"
                     DisplayAllPictures(GT, nGraphics, MyDenomination, MyCoinType)
 
                 Case "Toned Image Gallery"
+                    optGallery.CheckedIndex = 2
                     GT = "TON"
                     DisplayAllPictures(GT, nGraphics, MyDenomination, MyCoinType)
 
@@ -410,9 +412,9 @@ Public Class DisplayHugeGallery
                                 End If
 
                                 ' The fifth filename segment is matched as the three-character
-                                ' coin number, so key "CELW" with segment "012" finds a caption
-                                ' row whose first field starts "CELW012". With no match the
-                                ' caption is empty.
+                                ' coin number, so key "CELW" with segment "012" finds the caption
+                                ' row "CELW012A" for an obverse, "CELW012B" for a reverse. With no
+                                ' match the caption is empty.
                                 thisCaption = GetCaption(thisCellValue, CoinSide, Obverse)
                             End If
 
@@ -554,7 +556,7 @@ Public Class DisplayHugeGallery
                 DCS = Mid(CNText, 8, 1)
 
                 ' The scan stops at the first match, so later duplicate keys are never returned.
-                If DTC = CoinType And DCN = CoinNum Then
+                If DTC = CoinType And DCN = CoinNum And DCS = CoinSide Then
                     'I have found the match
                     CoinText = UDSCaptions.Rows(MyCount).GetCellValue(1)
                     Exit For

@@ -91,7 +91,7 @@ Public Class DisplayGallery
         USBGallery.Value = 1
         LoadImages(MyStartPic)      ' load the images, starting image
         ReAlignGallery()
-        Call UPBG1_Click(Me, e)
+        Call UPBG1_Click(UPBG1, e)
     End Sub
 
 #Region "Properties"
@@ -301,7 +301,7 @@ Public Class DisplayGallery
         '   begin with a 3 character sequence number (001, 002, ...)
         '   the sequence number references the image being shown      
         '   followed up to a 32 character caption
-        ReDim InsertCaps(MyImageMax)                    ' size the captions array
+        ReDim InsertCaps(MyImageMax + 2)                ' size the captions array
         Dim intoc, inext As Integer                     ' file pointer and control variables
         ' Only the start column is reset. A start of -1 marks an unused slot.
         For intoc = 0 To 7
@@ -342,8 +342,8 @@ Public Class DisplayGallery
                 End Select
 
                 ' Reading stops once index MyImageMax is filled, and extra lines are ignored. If
-                ' StartPic exceeds MyImageMax, the first store throws and the error message is
-                ' shown.
+                ' StartPic exceeds MyImageMax + 2, the first store throws and the error message
+                ' is shown.
                 If intoc > MyImageMax Then      ' stop here if all gallery pictures were captioned
                     Exit Do
                 End If
@@ -472,11 +472,11 @@ Public Class DisplayGallery
             ULGalMid.Text = InsertCaps(UPBG1.Tag + 1)
             ULGalRight.Text = InsertCaps(UPBG1.Tag + 2)
             npic = UPBG1.Tag
-            If (npic + 1) <= (MyImageMax - 5) Then
-                UPBGalMid.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg")
+            If (npic + 1) <= MyImageMax Then
+                UPBGalMid.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg").Replace("\", "/"))
             End If
-            If (npic + 2) <= (MyImageMax - 5) Then
-                UPBGalRight.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg")
+            If (npic + 2) <= MyImageMax Then
+                UPBGalRight.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg").Replace("\", "/"))
             End If
         Catch ex As Exception
 
@@ -499,11 +499,11 @@ Public Class DisplayGallery
             ULGalMid.Text = InsertCaps(UPBG1.Tag + 1)
             ULGalRight.Text = InsertCaps(UPBG1.Tag + 2)
             npic = UPBG1.Tag
-            If (npic + 1) <= (MyImageMax - 5) Then
-                UPBGalMid.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg")
+            If (npic + 1) <= MyImageMax Then
+                UPBGalMid.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg").Replace("\", "/"))
             End If
-            If (npic + 2) <= (MyImageMax - 5) Then
-                UPBGalRight.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg")
+            If (npic + 2) <= MyImageMax Then
+                UPBGalRight.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg").Replace("\", "/"))
             End If
         Catch ex As Exception
         End Try
@@ -552,11 +552,11 @@ Public Class DisplayGallery
             ULGalMid.Text = InsertCaps(UPBG1.Tag + 1)
             ULGalRight.Text = InsertCaps(UPBG1.Tag + 2)
             npic = UPBG1.Tag
-            If (npic + 1) <= (MyImageMax - 5) Then
-                UPBGalMid.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg")
+            If (npic + 1) <= MyImageMax Then
+                UPBGalMid.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 1, "000") & ".jpg").Replace("\", "/"))
             End If
-            If (npic + 2) <= (MyImageMax - 5) Then
-                UPBGalRight.Image = Image.FromFile(Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg")
+            If (npic + 2) <= MyImageMax Then
+                UPBGalRight.Image = Image.FromFile((Trim(MainDir) & "binp\" & ImagePrefix & Format(npic + 2, "000") & ".jpg").Replace("\", "/"))
             End If
         Catch ex As Exception
         End Try
