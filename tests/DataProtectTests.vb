@@ -44,8 +44,8 @@ Public Class DataProtectTests
             Dim w = host.ShowDataProtect()
             Dim raised As String = Nothing
             AddHandler w.UpdateGroups, Sub(added As String) raised = added
-            Run(w, 2, t.Dir & "Saved\Old Coins.cl8")
-            Assert.Equal(t.Dir & "Saved\Old Coins.cl8", raised)
+            Run(w, 2, t.Path & "Saved/Old Coins.cl8")
+            Assert.Equal(t.Path & "Saved/Old Coins.cl8", raised)
             Assert.Empty(answer.Texts)
             Assert.Equal(File.ReadAllBytes(t.Path & "Saved/Old Coins.cl8"), File.ReadAllBytes(t.Path & "Program/MyData/My Collections/Old Coins.cl8"))
             ' The start program's handler lists it in the Collections menu.

@@ -210,6 +210,26 @@ Public Class DisplayCollectTests
     End Sub
 
     <Fact>
+    Public Sub DeletedCollectionComesBackWithRestore()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim file As String = t.Path & "MyData/My Collections/My Coins.cl8"
+            IO.File.Copy(file, t.Path & "MyData/My Collections/Other Coins.cl8")
+            Dim w = OpenMyCoins(host, 1)
+            Using a As New Answerer
+                Handler(w, "DeleteToolStripMenuItem1_Click")
+            End Using
+            Assert.False(IO.File.Exists(file))
+            host.OpenCollection("My Collections", "Other Coins")
+            Dim other = host.ActiveCollect()
+            Pump(Function() Not Part(Of Control)(other, "UGBWait").Visible)
+            Handler(other, "EditsToCurrentItemToolStripMenuItem_Click", New ToolStripItemClickedEventArgs(MenuItem(other, "mnuUndoCols")))
+            Assert.Equal(1, ItemCount(t))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SearchByCriteria()
         Using t As New TestFolder
             Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")

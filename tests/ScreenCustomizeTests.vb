@@ -200,6 +200,25 @@ Public Class ScreenCustomizeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ModifyAndDeleteAnAddedFieldTouchOnlyIt()
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
+            PickLabel(sc, "Mint")
+            Part(sc, "UCESafe").Checked = False
+            Part(sc, "UTELabel").Text = "Die Pair"
+            Dim types = CType(Part(sc, "UCDataType"), Infragistics.Win.UltraWinGrid.UltraCombo)
+            types.SelectedRow = types.Rows(7)
+            Click(sc, "UBAddField_Click_1")
+            PickLabel(sc, "Die Pair")
+            Part(sc, "UTELabel").Text = "Die Pairs"
+            Click(sc, "UBModifyField_Click_1")
+            Assert.Equal("Die Pairs", Trim(Field(f.Dir, 7).CSRScreenCap))
+            Click(sc, "UBDeleteField_Click_1")
+            Assert.Equal("DELETEDFIELD", Trim(Field(f.Dir, 7).CSRScreenCap))
+            Assert.Equal("Mint", Trim(Field(f.Dir, 5).CSRScreenCap))
+        End Using
+    End Sub
+
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
     End Function

@@ -183,10 +183,10 @@ Public Class DataProtect
             Dim FileName As String
 
             MyDestPath = ""
-            ' Keeps only the text after the last "\", e.g. "E:\Back\Coins\set.cl8" gives
+            ' Keeps only the text after the last "\" or "/", e.g. "E:\Back\Coins\set.cl8" gives
             ' "set.cl8".
             For index = 1 To Len(ULFolder.Text)
-               If Mid(ULFolder.Text, index, 1) <> "\" Then
+               If Not Mid(ULFolder.Text, index, 1) Like "[\/]" Then
                   MyDestPath = MyDestPath & Mid(ULFolder.Text, index, 1)
                Else
                   'initialize the string and start from the beginning

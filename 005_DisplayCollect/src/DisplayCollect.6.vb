@@ -300,9 +300,9 @@ Partial Public Class DisplayCollect
                             'Restore collection data base to current collection data base
                             CollectionName = Trim(UnDoRecord.CurrentCollectionName)
                             'Copy File From History To Collection Directory
-                            If File.Exists(GblDataDirectory & "History\" & CollectionName & ".cl8") = True Then
+                            If File.Exists(GblDataDirectory & MyGroupFolder & "\History\" & CollectionName & ".cl8") = True Then
                                 ' The history copy is left in place after restoring.
-                                FileSystem.FileCopy(GblDataDirectory & "History\" & CollectionName & ".cl8", GblDataDirectory & MyGroupFolder & "\" & CollectionName & ".cl8")
+                                FileSystem.FileCopy(GblDataDirectory & MyGroupFolder & "\History\" & CollectionName & ".cl8", GblDataDirectory & MyGroupFolder & "\" & CollectionName & ".cl8")
                             End If
 
                             ' The loop's upper bound was fixed before any deletion.
