@@ -15,6 +15,8 @@ Public Module FirstRun
     ' Catalogue numbers carry the series above bit 22: 60 is the Morgan dollar series.
     Private Const SeriesBase As Integer = 60 * 4194304
     Private Const ValueYear As String = "2024"
+    ' The fields a collector enters about his own piece: the catalogue's "User Entered Data" panel.
+    Private ReadOnly Entered() As String = {"Grade", "Quantity", "Inventory Code", "Cost", "Purchase Date", "Seller", "Sale Date", "Sold Amount", "Certified by", "Location"}
 
     Public Sub MakeIfMissing(ByVal MainDir As String, ByVal DataDir As String)
         Dim stdDB As String = MainDir & "StdDB\United States Coin\"
@@ -110,9 +112,12 @@ Public Module FirstRun
             Next
         End If
         If Missing(stdDB & "values\" & ValueYear & "\" & Series & ".vl8") Then MakeValues(stdDB & "values\" & ValueYear & "\")
-        If Missing(DataDir & GroupName & "\" & CollectionName & ".cl8") Then
-            NewItems(DataDir & GroupName & "\", CollectionName, ".cl8", "Standard")
-        End If
+        If Missing(DataDir & GroupName & "\" & CollectionName & ".cl8") Then NewCollection(DataDir & GroupName & "\", CollectionName)
+    End Sub
+
+    ''' <summary>An empty Coin collection with the Standard listing: My Coins, and the Collections menu's New Collection.</summary>
+    Friend Sub NewCollection(ByVal folder As String, ByVal name As String)
+        NewItems(folder, name, ".cl8", "Standard")
     End Sub
 
     ''' <summary>A path as this machine spells it (MONO_IOMAP covers the record files' own opens).</summary>
@@ -158,6 +163,7 @@ Public Module FirstRun
             hdr.CSRThumbs(i, 3) = 160
         Next
         db.DBFilePutHeader(hdr)
+        Dim searchable As Integer = 0
         For f As Integer = 0 To fields.Length - 1 Step 8
             Dim rec As CollScreenDB.CollScreenDBRecord = db.CollScreenDBRec
             Dim top As Integer = 30 + CInt(fields(f + 5)) * 30
@@ -181,8 +187,10 @@ Public Module FirstRun
             rec.CSRTW = If(rec.CSRSMDN = 33, 500, 200)
             rec.CSRTH = If(rec.CSRSMDN = 33, 200, 22)
             rec.CSRDefMode = 1
-            rec.CSRSearchField = If(rec.CSRTab = 0 Or rec.CSRSMDN = 2 Or rec.CSRSMDN = 17, 1, 0)
-            rec.CSRDataEntry = True
+            ' A saved search holds 16 fields (QuickSearchDB), so at most 16 are searchable.
+            rec.CSRSearchField = If((rec.CSRTab = 0 Or rec.CSRSMDN = 2 Or rec.CSRSMDN = 17) And searchable < 16, 1, 0)
+            searchable += rec.CSRSearchField
+            rec.CSRDataEntry = Array.IndexOf(Entered, fields(f)) >= 0
             rec.CSRVersion = "V9.0.0"
             Dim op As String = If(CStr(fields(f + 7)).Contains("-"), "-", "*")
             Dim links() As String = CStr(fields(f + 7)).Split(op(0))

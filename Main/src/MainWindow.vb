@@ -69,5 +69,15 @@ Public Class MainWindow
             Next
             CollectionsMenu.DropDownItems.Add(group)
         Next
+        CollectionsMenu.DropDownItems.Add("New Collection", Nothing, Sub() AddNew("New Collection", Sub(name) FirstRun.NewCollection(DataDir & GroupOfActive() & "\", name)))
+        CollectionsMenu.DropDownItems.Add("New Group", Nothing, Sub() AddNew("New Group", Sub(name) Directory.CreateDirectory(Local(DataDir & name & "\History\"))))
+    End Sub
+
+    ''' <summary>New Collection (in the active window's group) or New Group (a folder of the data folder, with its History folder): the name from an InputBox; an empty one does nothing.</summary>
+    Private Sub AddNew(ByVal title As String, ByVal make As Action(Of String))
+        Dim name As String = InputBox("Name:", title)
+        If name = "" Then Return
+        make(name)
+        ListCollections()
     End Sub
 End Class

@@ -20,7 +20,7 @@ Partial Class MainWindow
     Private Sub AddCollectionProcessing()
         For Each caption As String In ProcessingCaptions
             Dim job As String = caption
-            AddEntry("Processing|" & job, Sub() OpenProcessing(job, GroupOfActive(), 0, FirstRun.TypeName))
+            AddEntry("Processing|" & job, Sub() OpenProcessing(job, GroupOfActive(), 0, CurrentCollectible))
         Next
     End Sub
 

@@ -6,16 +6,23 @@ Imports System.IO
 ''' events store the item counter, rename the file and refresh the list of collections.
 ''' </summary>
 Partial Class MainWindow
-    ''' <summary>Each collection's totals as its window last reported them (UpdateGrandTotals).</summary>
-    Private ReadOnly CollectTotals As New Dictionary(Of String, Decimal())
+    ''' <summary>The collectible type of the collection last loaded (IdentifyCollectible).</summary>
+    Private CurrentCollectible As String = FirstRun.TypeName
+    ''' <summary>The search and combined views: windows over the group's collections, not one collection.</summary>
+    Private Shared ReadOnly CollectViews() As String = {"Search", "All Collections (Summary)", "All Collections (Detailed)", "Selected Collections (Summary)", "Selected Collections (Detailed)"}
 
     Private Sub AddDisplayCollect()
-        For Each view As String In New String() {"Search", "All Collections (Summary)", "All Collections (Detailed)", "Selected Collections (Summary)", "Selected Collections (Detailed)"}
+        For Each view As String In CollectViews
             Dim caption As String = view
             AddEntry("Collection|" & view, Sub() OpenCollect(GroupOfActive(), caption, If(caption = "Search", "Search", "")))
         Next
         AddEntry("Collection|Sort", Sub() ActiveCollect()?.DisplaySortFind("Sort"))
-        AddEntry("Collection|Find", Sub() ActiveCollect()?.DisplaySortFind("Find"))
+        ' Find shows the criteria of a search or combined view; on a collection it opens the Search window.
+        AddEntry("Collection|Find", Sub() If CollectViews.Contains(ActiveCollect()?.RealCollectionName) Then ActiveCollect().DisplaySortFind("Find") Else OpenCollect(GroupOfActive(), "Search", "Search"))
+        AddEntry("Collection|Find Text", Sub()
+                                             Dim text As String = InputBox("Text to find:", "Find Text")
+                                             If text <> "" Then OpenCollect(GroupOfActive(), "Search", "Find Text =", text)
+                                         End Sub)
         AddEntry("Collection|Add Item", Sub() ActiveCollect()?.AddItemsFromTabs(-2))
         AddEntry("Collection|Update Collection", Sub() ActiveCollect()?.UpdateCollection())
         AddEntry("Collection|Links|Attach Link", Sub() ActiveCollect()?.AttachLink(InputBox("Link (web address or file):")))
@@ -38,7 +45,7 @@ Partial Class MainWindow
     End Function
 
     ''' <summary>Creates the window with the properties its Load reads, joins its events and shows it.</summary>
-    Public Function OpenCollect(ByVal groupName As String, ByVal caption As String, ByVal search As String) As DisplayCollect.DisplayCollect
+    Public Function OpenCollect(ByVal groupName As String, ByVal caption As String, ByVal search As String, Optional ByVal searchPar As String = "") As DisplayCollect.DisplayCollect
         Dim prefs As New DBSupportV8.Defaults
         prefs.MainDir = MainDir
         prefs.DB_DefaultDBInit()
@@ -54,6 +61,7 @@ Partial Class MainWindow
         w.Version = 13
         w.MonitorDPI = 96
         w.SelectedSearch = search
+        w.SelectedSearchPar = searchPar
         w.CurrentCollectionInfo = CollectionsOf(groupName, If(File.Exists(Local(DataDir & groupName & "\" & caption & ".cl8")), caption, ""))
         ' Mono's menu merge takes only menu items at the top: the window's 4-pixel spacer box stays out.
         For Each m As MenuStrip In w.Controls.OfType(Of MenuStrip)()
@@ -61,8 +69,10 @@ Partial Class MainWindow
                 m.Items.Remove(box)
             Next
         Next
+        ' A window closed from its own menu (Move Collection to Group) leaves that menu open, unmerged, and Mono fails painting it.
+        AddHandler w.FormClosing, Sub() MainMenu.Items.OfType(Of ToolStripMenuItem)().ToList().ForEach(Sub(m) m.HideDropDown())
         AddHandler w.BigPicture, AddressOf ShowBigPicture
-        AddHandler w.IdentifyCollectible, AddressOf ShowIdentify
+        AddHandler w.IdentifyCollectible, Sub(sender As Object, collectible As String) CurrentCollectible = collectible
         AddHandler w.PrintLabels, Sub(sender As Object, name As String, collectible As String) ShowPrintLabels(collectible)
         AddHandler w.DisplayValueHistory, Sub(sender As Object, coinNum As Long, collectible As String) ShowValueHistory(coinNum, collectible)
         AddHandler w.DisplayBrowser, Sub(url As String) ShowWeb(url)
@@ -80,9 +90,6 @@ Partial Class MainWindow
                                            File.Move(Local(folder & oldName & ".cl8"), Local(folder & newName & ".cl8"))
                                            ListCollections()
                                        End Sub
-        AddHandler w.UpdateGrandTotals, Sub(sender As Object, name As String, collectible As String)
-                                            CollectTotals(name) = New Decimal() {w.TotalValue, w.TotalCost, w.TotalItems}
-                                        End Sub
         AddHandler w.UpdateUsers, Sub(sender As Object) ListCollections()
         AddHandler w.UpdateDestination, Sub(sender As Object, itemMenu As String) ListCollections()
         AddHandler w.UpdateUBar, Sub(fromGroup As String, toGroup As String, name As String) ListCollections()
@@ -90,7 +97,7 @@ Partial Class MainWindow
         Return w
     End Function
 
-    ''' <summary>The collections of a group (or only the one named), with the totals last reported.</summary>
+    ''' <summary>The collections of a group (or only the one named), with the totals their headers hold (V5DB0.UpdateTotals).</summary>
     Private Function CollectionsOf(ByVal groupName As String, ByVal only As String) As DBSupportV8.HistoryDB.CollectionInfo
         Dim names As New List(Of String)
         For Each f As String In Directory.GetFiles(Local(DataDir & groupName), "*.cl8")
@@ -100,13 +107,14 @@ Partial Class MainWindow
         info.CollCount = names.Count
         ReDim info.CollNames(names.Count), info.CollSelected(names.Count), info.CollTotalValues(names.Count), info.CollTotalCost(names.Count), info.CollTotalItems(names.Count)
         For i As Integer = 1 To names.Count
-            Dim t() As Decimal = Nothing
-            If Not CollectTotals.TryGetValue(names(i - 1), t) Then t = New Decimal(2) {}
+            Dim db As New DBSupportV8.V5DB0 With {.MainDir = DataDir & groupName & "\", .FileName = names(i - 1), .FileExt = ".cl8"}
+            db.DB_V5CB0DBInit()
+            db.DBFileGetHdr()
             info.CollNames(i) = names(i - 1)
             info.CollSelected(i) = True
-            info.CollTotalValues(i) = t(0)
-            info.CollTotalCost(i) = t(1)
-            info.CollTotalItems(i) = t(2)
+            info.CollTotalValues(i) = db.CollectHeaderDBRec.CollectValue
+            info.CollTotalCost(i) = db.CollectHeaderDBRec.CollectCost
+            info.CollTotalItems(i) = db.CollectHeaderDBRec.CollectItems
         Next
         Return info
     End Function

@@ -33,8 +33,8 @@ Partial Class MainWindow
         db.UpperLeftY = rec.DatabaseTop
         db.DBExpanded = rec.DatabaseExpanded
         db.RecentCollectionName = ""
-        ' The catalogue reads its fields through a screen definition: Coin when no collection is open.
-        db.RecentCollectionType = FirstRun.TypeName
+        ' The catalogue reads its fields through a screen definition: the type last loaded when no collection is open.
+        db.RecentCollectionType = CurrentCollectible
         db.GroupFolder = ""
         If coll IsNot Nothing Then
             db.RecentCollectionName = coll.RealCollectionName

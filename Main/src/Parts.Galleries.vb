@@ -20,13 +20,6 @@ Partial Class MainWindow
             .StartPic = 1, .Captions = 0, .FontSize = 10, .FontColor = Color.Navy})
     End Function
 
-    ''' <summary>The collection window's IdentifyCollectible: the type identification gallery (one at a time).</summary>
-    Friend Sub ShowIdentify(ByVal sender As Object, ByVal currentCollectible As String)
-        Dim open As Form = MdiChildren.FirstOrDefault(Function(f) TypeOf f Is DisplayHugeGallery.DisplayHugeGallery)
-        If open IsNot Nothing Then open.Activate() : Return
-        ShowPart(New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = MainDir, .Contents = "Coin Type Identification", .CoinType = currentCollectible})
-    End Sub
-
     ''' <summary>The collection window's BigPicture: the picture in a window of its own at zoom percent.</summary>
     Friend Sub ShowBigPicture(ByVal sender As Object, ByVal picturePath As String, ByVal zoom As Double, ByVal currentPicture As Integer, ByVal currentCollectible As String)
         Dim picture As Image = Image.FromFile(Local(picturePath))

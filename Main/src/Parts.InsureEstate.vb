@@ -12,7 +12,7 @@ Partial Class MainWindow
         w.GblMainDirectory = MainDir
         w.GblDataDirectory = DataDir
         w.UserIndex = UserIndex
-        AddHandler w.InsureEstateSummary, Sub(sender As Object) OpenProcessing("Estate Summary", GroupOfActive(), 0, FirstRun.TypeName)
+        AddHandler w.InsureEstateSummary, Sub(sender As Object) OpenProcessing("Estate Summary", GroupOfActive(), 0, CurrentCollectible)
         ShowPart(w)
         Return w
     End Function
