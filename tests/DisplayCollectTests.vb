@@ -191,6 +191,25 @@ Public Class DisplayCollectTests
     End Sub
 
     <Fact>
+    Public Sub SelectAllThenModifyAll()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            Dim w = OpenMyCoins(host, 2)
+            Handler(w, "SelectAllToolStripMenuItem_Click")
+            Assert.True(Pump(Function() MenuItem(w, "ModifyAllToolStripMenuItem").Enabled, 3000))
+            ' The Mint field (Tag: type 5, index 14) typed into, then Modify All Selected Items.
+            All(w).First(Function(c) TypeOf c.Tag Is String AndAlso CStr(c.Tag).StartsWith("00050014")).Text = "O"
+            Handler(w, "ModifyAllToolStripMenuItem_Click")
+            Dim db = Items(t)
+            For Each r As UltraGridRow In Grid(w).Rows
+                db.DBFileGet(CInt(Val(r.Cells(0).Text)))
+                Assert.Equal("O", Trim(db.V5CB0DBRec.DBIS32(14)))
+            Next
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteAndUndo()
         Using t As New TestFolder
             Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")

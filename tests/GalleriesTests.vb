@@ -84,6 +84,19 @@ Public Class GalleriesTests
     End Sub
 
     <Fact>
+    Public Sub GalleryThreePictureChoiceShowsThree()
+        Using dir As New TestFolder, g = Gallery(dir)
+            Dim choices = CType(Part(g, "OptNumPics"), Control)
+            Dim three = choices.Controls.Cast(Of RadioButton).Single(Function(b) b.Text = "3 Pictures")
+            Assert.True(choices.ClientRectangle.Contains(three.Bounds))
+            three.PerformClick()
+            Dim shown = {"UPBGalLeft", "UPBGalMid", "UPBGalRight"}.Select(Function(n) CType(Part(g, n), PictureBox)).ToList()
+            Assert.All(shown, Sub(p) Assert.True(p.Visible))
+            Assert.Equal({11, 12, 13}, shown.Select(Function(p) p.Image.Width).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HugeGalleryOpensOnItsOwnCards()
         Using dir As New TestFolder
             Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")

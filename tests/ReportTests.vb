@@ -85,16 +85,15 @@ Public Class ReportTests
             Part(w, "RTBText").Text = "Inventory"
             Click(w, "UBSaveEdits_Click")
             Part(w, "UNEOwner").Text = "Jo Smith"
-            ' The type column dragged wide enough for the full names.
-            CType(Part(w, "UltraGrid1"), Infragistics.Win.UltraWinGrid.UltraGrid).DisplayLayout.Bands(0).Columns("Coin Type").Width = 400
             Part(w, "UTEPDFFileName").Text = "Coins"
             Click(w, "UBCreatePDF_Click")
             Dim text = PdfText(t.Path & "Program/Reports/Coins.pdf")
             Assert.Contains("Morgan Dollars of  Jo Smith", text)
             Assert.Contains("Detailed Collection-Listings", text)
-            Assert.Contains("Dollar-Morgan", text)
+            ' Cell texts wrap inside their cells: the pieces of a name follow each other.
+            Assert.Contains("Dollar-Morgan", text.Replace(" ", ""))
             Assert.Contains("1881", text)
-            Assert.Contains("Dollar-Peace", text)
+            Assert.Contains("Dollar-Peace", text.Replace(" ", ""))
             host.Close()
         End Using
     End Sub

@@ -180,11 +180,22 @@ Namespace Infragistics.Documents.Report
             Next
         End Sub
 
+        ''' <summary>Splits text into lines at spaces; a word wider than a line breaks after its last hyphen that fits, else where the line is full.</summary>
         Private Function Wrap(text As String, f As XFont, w As Double) As List(Of String)
             Dim lines As New List(Of String), line = ""
             For Each word In text.Split(" "c)
                 Dim s = If(line = "", word, line & " " & word)
                 If line <> "" AndAlso G.MeasureString(s, f).Width > w Then lines.Add(line) : s = word
+                Do While s.Length > 1 AndAlso G.MeasureString(s, f).Width > w
+                    Dim n = s.Length - 1
+                    Do While n > 1 AndAlso G.MeasureString(s.Substring(0, n), f).Width > w
+                        n -= 1
+                    Loop
+                    Dim hy = s.LastIndexOf("-"c, n - 1)
+                    If hy > 0 Then n = hy + 1
+                    lines.Add(s.Substring(0, n))
+                    s = s.Substring(n)
+                Loop
                 line = s
             Next
             lines.Add(line)
@@ -193,27 +204,37 @@ Namespace Infragistics.Documents.Report
 
         ''' <summary>Writes an exported grid as a ruled table, repeating the captions on each new page.</summary>
         Private Sub WriteTable(t As Infragistics.Win.UltraWinGrid.GridTable)
-            Dim f As New XFont("Arial", 8), b As New XFont("Arial", 8, XFontStyle.Bold), h = f.GetHeight() + 4
+            Dim f As New XFont("Arial", 8), b As New XFont("Arial", 8, XFontStyle.Bold)
             Dim x = t.ColumnLefts(CSng(Left), CSng(Width))
             Y += 4
-            If Y + 2 * h > Bottom Then NewPage()
-            WriteRow(t.Captions, x, h, b, True)
+            If Y + RowHeight(t.Captions, x, b) + f.GetHeight() + 4 > Bottom Then NewPage()
+            WriteRow(t.Captions, x, b, True)
             For Each cells In t.Rows
-                If Y + h > Bottom Then NewPage() : WriteRow(t.Captions, x, h, b, True)
-                WriteRow(cells, If(cells.Length = 1, {x(0), x(x.Length - 1)}, x), h, If(cells.Length = 1, b, f), False)
+                Dim cx = If(cells.Length = 1, {x(0), x(x.Length - 1)}, x), cf = If(cells.Length = 1, b, f)
+                If Y + RowHeight(cells, cx, cf) > Bottom Then NewPage() : WriteRow(t.Captions, x, b, True)
+                WriteRow(cells, cx, cf, False)
             Next
             Y += 6
         End Sub
 
-        Private Sub WriteRow(cells As String(), x As Single(), h As Double, f As XFont, shade As Boolean)
+        ''' <summary>The height of a row whose cells' texts wrap inside the cells between the edges x.</summary>
+        Private Function RowHeight(cells As String(), x As Single(), f As XFont) As Double
+            Dim n = 1
+            For c = 0 To Math.Min(cells.Length, x.Length - 1) - 1
+                n = Math.Max(n, Wrap(If(cells(c), "").TrimEnd(), f, x(c + 1) - x(c) - 4).Count)
+            Next
+            Return n * f.GetHeight() + 4
+        End Function
+
+        Private Sub WriteRow(cells As String(), x As Single(), f As XFont, shade As Boolean)
+            Dim h = RowHeight(cells, x, f), lh = f.GetHeight()
             If shade Then G.DrawRectangle(XBrushes.LightGray, x(0), Y, x(x.Length - 1) - x(0), h)
             For c = 0 To Math.Min(cells.Length, x.Length - 1) - 1
-                Dim r As New XRect(x(c), Y, x(c + 1) - x(c), h), s = If(cells(c), "")
+                Dim r As New XRect(x(c), Y, x(c + 1) - x(c), h), lines = Wrap(If(cells(c), "").TrimEnd(), f, r.Width - 4)
                 G.DrawRectangle(XPens.Gray, r)
-                Do While s.Length > 1 AndAlso G.MeasureString(s, f).Width > r.Width - 4
-                    s = s.Substring(0, s.Length - 1)
-                Loop
-                G.DrawString(s, f, XBrushes.Black, r.X + 2, r.Y + h - 4)
+                For i = 0 To lines.Count - 1
+                    G.DrawString(lines(i), f, XBrushes.Black, r.X + 2, r.Y + lh * (i + 1))
+                Next
             Next
             Y += h
         End Sub

@@ -173,42 +173,59 @@ Namespace Infragistics.Win.UltraWinEditors
             Items.Changed = AddressOf Build
         End Sub
 
-        ''' <summary>The designer sets size and font after the items: they are laid out again.</summary>
-        Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
-            MyBase.OnSizeChanged(e)
-            If Items.Count > 0 Then Build()
+        ''' <summary>Size and font come after the items, and the form's scaling moves the items: every
+        ''' layout places them again.</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Arrange()
         End Sub
 
-        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
-            MyBase.OnFontChanged(e)
-            If Items.Count > 0 Then Build()
-        End Sub
-
-        ''' <summary>Makes one radio button an item: in a row when only one fits in height, else in columns.</summary>
+        ''' <summary>Makes one radio button an item.</summary>
         Private Sub Build()
             Building = True
             Controls.Clear()
-            Dim x As Integer = ItemOrigin.X, y As Integer = ItemOrigin.Y, colWidth As Integer = 0
             For i As Integer = 0 To Items.Count - 1
-                Dim rb As New RadioButton With {.Text = Items(i).DisplayText, .AutoSize = True, .Tag = i, .Checked = (i = MyIndex)}
-                Controls.Add(rb) ' measured in the set's font
-                Dim h As Integer = rb.PreferredSize.Height
-                If Height < 2 * h + ItemOrigin.Y Then
-                    rb.Location = New Point(x, y)
-                    x += rb.PreferredSize.Width + Math.Max(ItemSpacingHorizontal, 4)
-                Else
-                    If y + h > Height AndAlso y > ItemOrigin.Y Then
-                        x += colWidth + Math.Max(ItemSpacingHorizontal, 4)
-                        y = ItemOrigin.Y
-                        colWidth = 0
-                    End If
-                    rb.Location = New Point(x, y)
-                    y += h + ItemSpacingVertical
-                    colWidth = Math.Max(colWidth, rb.PreferredSize.Width)
-                End If
+                Dim rb As New RadioButton With {.Text = Items(i).DisplayText, .Tag = i, .Checked = (i = MyIndex)}
+                Controls.Add(rb)
                 AddHandler rb.CheckedChanged, AddressOf RadioChanged
             Next
             Building = False
+            Arrange()
+        End Sub
+
+        ''' <summary>Places the items inside the set's bounds: in a row when only one line fits in height,
+        ''' else in columns; the font shrinks when the texts are wider than their room.</summary>
+        Private Sub Arrange()
+            Dim n As Integer = Controls.Count, f As Font = Font
+            Dim h As Integer = Math.Max(f.Height, 13) + 2, gapY As Integer = ItemSpacingVertical
+            Dim room As Integer = Height - ItemOrigin.Y, perCol As Integer = Math.Max(n, 1)
+            If room >= 2 * h Then
+                If n * h + (n - 1) * gapY > room Then gapY = Math.Max(0, (room - n * h) \ Math.Max(1, n - 1))
+                If n * h > room Then perCol = Math.Max(1, room \ h)
+            Else
+                perCol = 1 ' one line: the items stand in a row
+            End If
+            Dim cols As Integer = If(perCol = 1, 1, (n + perCol - 1) \ perCol)
+            Dim widths As Func(Of Font, Integer()) = Function(ft) Controls.Cast(Of Control).Select(Function(c) TextRenderer.MeasureText(c.Text, ft).Width + 22).ToArray()
+            Dim gapX As Integer = Math.Max(ItemSpacingHorizontal, 4), w As Integer() = widths(f)
+            ' A row needs the sum of its widths; columns share the width evenly.
+            Dim fits As Func(Of Integer(), Boolean) = Function(ws) If(perCol = 1, ws.Sum() + (n - 1) * gapX, ws.Max() * cols) <= Width - ItemOrigin.X
+            Do While n > 0 AndAlso Not fits(w) AndAlso f.Size > 6
+                f = New Font(f.FontFamily, f.Size - 0.5F, f.Style)
+                w = widths(f)
+            Loop
+            Dim x As Integer = ItemOrigin.X
+            For i As Integer = 0 To n - 1
+                Dim rb As Control = Controls(i)
+                rb.Font = f
+                If perCol = 1 Then
+                    rb.Bounds = New Rectangle(x, ItemOrigin.Y, Math.Max(0, Math.Min(w(i), Width - x)), h)
+                    x += w(i) + gapX
+                Else
+                    Dim colW As Integer = (Width - ItemOrigin.X) \ cols
+                    rb.Bounds = New Rectangle(ItemOrigin.X + (i \ perCol) * colW, ItemOrigin.Y + (i Mod perCol) * (h + gapY), colW, h)
+                End If
+            Next
         End Sub
 
         Private Sub RadioChanged(ByVal sender As Object, ByVal e As EventArgs)

@@ -154,6 +154,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Finally
                 Building = False
             End Try
+            If Layout.SelectionChanged Then RaiseSelectChange()
         End Sub
 
         Private Function EffectiveSelectType() As SelectType
@@ -239,6 +240,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 If dr.Index < Items.Count AndAlso Items(dr.Index) IsNot Nothing Then Items(dr.Index).SetSelected(True)
             Next
             If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex < Items.Count AndAlso Items(CurrentCell.RowIndex) IsNot Nothing Then Layout.ActiveRow = Items(CurrentCell.RowIndex)
+            RaiseSelectChange()
+        End Sub
+
+        ''' <summary>Raises AfterSelectChange for the active row's kind, after a selection by mouse, key or code.</summary>
+        Private Sub RaiseSelectChange()
+            Layout.SelectionChanged = False
             Dim t As Type = If(Layout.ActiveRow Is Nothing, GetType(UltraGridRow), Layout.ActiveRow.GetType())
             RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs(t))
         End Sub
@@ -344,6 +351,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Sub Clear()
             For Each r As UltraGridRow In Items
                 r.SetSelected(False)
+                Layout.SelectionChanged = True
             Next
             Items.Clear()
             Layout.RaiseChanged()

@@ -230,6 +230,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend ActiveRow As UltraGridRow
         ''' <summary>Called after any change of data, sort or row state, for the owner to redraw.</summary>
         Friend Changed As Action
+        ''' <summary>Set when code changes a row's selection, for the owner to raise its selection event.</summary>
+        Friend SelectionChanged As Boolean
 
         Friend Sub New(ByVal owner As Control)
             Me.Owner = owner
@@ -953,6 +955,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return MySelected
             End Get
             Set(ByVal value As Boolean)
+                If value <> MySelected Then Layout.SelectionChanged = True
                 MySelected = value
                 Layout.RaiseChanged()
             End Set

@@ -71,6 +71,24 @@ Namespace Infragistics.Win.Misc
             End Set
         End Property
         Public Property UseOsThemes As DefaultableBoolean
+
+        ' Mono drops a button's text that is taller than the face less its borders: the face is drawn
+        ' without it and the text is centred on the whole button here.
+        Private Painting As Boolean
+        Public Overrides Property Text As String
+            Get
+                Return If(Painting, "", MyBase.Text)
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            Painting = True
+            MyBase.OnPaint(e)
+            Painting = False
+            TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.WordBreak)
+        End Sub
     End Class
 
     Public Class UltraGroupBox

@@ -68,9 +68,16 @@ Namespace Infragistics.Win.Printing
             container.Add(Me)
         End Sub
 
+        ''' <summary>Prints on the printer; with no printer installed the pages are shown in the print preview.</summary>
         Public Shadows Sub Print()
             MyBase.DefaultPageSettings.Margins = DefaultPageSettings.Margins
             MyBase.DefaultPageSettings.Landscape = DefaultPageSettings.Landscape
+            If PrinterSettings.InstalledPrinters.Count = 0 Then
+                Using dlg As New UltraPrintPreviewDialog With {.Document = Me}
+                    dlg.ShowDialog()
+                End Using
+                Return
+            End If
             MyBase.Print()
         End Sub
 

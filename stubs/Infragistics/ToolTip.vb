@@ -23,7 +23,7 @@ Namespace Infragistics.Win.UltraWinToolTip
     ''' <summary>Gives controls a tool tip of title and text.</summary>
     Public Class UltraToolTipManager
         Inherits Component
-        Private ReadOnly Tip As New ToolTip
+        Private ReadOnly Tip As New ToolTip With {.ShowAlways = True} ' Mono shows a tip only in a window with focus unless ShowAlways
         Private ReadOnly Infos As New Dictionary(Of Control, UltraToolTipInfo)
         Public Sub New()
         End Sub
