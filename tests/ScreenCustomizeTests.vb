@@ -27,7 +27,7 @@ Public Class ScreenCustomizeTests
         sc.Show()
         If pick Then
             Dim tree = CType(Part(sc, "UTreeDB"), Infragistics.Win.UltraWinTree.UltraTree)
-            tree.ActiveNode = tree.Nodes(0)
+            tree.ActiveNode = tree.Nodes.First(Function(n) n.Text = "Coin")
             sc.GetType().GetMethod("UTreeDB_AfterSelect", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sc, New Object() {tree, Nothing})
         End If
         Return sc
@@ -202,20 +202,26 @@ Public Class ScreenCustomizeTests
 
     <Fact>
     Public Sub ModifyAndDeleteAnAddedFieldTouchOnlyIt()
-        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
-            PickLabel(sc, "Mint")
-            Part(sc, "UCESafe").Checked = False
-            Part(sc, "UTELabel").Text = "Die Pair"
-            Dim types = CType(Part(sc, "UCDataType"), Infragistics.Win.UltraWinGrid.UltraCombo)
-            types.SelectedRow = types.Rows(7)
-            Click(sc, "UBAddField_Click_1")
-            PickLabel(sc, "Die Pair")
-            Part(sc, "UTELabel").Text = "Die Pairs"
-            Click(sc, "UBModifyField_Click_1")
-            Assert.Equal("Die Pairs", Trim(Field(f.Dir, 7).CSRScreenCap))
-            Click(sc, "UBDeleteField_Click_1")
-            Assert.Equal("DELETEDFIELD", Trim(Field(f.Dir, 7).CSRScreenCap))
-            Assert.Equal("Mint", Trim(Field(f.Dir, 5).CSRScreenCap))
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes()
+            Global.Main.FirstRun.MakeIfMissing(f.Dir, f.Dir & "MyData\")
+            Dim added As Integer = Records(f.Dir)
+            Using sc = OpenScreen(f.Dir)
+                PickLabel(sc, "Mint")
+                Part(sc, "UCESafe").Checked = False
+                Part(sc, "UTELabel").Text = "Die Pair"
+                Dim types = CType(Part(sc, "UCDataType"), Infragistics.Win.UltraWinGrid.UltraCombo)
+                types.SelectedRow = types.Rows(7)
+                Click(sc, "UBAddField_Click_1")
+                Dim cap = PickLabel(sc, "Die Pair")
+                ' No field of the first-run screen covers the new caption: a click reaches it.
+                Assert.Same(cap, cap.Parent.GetChildAtPoint(cap.Location + New Size(cap.Width \ 2, cap.Height \ 2)))
+                Part(sc, "UTELabel").Text = "Die Pairs"
+                Click(sc, "UBModifyField_Click_1")
+                Assert.Equal("Die Pairs", Trim(Field(f.Dir, added).CSRScreenCap))
+                Click(sc, "UBDeleteField_Click_1")
+                Assert.Equal("DELETEDFIELD", Trim(Field(f.Dir, added).CSRScreenCap))
+                Assert.Equal("Mint", Trim(Field(f.Dir, 6).CSRScreenCap))
+            End Using
         End Using
     End Sub
 

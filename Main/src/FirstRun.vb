@@ -184,7 +184,8 @@ Public Module FirstRun
             rec.CSRLH = 20
             rec.CSRTL = 140
             rec.CSRTT = top
-            rec.CSRTW = If(rec.CSRSMDN = 33, 500, 200)
+            ' Boxes end at 290: the designer's Add Field puts a new caption at 300,205, where it must stay clickable.
+            rec.CSRTW = If(rec.CSRSMDN = 33, 500, 150)
             rec.CSRTH = If(rec.CSRSMDN = 33, 200, 22)
             rec.CSRDefMode = 1
             ' A saved search holds 16 fields (QuickSearchDB), so at most 16 are searchable.
