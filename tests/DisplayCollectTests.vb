@@ -31,8 +31,8 @@ Public Class DisplayCollectTests
         Return db
     End Function
 
-    ''' <summary>Adds coins ("type|date|mint") to the collection.</summary>
-    Private Shared Sub AddCoins(ByVal t As TestFolder, ByVal ParamArray coins() As String)
+    ''' <summary>Adds coins ("type|date|mint[|money]", the money in every DBIC) to the collection.</summary>
+    Friend Shared Sub AddCoins(ByVal t As TestFolder, ByVal ParamArray coins() As String)
         Dim db As V5DB0 = Items(t)
         For Each coin As String In coins
             Dim p() As String = coin.Split("|"c)
@@ -42,6 +42,9 @@ Public Class DisplayCollectTests
             r0.DBIS8(1) = p(1)
             r0.DBIS32(14) = p(2)
             r0.DBIL(1) = 1
+            For i As Integer = 0 To 15
+                r0.DBIC(i) = If(p.Length > 3, CDec(p(3)), 0D)
+            Next
             db.AddRec(r0, db.V5CB1DBRec)
         Next
     End Sub

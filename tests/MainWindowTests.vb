@@ -15,20 +15,7 @@ Public Class MainWindowTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
         Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
         host.Show()
-        Dim db As V5DB0 = Items(host, "My Collections", "My Coins")
-        For Each coin As String In coins
-            Dim p() As String = coin.Split("|"c)
-            db.ClearRecord()
-            Dim r0 As V5DB0.V5CB0DBRecord = db.V5CB0DBRec
-            r0.DBIS32(3) = p(0)
-            r0.DBIS8(1) = p(1)
-            r0.DBIS32(14) = p(2)
-            r0.DBIL(1) = 1
-            For i As Integer = 0 To 15
-                r0.DBIC(i) = If(p.Length > 3, CDec(p(3)), 0D)
-            Next
-            db.AddRec(r0, db.V5CB1DBRec)
-        Next
+        DisplayCollectTests.AddCoins(t, coins)
         Return host
     End Function
 
