@@ -10,21 +10,9 @@ Imports Xunit
 ''' then the start button's call; the collection file, the output files and the grid are read back.
 ''' </summary>
 Public Class CollectionProcessingTests
-    ''' <summary>The collection file opened with the project's record class.</summary>
-    Private Shared Function Items(ByVal t As TestFolder) As V5DB0
-        Dim db As New V5DB0
-        db.MainDir = t.Dir & "MyData\My Collections\"
-        db.FileName = "My Coins"
-        db.FileExt = ".cl8"
-        db.DB_V5CB0DBInit()
-        Return db
-    End Function
-
     ''' <summary>The start program on the test folder with coins ("number|quantity|unit value|cost") in My Coins.</summary>
     Private Shared Function Start(ByVal t As TestFolder, ByVal ParamArray coins() As String) As Global.Main.MainWindow
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
+        Dim host = StartHost(t)
         Dim db As V5DB0 = Items(t)
         For Each coin As String In coins
             Dim p() As String = coin.Split("|"c)

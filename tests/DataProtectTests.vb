@@ -5,13 +5,6 @@ Imports Xunit
 
 ''' <summary>Backup and Restore opened by the start program on its first-run data: a backup, and one collection restored.</summary>
 Public Class DataProtectTests
-    Private Shared Function Start(ByVal t As TestFolder) As Global.Main.MainWindow
-        Dim mainDir As String = Global.Main.Program.Folder(t.Path & "Program")
-        Dim host As New Global.Main.MainWindow(mainDir, Global.Main.Program.Folder(t.Path & "Program/MyData"))
-        host.Show()
-        Return host
-    End Function
-
     ''' <summary>Sets the mode and the chosen folder or file as the user does, then clicks Start.</summary>
     Private Shared Sub Run(ByVal w As Form, ByVal mode As Integer, ByVal chosen As String)
         CType(UpdatesTests.Part(w, "UltraOptionSet1"), Infragistics.Win.UltraWinEditors.UltraOptionSet).CheckedIndex = mode
@@ -23,7 +16,7 @@ Public Class DataProtectTests
     <Fact>
     Public Sub BackupHoldsTheDataVideoAndCombos()
         Using t As New TestFolder, answer As New UpdatesTests.MessageCloser
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Dim w As Form = host.ShowDataProtect()
             Run(w, 0, t.Dir & "Backup")
             Assert.True(answer.Saw("Backup Successful"), String.Join("|", answer.Texts))
@@ -38,7 +31,7 @@ Public Class DataProtectTests
     <Fact>
     Public Sub RestoredCollectionLandsInTheGroupAndRaisesUpdateGroups()
         Using t As New TestFolder, answer As New UpdatesTests.MessageCloser
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Directory.CreateDirectory(t.Path & "Saved")
             File.Copy(t.Path & "Program/MyData/My Collections/My Coins.cl8", t.Path & "Saved/Old Coins.cl8")
             Dim w = host.ShowDataProtect()

@@ -10,27 +10,6 @@ Imports Xunit
 ''' calls; the grid and the collection file are read back.
 ''' </summary>
 Public Class DisplayCollectTests
-    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
-    Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal ms As Integer = 8000) As Boolean
-        Dim until As Date = Now.AddMilliseconds(ms)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < until
-        Return done()
-    End Function
-
-    ''' <summary>The collection file opened with the project's record class.</summary>
-    Private Shared Function Items(ByVal t As TestFolder) As V5DB0
-        Dim db As New V5DB0
-        db.MainDir = t.Dir & "MyData\My Collections\"
-        db.FileName = "My Coins"
-        db.FileExt = ".cl8"
-        db.DB_V5CB0DBInit()
-        Return db
-    End Function
-
     ''' <summary>Adds coins ("type|date|mint[|money]", the money in every DBIC) to the collection.</summary>
     Friend Shared Sub AddCoins(ByVal t As TestFolder, ByVal ParamArray coins() As String)
         Dim db As V5DB0 = Items(t)
@@ -51,10 +30,7 @@ Public Class DisplayCollectTests
 
     ''' <summary>The start program on the test folder (its first run writes the data), with coins in My Coins.</summary>
     Private Shared Function Start(ByVal t As TestFolder, ByVal ParamArray coins() As String) As Global.Main.MainWindow
-        Dim culture As New Globalization.CultureInfo("en-US")
-        Threading.Thread.CurrentThread.CurrentCulture = culture
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
+        Dim host = StartHost(t)
         AddCoins(t, coins)
         Return host
     End Function
@@ -65,11 +41,6 @@ Public Class DisplayCollectTests
         Dim w As DisplayCollect.DisplayCollect = host.ActiveCollect()
         Pump(Function() Grid(w).Rows.Count >= count AndAlso Not Part(Of Control)(w, "UGBWait").Visible)
         Return w
-    End Function
-
-    ''' <summary>A control of the window by its designer name.</summary>
-    Private Shared Function Part(Of T As Control)(ByVal w As Form, ByVal name As String) As T
-        Return CType(w.Controls.Find(name, True)(0), T)
     End Function
 
     Private Shared Function Grid(ByVal w As Form) As UltraGrid

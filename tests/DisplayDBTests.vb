@@ -35,20 +35,9 @@ Public Class DisplayDBTests
         Return t
     End Function
 
-    ''' <summary>Runs the message loop until the condition holds (at most 8 seconds).</summary>
-    Friend Shared Function Pump(done As Func(Of Boolean)) As Boolean
-        Dim until As Date = Now.AddSeconds(8)
-        Do Until done() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return done()
-    End Function
-
     ''' <summary>The start program on a fresh folder (its first run writes the data) with My Coins open.</summary>
     Friend Shared Function StartWithMyCoins(t As TestFolder) As Global.Main.MainWindow
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
+        Dim host = StartHost(t)
         host.OpenCollection("My Collections", "My Coins")
         Pump(Function() Not host.ActiveCollect().Controls.Find("UGBWait", True)(0).Visible)
         Return host

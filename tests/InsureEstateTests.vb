@@ -7,21 +7,10 @@ Imports Xunit
 ''' the caption); its buttons' handlers are called and the preferences and estate files read back.
 ''' </summary>
 Public Class InsureEstateTests
-    Private Shared Function Part(Of T As Control)(ByVal w As Form, ByVal name As String) As T
-        Return CType(w.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Sub Click(ByVal w As Form, ByVal handler As String, ByVal button As String)
         w.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, New Object() {Part(Of Control)(w, button), EventArgs.Empty})
         Application.DoEvents()
     End Sub
-
-    Private Shared Function Start(ByVal t As TestFolder) As Global.Main.MainWindow
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
-        Return host
-    End Function
 
     Private Shared Function Prefs(ByVal t As TestFolder) As Defaults.DefaultDBRecord
         Dim p As New Defaults
@@ -61,7 +50,7 @@ Public Class InsureEstateTests
     <Fact>
     Public Sub BlanketPolicySaved()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim w = host.ShowInsureEstate("Insurance Planning")
             Application.DoEvents()
             Assert.True(Part(Of Control)(w, "UGBInsurance").Visible)
@@ -89,7 +78,7 @@ Public Class InsureEstateTests
     <Fact>
     Public Sub ScheduledTotalsFromCollections()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim screen As New CollScreenDB
             screen.MainDir = t.Dir & "Program\Video\"
             screen.FileName = "Coin"
@@ -118,7 +107,7 @@ Public Class InsureEstateTests
     <Fact>
     Public Sub HeirAddedAndDeleted()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim w = host.ShowInsureEstate("Estate Planning")
             Application.DoEvents()
             Assert.True(Part(Of Control)(w, "UGBEstate").Visible)

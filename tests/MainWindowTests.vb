@@ -12,9 +12,7 @@ Imports Xunit
 Public Class MainWindowTests
     ''' <summary>The start program on a fresh folder, with coins ("type|date|mint[|money]", the money in every DBIC) in My Coins.</summary>
     Private Shared Function Start(ByVal t As TestFolder, ByVal ParamArray coins() As String) As Global.Main.MainWindow
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
+        Dim host = StartHost(t)
         DisplayCollectTests.AddCoins(t, coins)
         Return host
     End Function
@@ -53,7 +51,7 @@ Public Class MainWindowTests
     ''' <summary>The active collection window once its rows are loaded.</summary>
     Private Shared Function Loaded(ByVal host As Global.Main.MainWindow) As DisplayCollect.DisplayCollect
         Dim w As DisplayCollect.DisplayCollect = host.ActiveCollect()
-        DisplayDBTests.Pump(Function() w.RealCollectionName <> "" AndAlso Not w.Controls.Find("UGBWait", True)(0).Visible)
+        Pump(Function() w.RealCollectionName <> "" AndAlso Not w.Controls.Find("UGBWait", True)(0).Visible)
         Return w
     End Function
 
@@ -138,7 +136,7 @@ Public Class MainWindowTests
                 Click(host, "Tools|Collection|Find Text")
             End Using
             Dim w = Loaded(host)
-            DisplayDBTests.Pump(Function() Grid(w).Rows.Count > 0)
+            Pump(Function() Grid(w).Rows.Count > 0)
             Assert.Single(Grid(w).Rows)
             Assert.Equal("Dollar-Peace", Grid(w).Rows(0).Cells(2).Text.Trim())
             host.Close()

@@ -11,20 +11,6 @@ Imports Xunit
 ''' printed pages are read back.
 ''' </summary>
 Public Class PrintLabelsTests
-    Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal ms As Integer = 8000) As Boolean
-        Dim until As Date = Now.AddMilliseconds(ms)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < until
-        Return done()
-    End Function
-
-    Private Shared Function Part(Of T As Control)(ByVal w As Form, ByVal name As String) As T
-        Return CType(w.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Field(Of T)(ByVal w As Object, ByVal name As String) As T
         Return CType(w.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), T)
     End Function
@@ -50,13 +36,6 @@ Public Class PrintLabelsTests
         Return list
     End Function
 
-    Private Shared Function Start(ByVal t As TestFolder) As Global.Main.MainWindow
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-        Dim host As New Global.Main.MainWindow(Global.Main.Program.Folder(t.Path & "Program"), Global.Main.Program.Folder(t.Path & "MyData"))
-        host.Show()
-        Return host
-    End Function
-
     ''' <summary>Selects a style in the list as a click does.</summary>
     Private Shared Sub SelectStyle(ByVal w As Form, ByVal name As String)
         Dim box = Part(Of Infragistics.Win.UltraWinEditors.UltraComboEditor)(w, "UCStyleName")
@@ -70,7 +49,7 @@ Public Class PrintLabelsTests
     <Fact>
     Public Sub AddRenameDeleteStyle()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim w = host.ShowPrintLabels("Coin")
             Pump(Function() Field(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(w, "UDSStyleNames").Rows.Count = 1, 3000)
             SelectStyle(w, "Plain")
@@ -95,7 +74,7 @@ Public Class PrintLabelsTests
     <Fact>
     Public Sub PrintTwoSelectedItems()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim db As New V5DB0
             db.MainDir = t.Dir & "MyData\My Collections\"
             db.FileName = "My Coins"
@@ -184,7 +163,7 @@ Public Class PrintLabelsTests
     <Fact>
     Public Sub DesignFieldsAndSheet()
         Using t As New TestFolder
-            Dim host = Start(t)
+            Dim host = StartHost(t)
             Dim w = host.ShowPrintLabels("Coin")
             Pump(Function() Field(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(w, "UDSStyleNames").Rows.Count = 1, 3000)
             SelectStyle(w, "Plain")

@@ -195,7 +195,7 @@ Public Class ScreenCustomizeTests
             End Using
             host.OpenCollection("My Collections", "My Coins")
             Dim coll = host.ActiveCollect()
-            Assert.True(DisplayDBTests.Pump(Function() All(coll).Any(Function(c) TypeOf c Is Infragistics.Win.Misc.UltraLabel AndAlso Trim(c.Text) = "Pedigree")))
+            Assert.True(Pump(Function() All(coll).Any(Function(c) TypeOf c Is Infragistics.Win.Misc.UltraLabel AndAlso Trim(c.Text) = "Pedigree")))
             host.Close()
         End Using
     End Sub

@@ -38,14 +38,6 @@ Public Class UpdatesTests
         Return form.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(form)
     End Function
 
-    ''' <summary>The start program on a fresh folder, its data in Program\MyData as by default.</summary>
-    Private Shared Function Start(ByVal t As TestFolder) As Global.Main.MainWindow
-        Dim mainDir As String = Global.Main.Program.Folder(t.Path & "Program")
-        Dim host As New Global.Main.MainWindow(mainDir, Global.Main.Program.Folder(t.Path & "Program/MyData"))
-        host.Show()
-        Return host
-    End Function
-
     ''' <summary>The subscription records in MyData\AutoUpdates.ms8 (none when the file is missing).</summary>
     Private Shared Function SubscriptionRecords(ByVal mainDir As String) As Integer
         If Not File.Exists((mainDir & "MyData\AutoUpdates.ms8").Replace("\"c, Path.DirectorySeparatorChar)) Then Return 0
@@ -67,7 +59,7 @@ Public Class UpdatesTests
     <Fact>
     Public Sub FirstRunShowsNoSubscriptionAndHidesUpdateNow()
         Using t As New TestFolder, answer As New MessageCloser
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Assert.False(File.Exists(t.Path & "Program/MyData/AutoUpdates.ms8"))
             Dim w As Form = host.ShowUpdates()
             Assert.True(answer.Saw("You do not have any active subscriptions"))
@@ -83,7 +75,7 @@ Public Class UpdatesTests
         Using t As New TestFolder, answer As New MessageCloser
             Directory.CreateDirectory(t.Path & "Program")
             File.WriteAllText(t.Path & "Program/Prodkey.txt", "ABCDEFGHIJKLM12345XYZ" & vbTab & "x")
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Dim w As Form = host.ShowUpdates()
             Assert.Equal(12345L, CLng(w.GetType().GetField("gblCustID", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)))
             Dim code As Control = CType(Part(w, "txtActivateCode"), Control)
@@ -111,7 +103,7 @@ Public Class UpdatesTests
     <Fact>
     Public Sub PurchaseOpensTheBrowserPane()
         Using t As New TestFolder, answer As New MessageCloser
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Dim w As Form = host.ShowUpdates()
             CType(Part(w, "UBPurchase"), Button).PerformClick()
             Dim pane As Control = CType(Part(w, "UGBBrowse"), Control)
@@ -125,7 +117,7 @@ Public Class UpdatesTests
     <Fact>
     Public Sub DisplayWebSubShowsAWebHolderOnTheAddress()
         Using t As New TestFolder, answer As New MessageCloser
-            Dim host = Start(t)
+            Dim host = StartHost(t, "Program/MyData")
             Dim w As Form = host.ShowUpdates()
             Dim raise = w.GetType().GetField("DisplayWebSubEvent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)
             CType(raise, [Delegate]).DynamicInvoke(w, "http://example.invalid/update.exe")
