@@ -66,7 +66,7 @@ Partial Class MainWindow
         Return w
     End Function
 
-    ''' <summary>UpdateUniqueMax: the next free item number goes into the user's preferences.</summary>
+    ''' <summary>UpdateUniqueMax (and the collection window's UpdateInventoryCode): the next free item number goes into the user's preferences.</summary>
     Private Sub StoreUniqueMax(ByVal max As Long)
         Dim prefs As New DBSupportV8.Defaults
         prefs.MainDir = MainDir

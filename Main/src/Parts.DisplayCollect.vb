@@ -76,15 +76,7 @@ Partial Class MainWindow
         AddHandler w.PrintLabels, Sub(sender As Object, name As String, collectible As String) ShowPrintLabels(collectible)
         AddHandler w.DisplayValueHistory, Sub(sender As Object, coinNum As Long, collectible As String) ShowValueHistory(coinNum, collectible)
         AddHandler w.DisplayBrowser, Sub(url As String) ShowWeb(url)
-        AddHandler w.UpdateInventoryCode, Sub(max As Long)
-                                              Dim p As New DBSupportV8.Defaults
-                                              p.MainDir = MainDir
-                                              p.DB_DefaultDBInit()
-                                              p.DBFileGet(UserIndex)
-                                              Dim r As DBSupportV8.Defaults.DefaultDBRecord = p.DefaultDBRec
-                                              r.DefUniqueItemMax = max
-                                              p.DBFilePut(UserIndex, r)
-                                          End Sub
+        AddHandler w.UpdateInventoryCode, AddressOf StoreUniqueMax
         AddHandler w.RenameCollection, Sub(sender As Object, oldName As String, newName As String)
                                            Dim folder As String = DataDir & groupName & "\"
                                            File.Move(Local(folder & oldName & ".cl8"), Local(folder & newName & ".cl8"))
