@@ -272,5 +272,8 @@ Partial Public Class CollectionProcessing
                 CDPAGgrandTotals(i) = CDPAGgrandTotals(i) + gblGrandTotals(i)
             Next
         Next
+        For i = 0 To 9
+            gblGrandTotals(i) = CDPAGgrandTotals(i)
+        Next
     End Sub
 End Class
