@@ -17,6 +17,7 @@ Partial Public Class CollectionProcessing
             Dim j As Long
             Dim j1 As Integer
             Dim prefix As String
+            Dim wantInitDone As Boolean = False
             'Start the database record
             ReDim V8CB0Record.DBIL(15)
             ReDim V8CB0Record.DBIC(15)
@@ -90,7 +91,7 @@ Partial Public Class CollectionProcessing
             ReDim V8CollHeaderRecord.CSRQSValue(5)
 
             ''Get the new file list
-            nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\"))
+            nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.cl8"))
             ''Loop until all collections are done
             numContainers = 0
             ' Only element 0 of these working arrays is cleared here. All ten grand-total slots (0
@@ -276,9 +277,10 @@ Partial Public Class CollectionProcessing
                         ProcGrandTotals(j)
                         Continue For
                     Case "Analysis Tools - Want List"
-                        If j = 0 Then
+                        If Not wantInitDone Then
                             'Set flag and initialize output file
                             ProcAnalyzeWant(I, "Initialize")
+                            wantInitDone = True
                         End If
                     Case "Analysis Tools - Storage"
                         If j = 0 Then
@@ -521,7 +523,7 @@ Partial Public Class CollectionProcessing
                             thisLine = thisLine & Trim(V8CB0Record.DBIS256(1)) & "," & Trim(V8CB1Record.DBISNotePlus) & "," & V8CB0Record.DBIS16(5).ToString & "," & Trim(V8CB0Record.DBIS12(3)) & ","
                             thisLine = thisLine & Trim(V8CB1Record.DBIEstate32(0)) & "," & Trim(V8CB0Record.DBIS32(6)) & "," & V8CB0Record.DBIC(4).ToString & "," & Trim(V8CB0Record.DBIS16(2)) & ","
                             thisLine = thisLine & Trim(V8CB0Record.DBIS32(24)) & "," & Trim(V8CB0Record.DBIS32(14)) & "," & V8CB0Record.DBIC(7).ToString & "," & Trim(V8CB0Record.DBIS8(2)) & ","
-                            thisLine = thisLine & Trim(V8CB1Record.DBIS64Pic(0)) & "," & tmpDate1 & "," & Trim(V8CB0Record.DBIS32(1)) & "," & Trim(V8CB0Record.DBIS128(1)) & ","
+                            thisLine = thisLine & MacCsvField(V8CB1Record.DBIS64Pic(0)) & "," & tmpDate1 & "," & Trim(V8CB0Record.DBIS32(1)) & "," & Trim(V8CB0Record.DBIS128(1)) & ","
                             thisLine = thisLine & V8CB0Record.DBIL(1).ToString & ","
                             ' The mobile export writes these flags as Yes/No. The Mac export
                             ' writes Boolean.ToString, which is True/False.
@@ -538,7 +540,7 @@ Partial Public Class CollectionProcessing
                                 thisLine = thisLine & "No,"
                             End If
                             thisLine = thisLine & V8CB0Record.DBIC(3).ToString & "," & tmpDate3 & "," & tmpDate2 & "," & Trim(V8CB1Record.DBISNote) & ","
-                            thisLine = thisLine & V8CB0Record.DBIC(8).ToString & "," & Trim(V8CB1Record.DBIS64Pic(1))
+                            thisLine = thisLine & V8CB0Record.DBIC(8).ToString & "," & MacCsvField(V8CB1Record.DBIS64Pic(1))
                             fileExpMob.WriteLine(thisLine)
                         Case "Export To MAC"
                             Dim tmpDate1 As String = ""
@@ -729,18 +731,18 @@ Partial Public Class CollectionProcessing
                                     thisLine = i.ToString + "," + V8CollectDB.FileName + "," + MyGroupFolder + "," + V8CB0Record.DBIL(15).ToString + ","
                                     thisLine = thisLine & Trim(V8CB0Record.DBIS32(3)) & "," & Trim(V8CB0Record.DBIS8(1)) & "," & Trim(V8CB0Record.DBIS32(14)) & "," & Trim(V8CB0Record.DBIS128(1)) & ","
                                     thisLine = thisLine & Trim(V8CB0Record.DBIS32(28)) & "," & Trim(V8CB0Record.DBIS32(29)) & "," & Trim(V8CB0Record.DBIS32(5)) & "," & Trim(V8CB0Record.DBIS16(3)) & ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS16(4)) & "," & Trim(V8CB0Record.DBIS16(5)) & "," & Trim(V8CB0Record.DBIS32(8)) & "," & Trim(V8CB0Record.DBIS8(4)) & ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS8(5)) & "," & Trim(V8CB1Record.DBIS64Pic(0)) & "," & Trim(V8CB1Record.DBIS64Pic(1)) & "," & V8CB0Record.DBIC(7).ToString & ","
+                                    thisLine = thisLine & Trim(V8CB0Record.DBIS16(4)) & "," & Trim(V8CB0Record.DBIS16(5)) & "," & Trim(V8CB0Record.DBIS32(8)) & "," & MacCsvField(V8CB0Record.DBIS8(4)) & ","
+                                    thisLine = thisLine & MacCsvField(V8CB0Record.DBIS8(5)) & "," & MacCsvField(V8CB1Record.DBIS64Pic(0)) & "," & MacCsvField(V8CB1Record.DBIS64Pic(1)) & "," & V8CB0Record.DBIC(7).ToString & ","
                                     ' The " ," groups are empty placeholder columns that keep
                                     ' later fields at fixed positions for every collectible type.
                                     thisLine = thisLine & V8CB0Record.DBIC(8).ToString & ", , , ,"
                                     thisLine = thisLine & " , , , ,"
                                 Case "Currency", "Paper Money"
                                     thisLine = i.ToString + "," + V8CollectDB.FileName + "," + MyGroupFolder + "," + "1" + ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(3)) & "," & Trim(V8CB0Record.DBIS12(1)) & "," & Trim(V8CB0Record.DBIS16(4)) & "," & Trim(V8CB0Record.DBIS128(2)) & ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(28)) & "," & Trim(V8CB0Record.DBIS32(29)) & "," & Trim(V8CB0Record.DBIS32(9)) & "," & Trim(V8CB0Record.DBIS8(1)) & ","
+                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(3)) & "," & MacCsvField(V8CB0Record.DBIS12(1)) & "," & Trim(V8CB0Record.DBIS16(4)) & "," & MacCsvField(V8CB0Record.DBIS128(2)) & ","
+                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(28)) & "," & Trim(V8CB0Record.DBIS32(29)) & "," & MacCsvField(V8CB0Record.DBIS32(9)) & "," & Trim(V8CB0Record.DBIS8(1)) & ","
                                     thisLine = thisLine & "," & Trim(V8CB0Record.DBIS32(8)) & ",,,"
-                                    thisLine = thisLine & "," & Trim(V8CB1Record.DBIS64Pic(0)) & "," & Trim(V8CB1Record.DBIS64Pic(1)) & "," & V8CB0Record.DBIL(2).ToString & ","
+                                    thisLine = thisLine & "," & MacCsvField(V8CB1Record.DBIS64Pic(0)) & "," & MacCsvField(V8CB1Record.DBIS64Pic(1)) & "," & V8CB0Record.DBIL(2).ToString & ","
                                     thisLine = thisLine & ", , , ,"
                                     thisLine = thisLine & " , , , ,"
                                 Case "Ancient Coin"
@@ -751,14 +753,14 @@ Partial Public Class CollectionProcessing
                             ' tail below lines up.
                             Select Case MyCollectibleType
                                 Case "Coin", "Casino Chip"
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(11)) & "," & Trim(V8CB0Record.DBIS32(13)) & "," & Trim(V8CB0Record.DBIS32(12)) & "," & Trim(V8CB0Record.DBIS8(2)) & ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS8(3)) & "," & Trim(V8CB0Record.DBIS16(1)) & "," & Trim(V8CB0Record.DBIS8(6)) & "," & V8CB0Record.DBIL(4).ToString & ","
+                                    thisLine = thisLine & MacCsvField(V8CB0Record.DBIS32(11)) & "," & MacCsvField(V8CB0Record.DBIS32(13)) & "," & MacCsvField(V8CB0Record.DBIS32(12)) & "," & Trim(V8CB0Record.DBIS8(2)) & ","
+                                    thisLine = thisLine & MacCsvField(V8CB0Record.DBIS8(3)) & "," & MacCsvField(V8CB0Record.DBIS16(1)) & "," & MacCsvField(V8CB0Record.DBIS8(6)) & "," & V8CB0Record.DBIL(4).ToString & ","
                                     thisLine = thisLine & V8CB0Record.DBIL(5).ToString & ", , , ,"
                                     thisLine = thisLine & " ," & V8CB0Record.DB0Bool(2).ToString & "," & V8CB0Record.DB0Bool(13).ToString & "," & V8CB0Record.DB0Bool(7).ToString & ","
                                 Case "Paper Money", "Currency"
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS32(11)) & "," & Trim(V8CB0Record.DBIS32(12)) & "," & Trim(V8CB0Record.DBIS32(13)) & "," & Trim(V8CB0Record.DBIS16(3)) & ","
-                                    thisLine = thisLine & Trim(V8CB0Record.DBIS16(8)) & "," & Trim(V8CB0Record.DBIS32(15)) & "," & Trim(V8CB0Record.DBIS16(7)) & "," & Trim(V8CB0Record.DBIS32(10)) & ","
-                                    thisLine = thisLine & "," & Trim(V8CB0Record.DBIS16(6)) & ",,,"
+                                    thisLine = thisLine & MacCsvField(V8CB0Record.DBIS32(11)) & "," & MacCsvField(V8CB0Record.DBIS32(12)) & "," & MacCsvField(V8CB0Record.DBIS32(13)) & "," & Trim(V8CB0Record.DBIS16(3)) & ","
+                                    thisLine = thisLine & MacCsvField(V8CB0Record.DBIS16(8)) & "," & MacCsvField(V8CB0Record.DBIS32(15)) & "," & MacCsvField(V8CB0Record.DBIS16(7)) & "," & MacCsvField(V8CB0Record.DBIS32(10)) & ","
+                                    thisLine = thisLine & "," & MacCsvField(V8CB0Record.DBIS16(6)) & ",,,"
                                     thisLine = thisLine & " , , , ,"
                                 Case "Ancient Coin"
                                 Case "Casino Chip"
@@ -771,7 +773,7 @@ Partial Public Class CollectionProcessing
                                     tmpCoInvC = Trim(V8CB0Record.DBIS12(3))
                                     tmpCoInvC = tmpCoInvC.Replace(Chr(160), " ")
                                 Case "Paper Money", "Currency"
-                                    tmpCoInvC = V8CB0Record.DBIS16(1)
+                                    tmpCoInvC = MacCsvField(V8CB0Record.DBIS16(1))
                                     tmpCoInvC = tmpCoInvC.Replace(Chr(160), " ")
                                 Case "Ancient Coin"
                                 Case "Casino Chip"
@@ -785,13 +787,13 @@ Partial Public Class CollectionProcessing
                             thisLine = thisLine & Trim(V8CB0Record.DBIS32(2)) & "," & Trim(V8CB0Record.DBIS32(6)) & "," & Trim(V8CB0Record.DBIS32(4)) & "," & V8CB0Record.DBIL(0).ToString & ","
                             thisLine = thisLine & Trim(V8CB0Record.DBIS32(25)) & "," & V8CB0Record.DBIC(2).ToString & "," & Trim(V8CB0Record.DBIS256(1)) & "," & Trim(V8CB1Record.DBISNotePlus) & ","
                             thisLine = thisLine & V8CB1Record.IEstateBool(0).ToString & "," & Trim(tmpCoInvC) & "," & Trim(V8CB1Record.DBIEstate32(0)) & "," & V8CB0Record.DBIC(4).ToString & ","
-                            thisLine = thisLine & Trim(V8CB0Record.DBIS16(2)) & "," & Trim(V8CB1Record.DBIEstate32(1)) & "," & Trim(V8CB0Record.DBIS32(24)) & "," & Trim(V8CB1Record.DBISNote) & ","
-                            thisLine = thisLine & V8CB1Record.IEstateBool(3).ToString & "," & Trim(V8CB1Record.DBIS64Pic(2)) & "," & Trim(V8CB1Record.DBIS64Pic(3)) & "," & Trim(V8CB1Record.DBIS64Pic(4)) & ","
-                            thisLine = thisLine & Trim(V8CB1Record.DBIS64Pic(5)) & "," & tmpDate1 & "," & V8CB0Record.DBIL(1).ToString & "," & V8CB0Record.DBIC(11).ToString & ","
+                            thisLine = thisLine & Trim(V8CB0Record.DBIS16(2)) & "," & MacCsvField(V8CB1Record.DBIEstate32(1)) & "," & Trim(V8CB0Record.DBIS32(24)) & "," & Trim(V8CB1Record.DBISNote) & ","
+                            thisLine = thisLine & V8CB1Record.IEstateBool(3).ToString & "," & MacCsvField(V8CB1Record.DBIS64Pic(2)) & "," & MacCsvField(V8CB1Record.DBIS64Pic(3)) & "," & MacCsvField(V8CB1Record.DBIS64Pic(4)) & ","
+                            thisLine = thisLine & MacCsvField(V8CB1Record.DBIS64Pic(5)) & "," & tmpDate1 & "," & V8CB0Record.DBIL(1).ToString & "," & V8CB0Record.DBIC(11).ToString & ","
                             thisLine = thisLine & tmpDate3 & "," & V8CB1Record.IEstateBool(2).ToString & "," & Trim(V8CB0Record.DBIS32(1)) & "," & V8CB0Record.DB0Bool(1).ToString & ","
-                            thisLine = thisLine & V8CB0Record.DBIC(3).ToString & "," & Trim(V8CB1Record.DBIEstate32(2)) & "," & Trim(V8CB0Record.DBIS32(18)) & "," & V8CB0Record.DB0Bool(4).ToString & ","
+                            thisLine = thisLine & V8CB0Record.DBIC(3).ToString & "," & MacCsvField(V8CB1Record.DBIEstate32(2)) & "," & Trim(V8CB0Record.DBIS32(18)) & "," & V8CB0Record.DB0Bool(4).ToString & ","
                             thisLine = thisLine & V8CB0Record.DBIL(6).ToString & "," & V8CB0Record.DBIC(1).ToString & "," & tmpDate2 & "," & Trim(V8CB0Record.DBIS64(3)) & ","
-                            thisLine = thisLine & Trim(V8CB0Record.DBIS32(7)) & "," & V8CB0Record.DBIC(0).ToString & "," & V8CB0Record.DBIC(11).ToString & ", "
+                            thisLine = thisLine & MacCsvField(V8CB0Record.DBIS32(7)) & "," & V8CB0Record.DBIC(0).ToString & "," & V8CB0Record.DBIC(11).ToString & ", "
                             fileExpMob.WriteLine(thisLine)
                         Case "Grand Totals"
                             ProcGrandTotals(i)
@@ -859,7 +861,17 @@ Partial Public Class CollectionProcessing
                     ProcInventoryCode(I, "Present", "")
             End Select
         Catch ex As Exception
-
+            If fileExpMob IsNot Nothing Then
+                fileExpMob.Close()
+            End If
         End Try
     End Sub
+
+    Private Function MacCsvField(ByVal value As String) As String
+        Dim s As String = Trim(value)
+        s = s.Replace(Chr(10), "")
+        s = s.Replace(Chr(13), "")
+        s = s.Replace(Chr(44), Chr(59))
+        Return s.Replace(Chr(160), " ")
+    End Function
 End Class
