@@ -107,10 +107,10 @@ Partial Public Class CollectionProcessing
             For i1 = 0 To nextDir.Count - 1
                 MyGroupFolder = My.Computer.FileSystem.GetName(nextDir(i1))
 
-                ' GetFiles lists every file in the group folder with no extension filter, so each
+                ' GetFiles lists only the .cl8 files in the group folder, so each listed
                 ' file is treated as a collection. GblDataDirectory must end with a path
                 ' separator, because the folder name is appended to it directly.
-                nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\"))
+                nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.cl8"))
                 For j1 = 0 To nextFile.Count - 1
                     ' MainDir is rebuilt for each file because the database object is shared
                     ' across all groups.
@@ -160,14 +160,11 @@ Partial Public Class CollectionProcessing
 
                     ' Select appropriate Collection Header Screen for Specific type.
                     MyCollectibleType = Trim(V8CollectHeader.CollectibleTypeName)
-                    ' The area and the type are both set to "Coin" here and again below. The type
-                    ' name read from the header therefore does not choose the layout, and every
-                    ' collection takes the Coin branches of the Select Case blocks.
+                    ' The area is set to "Coin" here. The type name read from the header chooses
+                    ' the layout, and types outside the Coin area are skipped below.
                     AVUCollectibleType = "Coin"
 
                     ' Bypass Collectible Types not of Interest for now
-
-                    MyCollectibleType = "Coin"
 
                     ' Coin area accepts Coin and Casino Chip, and currency area accepts Paper
                     ' Money and Currency. A collection outside its area is skipped before its
@@ -529,8 +526,8 @@ Partial Public Class CollectionProcessing
                                 thisLine = "Coin" + "," + V8CollectDB.FileName + "," + MyGroupFolder + "," + V8CB0Record.DBIL(15).ToString + ","
                                 thisLine = thisLine + Trim(V8CB0Record.DBIS32(3)) + "," + Trim(V8CB0Record.DBIS8(1)) + "," + Trim(V8CB0Record.DBIS32(14)) + "," + Trim(V8CB0Record.DBIS128(1)) + ","
                                 thisLine = thisLine + Trim(V8CB0Record.DBIS32(28)) + "," + Trim(V8CB0Record.DBIS32(29)) + "," + Trim(V8CB0Record.DBIS32(5)) + "," + Trim(V8CB0Record.DBIS16(3)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS16(4)) + "," + Trim(V8CB0Record.DBIS16(5)) + "," + Trim(V8CB0Record.DBIS32(8)) + "," + Trim(V8CB0Record.DBIS8(4)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS8(5)) + "," + Trim(V8CB1Record.DBIS64Pic(0)) + "," + Trim(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIC(7).ToString + ","
+                                thisLine = thisLine + Trim(V8CB0Record.DBIS16(4)) + "," + Trim(V8CB0Record.DBIS16(5)) + "," + Trim(V8CB0Record.DBIS32(8)) + "," + MacCsvField(V8CB0Record.DBIS8(4)) + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS8(5)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(0)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIC(7).ToString + ","
                                 ' Runs of ", , ," write blank columns that hold the positions of
                                 ' later fields. Adding or removing one shifts every following
                                 ' column in the line.
@@ -539,10 +536,10 @@ Partial Public Class CollectionProcessing
                             Case "Currency", "Paper Money"
                                 ' Collectible-Area-ID Level Class
                                 thisLine = "Paper Money" + "," + V8CollectDB.FileName + "," + MyGroupFolder + "," + "1" + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(3)) + "," + Trim(V8CB0Record.DBIS12(1)) + "," + Trim(V8CB0Record.DBIS16(4)) + "," + Trim(V8CB0Record.DBIS128(2)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(28)) + "," + Trim(V8CB0Record.DBIS32(29)) + "," + Trim(V8CB0Record.DBIS32(9)) + "," + Trim(V8CB0Record.DBIS8(1)) + ","
+                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(3)) + "," + MacCsvField(V8CB0Record.DBIS12(1)) + "," + Trim(V8CB0Record.DBIS16(4)) + "," + MacCsvField(V8CB0Record.DBIS128(2)) + ","
+                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(28)) + "," + Trim(V8CB0Record.DBIS32(29)) + "," + MacCsvField(V8CB0Record.DBIS32(9)) + "," + Trim(V8CB0Record.DBIS8(1)) + ","
                                 thisLine = thisLine + "," + Trim(V8CB0Record.DBIS32(8)) + ",,,"
-                                thisLine = thisLine + "," + Trim(V8CB1Record.DBIS64Pic(0)) + "," + Trim(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIL(2).ToString + ","
+                                thisLine = thisLine + "," + MacCsvField(V8CB1Record.DBIS64Pic(0)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIL(2).ToString + ","
                                 thisLine = thisLine + ", , , ,"
                                 thisLine = thisLine + " , , , ,"
                             Case "Ancient Coin"
@@ -551,9 +548,9 @@ Partial Public Class CollectionProcessing
                                 ' Collectible-Area-ID Level Class
                                 thisLine = "Coin" + "," + V8CollectDB.FileName + "," + MyGroupFolder + "," + V8CB0Record.DBIL(15).ToString + ","
                                 thisLine = thisLine + Trim(V8CB0Record.DBIS64(2)) + "," + Trim(V8CB0Record.DBIS32(5)) + "," + Trim(V8CB0Record.DBIS32(6)) + "," + Trim(V8CB0Record.DBIS256(2)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS64(1)) + "," + Trim(V8CB0Record.DBIS64(3)) + "," + Trim(V8CB0Record.DBIS16(1)) + "," + Trim(V8CB0Record.DBIS16(3)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS16(4)) + "," + Trim(V8CB0Record.DBIS32(3)) + "," + Trim(V8CB0Record.DBIS32(8)) + "," + Trim(V8CB0Record.DBIS8(4)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS8(5)) + "," + Trim(V8CB1Record.DBIS64Pic(0)) + "," + Trim(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIC(7).ToString + ","
+                                thisLine = thisLine + Trim(V8CB0Record.DBIS64(1)) + "," + Trim(V8CB0Record.DBIS64(3)) + "," + MacCsvField(V8CB0Record.DBIS16(1)) + "," + Trim(V8CB0Record.DBIS16(3)) + ","
+                                thisLine = thisLine + Trim(V8CB0Record.DBIS16(4)) + "," + Trim(V8CB0Record.DBIS32(3)) + "," + Trim(V8CB0Record.DBIS32(8)) + "," + MacCsvField(V8CB0Record.DBIS8(4)) + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS8(5)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(0)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(1)) + "," + V8CB0Record.DBIC(7).ToString + ","
                                 thisLine = thisLine + V8CB0Record.DBIC(8).ToString + ", , , ,"
                                 thisLine = thisLine + " , , , ,"
                         End Select
@@ -562,19 +559,19 @@ Partial Public Class CollectionProcessing
                         ' their first two lines and differ only in what follows DBIL(5).
                         Select Case MyCollectibleType
                             Case "Coin"
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(11)) + "," + Trim(V8CB0Record.DBIS32(13)) + "," + Trim(V8CB0Record.DBIS32(12)) + "," + Trim(V8CB0Record.DBIS8(2)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS8(3)) + "," + Trim(V8CB0Record.DBIS16(1)) + "," + Trim(V8CB0Record.DBIS8(6)) + "," + V8CB0Record.DBIL(4).ToString + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS32(11)) + "," + MacCsvField(V8CB0Record.DBIS32(13)) + "," + MacCsvField(V8CB0Record.DBIS32(12)) + "," + Trim(V8CB0Record.DBIS8(2)) + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS8(3)) + "," + MacCsvField(V8CB0Record.DBIS16(1)) + "," + MacCsvField(V8CB0Record.DBIS8(6)) + "," + V8CB0Record.DBIL(4).ToString + ","
                                 thisLine = thisLine + V8CB0Record.DBIL(5).ToString + ", , , ,"
                                 thisLine = thisLine + " ," + V8CB0Record.DB0Bool(2).ToString + "," + V8CB0Record.DB0Bool(13).ToString + "," + V8CB0Record.DB0Bool(7).ToString + ","
                             Case "Casino Chip"
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(11)) + "," + Trim(V8CB0Record.DBIS32(13)) + "," + Trim(V8CB0Record.DBIS32(12)) + "," + Trim(V8CB0Record.DBIS8(2)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS8(3)) + "," + Trim(V8CB0Record.DBIS16(1)) + "," + Trim(V8CB0Record.DBIS8(6)) + "," + V8CB0Record.DBIL(4).ToString + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS32(11)) + "," + MacCsvField(V8CB0Record.DBIS32(13)) + "," + MacCsvField(V8CB0Record.DBIS32(12)) + "," + Trim(V8CB0Record.DBIS8(2)) + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS8(3)) + "," + MacCsvField(V8CB0Record.DBIS16(1)) + "," + MacCsvField(V8CB0Record.DBIS8(6)) + "," + V8CB0Record.DBIL(4).ToString + ","
                                 thisLine = thisLine + V8CB0Record.DBIL(5).ToString + "," + Trim(V8CB0Record.DBIS64(1)) + "," + Trim(V8CB0Record.DBIS64(2)) + "," + Trim(V8CB0Record.DBIS256(2)) + ","
                                 thisLine = thisLine + " ," + V8CB0Record.DB0Bool(2).ToString + "," + V8CB0Record.DB0Bool(13).ToString + "," + V8CB0Record.DB0Bool(7).ToString + ","
                             Case "Paper Money", "Currency"
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS32(11)) + "," + Trim(V8CB0Record.DBIS32(12)) + "," + Trim(V8CB0Record.DBIS32(13)) + "," + Trim(V8CB0Record.DBIS16(3)) + ","
-                                thisLine = thisLine + Trim(V8CB0Record.DBIS16(8)) + "," + Trim(V8CB0Record.DBIS32(15)) + "," + Trim(V8CB0Record.DBIS16(7)) + "," + Trim(V8CB0Record.DBIS32(10)) + ","
-                                thisLine = thisLine + "," + Trim(V8CB0Record.DBIS16(6)) + ",,,"
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS32(11)) + "," + MacCsvField(V8CB0Record.DBIS32(12)) + "," + MacCsvField(V8CB0Record.DBIS32(13)) + "," + Trim(V8CB0Record.DBIS16(3)) + ","
+                                thisLine = thisLine + MacCsvField(V8CB0Record.DBIS16(8)) + "," + MacCsvField(V8CB0Record.DBIS32(15)) + "," + MacCsvField(V8CB0Record.DBIS16(7)) + "," + MacCsvField(V8CB0Record.DBIS32(10)) + ","
+                                thisLine = thisLine + "," + MacCsvField(V8CB0Record.DBIS16(6)) + ",,,"
                                 thisLine = thisLine + " , , , ,"
                             Case "Ancient Coin"
 
@@ -582,14 +579,13 @@ Partial Public Class CollectionProcessing
 
                         ' PDate3 comes from a different field per type. For coins it is DBIS12(3),
                         ' which was already cleaned above. For paper money it is DBIS16(1), which
-                        ' only gets its no-break spaces replaced here and is trimmed where it is
-                        ' written.
+                        ' is cleaned here.
                         Select Case MyCollectibleType
                             Case "Coin", "Casino Chip"
                                 PDate3 = Trim(V8CB0Record.DBIS12(3))
                                 PDate3 = PDate3.Replace(Chr(160), " ")
                             Case "Paper Money", "Currency"
-                                PDate3 = V8CB0Record.DBIS16(1)
+                                PDate3 = MacCsvField(V8CB0Record.DBIS16(1))
                                 PDate3 = PDate3.Replace(Chr(160), " ")
                             Case "Ancient Coin"
                         End Select
@@ -604,15 +600,15 @@ Partial Public Class CollectionProcessing
                         thisLine = thisLine + Trim(V8CB0Record.DBIS32(2)) + "," + Trim(V8CB0Record.DBIS32(6)) + "," + Trim(V8CB0Record.DBIS32(4)) + "," + V8CB0Record.DBIL(0).ToString + ","
                         thisLine = thisLine + Trim(V8CB0Record.DBIS32(25)) + "," + V8CB0Record.DBIC(2).ToString + "," + Trim(V8CB0Record.DBIS256(1)) + "," + Trim(V8CB1Record.DBISNotePlus) + ","
                         thisLine = thisLine + V8CB1Record.IEstateBool(0).ToString + "," + Trim(PDate3) + "," + Trim(V8CB1Record.DBIEstate32(0)) + "," + V8CB0Record.DBIC(4).ToString + ","
-                        thisLine = thisLine + Trim(V8CB0Record.DBIS16(2)) + "," + Trim(V8CB1Record.DBIEstate32(1)) + "," + Trim(V8CB0Record.DBIS32(24)) + "," + Trim(V8CB1Record.DBISNote) + ","
-                        thisLine = thisLine + V8CB1Record.IEstateBool(3).ToString + "," + Trim(V8CB1Record.DBIS64Pic(2)) + "," + Trim(V8CB1Record.DBIS64Pic(3)) + "," + Trim(V8CB1Record.DBIS64Pic(4)) + ","
-                        thisLine = thisLine + Trim(V8CB1Record.DBIS64Pic(5)) + "," + PDate + "," + V8CB0Record.DBIL(1).ToString + "," + V8CB0Record.DBIC(11).ToString + ","
+                        thisLine = thisLine + Trim(V8CB0Record.DBIS16(2)) + "," + MacCsvField(V8CB1Record.DBIEstate32(1)) + "," + Trim(V8CB0Record.DBIS32(24)) + "," + Trim(V8CB1Record.DBISNote) + ","
+                        thisLine = thisLine + V8CB1Record.IEstateBool(3).ToString + "," + MacCsvField(V8CB1Record.DBIS64Pic(2)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(3)) + "," + MacCsvField(V8CB1Record.DBIS64Pic(4)) + ","
+                        thisLine = thisLine + MacCsvField(V8CB1Record.DBIS64Pic(5)) + "," + PDate + "," + V8CB0Record.DBIL(1).ToString + "," + V8CB0Record.DBIC(11).ToString + ","
                         thisLine = thisLine + PDate2 + "," + V8CB1Record.IEstateBool(2).ToString + "," + Trim(V8CB0Record.DBIS32(1)) + "," + V8CB0Record.DB0Bool(1).ToString + ","
-                        thisLine = thisLine + V8CB0Record.DBIC(3).ToString + "," + Trim(V8CB1Record.DBIEstate32(2)) + "," + Trim(V8CB0Record.DBIS32(18)) + "," + V8CB0Record.DB0Bool(4).ToString + ","
+                        thisLine = thisLine + V8CB0Record.DBIC(3).ToString + "," + MacCsvField(V8CB1Record.DBIEstate32(2)) + "," + Trim(V8CB0Record.DBIS32(18)) + "," + V8CB0Record.DB0Bool(4).ToString + ","
                         thisLine = thisLine + V8CB0Record.DBIL(6).ToString + "," + V8CB0Record.DBIC(1).ToString + "," + IssueYear + "," + Trim(V8CB0Record.DBIS64(3)) + ","
                         ' The line ends with a comma and a space, so each line has one more
                         ' trailing column after DBIC(11).
-                        thisLine = thisLine + Trim(V8CB0Record.DBIS32(7)) + "," + V8CB0Record.DBIC(0).ToString + "," + V8CB0Record.DBIC(11).ToString + ", "
+                        thisLine = thisLine + Trim(V8CB0Record.DBIS32(7)).Replace(vbLf, "").Replace(vbCr, "").Replace(",", ";").Replace(Chr(160), " ") + "," + V8CB0Record.DBIC(0).ToString + "," + V8CB0Record.DBIC(11).ToString + ", "
                         ' fileExpMob must already be open for writing before this routine is
                         ' called.
                         fileExpMob.WriteLine(thisLine)
@@ -644,14 +640,17 @@ Partial Public Class CollectionProcessing
                 Next j1  ' All Collections
             Next i1 ' All Groups
 
-            ' Only fileExpMob is closed here, once, after every group has been processed.
+            ' On success fileExpMob is closed here, once, after every group has been processed.
             fileExpMob.Close()
 
             ' The form closes itself once the export has finished.
             Me.Close()
 
         Catch ex As Exception
-
+            If fileExpMob IsNot Nothing Then
+                fileExpMob.Close()
+            End If
+            MsgBox("Export stopped: " + ex.Message)
         End Try
 
     End Sub
