@@ -28,11 +28,13 @@ Partial Public Class CollectionProcessing
                 ' uncomputed.
                 If UDSCollectible.Rows(X).GetCellValue(0) = 17 Then
                     Y = 0
+                    Z9 = 0
                     For Z = 0 To 3
                         If UDSCollectible.Rows(X).GetCellValue(9 + Z) = True Then
                             tempVals(Z) = UDSCollectible.Rows(X).GetCellValue(2 + Z)
                         Else
                             LinkWorkField = Trim(UDSCollectible.Rows(X).GetCellValue(13 + Z))
+                            tempVals(Z) = 0
                             ' An operand that is not a constant names another field in column 1.
                             ' The first row with that name supplies the value, read from the store
                             ' that matches its type (1, 2 or 17) at the slot given in column 17.
@@ -329,7 +331,7 @@ Partial Public Class CollectionProcessing
                                 End If
                             End If
                             'Need for repair at end?
-                            If MyStartNum < V8CB0Record.DBIL(0) Then
+                            If MyStartNum <= V8CB0Record.DBIL(0) Then
                                 MyStartNum = V8CB0Record.DBIL(0) + 1
                             End If
                         Case "U"    'Change for all
