@@ -352,8 +352,8 @@ Partial Public Class CollectionProcessing
               ' string.
               UDSGraph.Rows(I).SetCellValue(1, ReturnValue)
               UDSResults.Rows(I).SetCellValue(3, Format(ReturnValue, "#0.00%"))
-              ' The column shows tempQtys as stored, the summed years for the seller.
-              UDSResults.Rows(I).SetCellValue(4, Format(tempQtys(I), "#0"))
+              ' The column shows the summed years for the seller divided by the records counted.
+              UDSResults.Rows(I).SetCellValue(4, Format(If(tempQtysD(I) > 0, tempQtys(I) / tempQtysD(I), 0), "#0"))
 
 
             Next I
