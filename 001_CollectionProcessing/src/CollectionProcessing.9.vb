@@ -17,16 +17,19 @@ Partial Public Class CollectionProcessing
 
     ''' <summary>
     ''' This works on the mode in MyAnalyzerFunction ("Display", "Print" or "Graph") and the form
-    ''' title. Titles must match the strings below exactly. An unmatched mode or title leaves every
-    ''' chart hidden and does nothing else.
+    ''' title. Titles must match the strings below exactly. An unmatched mode or title does nothing
+    ''' else; outside "Print" it leaves every chart hidden.
     ''' </summary>
     Private Sub UBAnalyze()
         Try
-            ' Every chart is hidden first, so at most the one chosen below is shown afterwards.
-            UChart.Visible = False
-            UChartLine.Visible = False
-            UChartBar.Visible = False
-            UChartEstate.Visible = False
+            ' Outside printing every chart is hidden first, so at most the one chosen below is shown
+            ' afterwards. Printing reads which chart is on screen, so it leaves them as they are.
+            If MyAnalyzerFunction <> "Print" Then
+                UChart.Visible = False
+                UChartLine.Visible = False
+                UChartBar.Visible = False
+                UChartEstate.Visible = False
+            End If
 
             Select Case MyAnalyzerFunction
 
@@ -67,7 +70,7 @@ Partial Public Class CollectionProcessing
                         End Select
                     Catch ex As Exception
                         Dim errorMessage As String = ex.Message
-                        errorMessage = errorMessage
+                        System.Windows.Forms.MessageBox.Show(errorMessage)
 
                     End Try
 
@@ -192,7 +195,7 @@ Partial Public Class CollectionProcessing
                                         If Trim(UDSCollections.Rows(j).GetCellValue(0)) = Trim(UDSResults.Rows(i).GetCellValue(0)) Then
                                             If UDSCollections.Rows(j).GetCellValue(1) = True Then
                                                 For k As Integer = (i + 1) To (i + 3)
-                                                    Dim DontShowTotal As Boolean = False
+                                                    Dim DontShowTotal As Boolean = True
                                                     If DontShowTotal = True Then
                                                         If FirstTime = True Then
                                                             FirstTime = False
@@ -221,7 +224,7 @@ Partial Public Class CollectionProcessing
 
             End Select
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
