@@ -27,7 +27,7 @@ Partial Public Class CollectionProcessing
              Not (Trim(MyCollectibleType) = "Paper Money")) And Mode = "Apply Value Update" Then Exit Sub
             Dim LastYear As Long, LastMonth As Long
             Dim CurYear As Long, CurMonth As Long
-            Dim LotVal2 As Decimal
+            Dim LotVal2 As Decimal = V8CB0Record.DBICCalc(IndexLotValue)
             Dim DenomVal As String, CoinAge As String, CoinWeight As String
             Dim NewSets As DBSupportV8.ValueDB.ValueSetsRecord
 
@@ -94,8 +94,8 @@ Partial Public Class CollectionProcessing
                 If V8CB0Record.DB0Bool(IndexSold) = False Then nSold = 0
                 Dim ItemQty As Long
 
-                ' A negative quantity index means a count of 1. This count is used only for
-                ' the bullion totals.
+                ' A negative quantity index means a count of 1. This count is used for the
+                ' bullion totals and the lot value.
                 If IndexQty >= 0 Then
                     ItemQty = V8CB0Record.DBIL(IndexQty)
                 Else
@@ -119,8 +119,8 @@ Partial Public Class CollectionProcessing
                 ' DBIS16. Coins pass field 15 and read grade with DBIS12.
                 If (MyCollectibleType = "Currency" Or MyCollectibleType = "Paper Money") And Mode = "Apply Value Update" Then
                     ' The lot value is saved before it is recomputed, so the value change is
-                    ' new minus old. In modes other than "Apply Value Update" this stays 0, so
-                    ' the change written below equals the whole lot value.
+                    ' new minus old. In modes other than "Apply Value Update" it keeps the lot
+                    ' value read at the start, so the change written below is new minus old.
                     LotVal2 = V8CB0Record.DBICCalc(IndexLotValue)
                     DenomVal = V8CB0Record.DBIS32(IndexDenomination)
                     .CurrentCollectible = Trim(MyCollectibleType)
@@ -241,7 +241,7 @@ Partial Public Class CollectionProcessing
 
 
                 ' reset to full multi qty
-                V8CB0Record.DBICCalc(IndexLotValue) = V8CB0Record.DBIC(IndexUnitValue) * V8CB0Record.DBIL(IndexQty) * TmpQty ' IndexQty changed the way this shows up giving overall total value.
+                V8CB0Record.DBICCalc(IndexLotValue) = V8CB0Record.DBIC(IndexUnitValue) * ItemQty * TmpQty ' IndexQty changed the way this shows up giving overall total value.
                 ' The lot value just stored is unit value × quantity × units, for example 5.00
                 ' × 2 × 10 = 100.00. It is added to a running total that this method never
                 ' resets.
