@@ -102,8 +102,8 @@ Public Class CVCollect
         V8CollHdrRecord.CollectTotals = New Double(31) {}
         V8CollHdrRecord.CollectParameters = New String(31) {}
 
-        ' Any exception from here on ends the conversion without a message. No further event is
-        ' raised, later files are skipped, and files already written stay in place.
+        ' Any exception from here on ends the conversion and shows the conversion error message. No
+        ' further event is raised, later files are skipped, and files already written stay in place.
         Try
             ' A stop at or below the start gives a range of 1, so progress stays at or just above
             ' PercentStart.
@@ -506,6 +506,7 @@ Public Class CVCollect
             End Select
 
         Catch ex As Exception
+            errSM.DisplayMsg(15, 0)
         End Try
 
 
@@ -515,8 +516,8 @@ Public Class CVCollect
         Dim DBWk As String
         Dim J As Long
 
-        ' An exception while reading or copying ends this record's copy early. The caller still
-        ' passes the shared records to AddRec afterwards.
+        ' An exception while reading or copying ends this record's copy early and is passed on to
+        ' ConvertCollect, so the shared records are not passed to AddRec afterwards.
         Try
 
             V7CollectDB.DBFileGet(nRec)
@@ -572,10 +573,10 @@ Public Class CVCollect
                                 V8CB0Record.DB0Date(K) = DBWk
                             End If
                         Else
-                            V8CB0Record.DB0Date(K) = "12/30/1899"
+                            V8CB0Record.DB0Date(K) = #12/30/1899#
                         End If
                     Else
-                        V8CB0Record.DB0Date(K) = "12/30/1899"
+                        V8CB0Record.DB0Date(K) = #12/30/1899#
                     End If
                     V8CB0Record.DB0Bool(K) = V7CB0Record.DB0Bool(K)
                     ' Slot 3 takes the old slot 4, and slot 4 is set to 0. The old slot 3 value is
@@ -666,6 +667,7 @@ Public Class CVCollect
             Next K
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     ''' <summary>
