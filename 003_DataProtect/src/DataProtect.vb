@@ -62,7 +62,9 @@ Public Class DataProtect
             OpenFileDialog.InitialDirectory = GblMainDirectory & "MyData\" & MyGroupFolder & "\"
             ' The wildcard file name acts as the dialog's filter, so only .cl8 files are listed.
             OpenFileDialog.FileName = "*.cl8"
-            OpenFileDialog.ShowDialog()
+            If OpenFileDialog.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+               Exit Sub
+            End If
             ULFolder.Text = OpenFileDialog.FileName
             UBStartBack.Enabled = True
          Else
@@ -156,18 +158,18 @@ Public Class DataProtect
                End If
                MsgBox("When you click on OK, the Pack n Go will begin. It will take 5-10 minutes, do not interrupt!")
                ' ThrowException turns a cancel in the copy dialog into an exception, which the
-               ' handler below reports as lack of space.
+               ' handler below reports.
                My.Computer.FileSystem.CopyDirectory(MySourcePath, MyDestPath, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.ThrowException)
-               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\CAUnPack.exe", DestDrive & "CAUnPack.exe")
-               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Shared.v9.1.dll", DestDrive & "Infragistics2.Shared.v9.1.dll")
-               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Win.Misc.v9.1.dll", DestDrive & "Infragistics2.Win.Misc.v9.1.dll")
-               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Win.v9.1.dll", DestDrive & "Infragistics2.Win.v9.1.dll")
-               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Interop.IWshRuntimeLibrary.dll", DestDrive & "Interop.IWshRuntimeLibrary.dll")
+               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\CAUnPack.exe", DestDrive & "CAUnPack.exe", True)
+               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Shared.v9.1.dll", DestDrive & "Infragistics2.Shared.v9.1.dll", True)
+               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Win.Misc.v9.1.dll", DestDrive & "Infragistics2.Win.Misc.v9.1.dll", True)
+               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Infragistics2.Win.v9.1.dll", DestDrive & "Infragistics2.Win.v9.1.dll", True)
+               My.Computer.FileSystem.CopyFile(MySourcePath & "PackGo" & "\Interop.IWshRuntimeLibrary.dll", DestDrive & "Interop.IWshRuntimeLibrary.dll", True)
 
                UPBFiles.Visible = False
                MsgBox("Pack n Go Successful")
             Catch ex As Exception
-               MsgBox("Pack n Go Incomplete, insufficient space on memory stick")
+               MsgBox("Pack n Go Incomplete: " & ex.Message)
             End Try
 
 
@@ -204,7 +206,11 @@ Public Class DataProtect
                   My.Computer.FileSystem.CopyFile(ULFolder.Text, MyDestPath)
                   RaiseEvent UpdateGroups(ULFolder.Text)
                Catch ex As Exception
-                  MsgBox("File already exists, cannot restore the file, delete the older version first, before attempting a restore!")
+                  If My.Computer.FileSystem.FileExists(MyDestPath) Then
+                     MsgBox("File already exists, cannot restore the file, delete the older version first, before attempting a restore!")
+                  Else
+                     MsgBox("Cannot restore the file: " & ex.Message)
+                  End If
                End Try
             Else
                MsgBox("Source and Destination are the same - cannot copy the file")
@@ -253,6 +259,7 @@ Public Class DataProtect
                ' Empty when the data directory has no named last folder, e.g. a drive root.
                If TempString = "" Then
                   MsgBox("Invalid User Directory, backup cancelled")
+                  UPBFiles.Visible = False
                   Exit Sub
                End If
                My.Computer.FileSystem.CopyDirectory(GblDataDirectory, MyDestPath & "\" & TempString)
