@@ -53,12 +53,15 @@ Public Class AutoHelpDB
 	Public Sub AddRec(ByVal SAutoHelpDBRec As AutoHelpDBRecord)
 		AssignedFileNum = FreeFile
 		FileOpen(AssignedFileNum, MainDir & (Trim(CStr(FileName)) & Trim(CStr(FileExt))), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
-		' The new record goes into slot DBNumRecords before the count rises, and record 1 is then
-		' rewritten so the stored header carries the new count.
-		FilePut(AssignedFileNum, SAutoHelpDBRec, DBInfo.DBNumRecords)
-		DBInfo.DBNumRecords = DBInfo.DBNumRecords + 1
-		FilePut(AssignedFileNum, DBInfo, 1)
-		FileClose(AssignedFileNum)
+		Try
+			' The new record goes into slot DBNumRecords before the count rises, and record 1 is then
+			' rewritten so the stored header carries the new count.
+			FilePut(AssignedFileNum, SAutoHelpDBRec, DBInfo.DBNumRecords)
+			DBInfo.DBNumRecords = DBInfo.DBNumRecords + 1
+			FilePut(AssignedFileNum, DBInfo, 1)
+		Finally
+			FileClose(AssignedFileNum)
+		End Try
 	End Sub
 	
 	
