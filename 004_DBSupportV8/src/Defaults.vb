@@ -498,6 +498,8 @@ Public Class Defaults
 
             FileClose(AssignedFileNum)
 
+            Status = True
+
         Catch ex As Exception
 
             Status = False
@@ -870,13 +872,13 @@ Public Class Defaults
                 ' in consecutive slots. AddRec reports failure only through Status, not by
                 ' throwing.
                 AddRec(MyDefaultDBRec)
-                AddRec(MyDefaultDBRec)
+                If Status Then AddRec(MyDefaultDBRec)
 
                 FileClose(AFNum)
                 ' The old file is deleted only when the open and the read above completed without
-                ' throwing. If either of them fails, the catch closes the handle and UserPrefs.ms8
-                ' is left in place.
-                Kill(MainDir & "UserPrefs.ms8")
+                ' throwing and both writes to the new file succeeded. Otherwise UserPrefs.ms8 is
+                ' left in place.
+                If Status Then Kill(MainDir & "UserPrefs.ms8")
             Next
 
         Catch ex As Exception
