@@ -247,7 +247,10 @@ Public Class ListFormatDB
             ' record that was not written.
             FilePut(AssignedFileNum, DBInfo, 1)
             FileClose(AssignedFileNum)
+            Status = True
         Catch ErrorObj As Exception
+            Status = False
+            FileClose(AssignedFileNum)
         End Try
     End Sub
     
@@ -260,7 +263,10 @@ Public Class ListFormatDB
             DBInfo.DBNumRecords += 1
             FilePut(AssignedFileNum, DBInfo, 1)
             FileClose(AssignedFileNum)
+            Status = True
         Catch ErrorObj As Exception
+            Status = False
+            FileClose(AssignedFileNum)
         End Try
     End Sub
     
