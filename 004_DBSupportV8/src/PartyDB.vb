@@ -68,6 +68,7 @@ Public Class PartyDB
     End Sub
 
     Public Sub AddRec(ByVal SPartyDBRec As PartyDBRecord)
+        Try
         AssignedFileNum = FreeFile()
         FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
         ' The new record goes into slot DBNumRecords, so the count also serves as the next free
@@ -79,6 +80,11 @@ Public Class PartyDB
         FilePut(AssignedFileNum, DBInfo, 1)
 
         FileClose(AssignedFileNum)
+            Status = True
+        Catch ex As Exception
+            Status = False
+            FileClose(AssignedFileNum)
+        End Try
     End Sub
 
     Public Sub DBFileGet(ByVal RecNum As Long)
@@ -131,6 +137,7 @@ Public Class PartyDB
             DBInfo.DBNumRecords = DBInfo.DBNumRecords - 1
             FilePut(AssignedFileNum, DBInfo, 1)
             FileClose(AssignedFileNum)
+            Status = True
 
         Catch ex As Exception
             Status = False
