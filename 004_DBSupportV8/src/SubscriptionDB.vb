@@ -75,12 +75,15 @@ Public Class SubscriptionDB
     Public Sub AddRec(ByVal SSubscriptionDBRec As SubscriptionDBRecord)
         AssignedFileNum = FreeFile()
         FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Shared, RecordLength:=RealRecLength)
-        ' There is no Try here, so a failure reaches the caller and Status is left as it was. The
+        ' There is no Catch here, so a failure reaches the caller and Status is left as it was. The
         ' count is raised only after the record is written.
-        FilePut(AssignedFileNum, SSubscriptionDBRec, DBInfo.DBNumRecords)
-        DBInfo.DBNumRecords = CInt(DBInfo.DBNumRecords + 1)
-        FilePut(AssignedFileNum, DBInfo, 1)
-        FileClose(AssignedFileNum)
+        Try
+            FilePut(AssignedFileNum, SSubscriptionDBRec, DBInfo.DBNumRecords)
+            DBInfo.DBNumRecords = CInt(DBInfo.DBNumRecords + 1)
+            FilePut(AssignedFileNum, DBInfo, 1)
+        Finally
+            FileClose(AssignedFileNum)
+        End Try
 
     End Sub
     Public Sub DBFileGet(ByVal RecNum As Long)
