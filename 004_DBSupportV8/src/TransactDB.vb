@@ -55,11 +55,14 @@ Public Class TransactDB
         FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, Access:=OpenAccess.Default, Share:=OpenShare.Shared, RecordLength:=RealRecLength)
         ' The entry goes into the slot numbered by the current count. The count is then advanced
         ' and the header rewritten, so the next add uses the following slot.
-        FilePut(AssignedFileNum, STransactDBRec, DBInfo.DBNumRecords)
+        Try
+            FilePut(AssignedFileNum, STransactDBRec, DBInfo.DBNumRecords)
 
-        DBInfo.DBNumRecords = DBInfo.DBNumRecords + 1
-        FilePut(AssignedFileNum, DBInfo, 1)
-        FileClose(AssignedFileNum)
+            DBInfo.DBNumRecords = DBInfo.DBNumRecords + 1
+            FilePut(AssignedFileNum, DBInfo, 1)
+        Finally
+            FileClose(AssignedFileNum)
+        End Try
     End Sub
     Public Sub DBFileGet(ByVal RecNum As Long)
         Try
