@@ -244,10 +244,12 @@ Public Class V5DB0
 			End If
 			MyV5CB0DBRec.DBIS32(ndx) = ""
 		Next ndx
+		MyV5CB0DBRec.DB0Type = 0
 		MyV5CB1DBRec.DB1Continue = 0
 		MyV5CB1DBRec.DB1Type = 0
 		MyV5CB1DBRec.DBISNote = ""
 		MyV5CB1DBRec.DBISNotePlus = ""
+		MyV5CB1DBRec.DBIS1024(0) = ""
 		MyV5CB1DBRec.DBIS1024(1) = ""
 		MyV5CB1DBRec.DBIS1024(2) = ""
 
@@ -603,7 +605,7 @@ Public Class V5DB0
 		ByVal CoinPic0 As String, _
 		ByVal CoinPic1 As String, _
 		ByVal CoinDesigner As String) As Boolean
-		' The result is set True here and never changed, so it is True even when the write fails.
+		' The result is set True here and becomes False when the write fails.
 		AddUniqueRecord = True
 		Try
 			AssignedFileNum = FreeFile()
@@ -669,6 +671,8 @@ Public Class V5DB0
 			FilePut(AssignedFileNum, DBInfo, 1)
 			FileClose(AssignedFileNum)
 		Catch ex As Exception
+			AddUniqueRecord = False
+			errSM.DisplayMsg(19, 0)
 			FileClose(AssignedFileNum)
 		End Try
 
@@ -708,6 +712,7 @@ Public Class V5DB0
 				MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, _
 				OpenAccess.Default, OpenShare.Shared, RealRecLength)
 			FileGet(AssignedFileNum, MyV5CB0DBRec, recNum)
+			FileGet(AssignedFileNum, MyV5CB1DBRec, recNum + 1)
 			If (CoinCost > 0) Then
 				MyV5CB0DBRec.DBIC(2) = CoinCost
 			End If
