@@ -322,6 +322,15 @@ Out1:
                 End If
 
             Catch ex As Exception
+                NoGSRecordFound = False
+                Try
+                    For i = 0 To 32
+                        MyValueDBRecGS.ValueGrades(1, i) = 0
+                        MyValueDBRecGS.ValueVals(0, i) = 0
+                        MyValueDBRecGS.ValueVals(1, i) = 0
+                    Next i
+                Catch
+                End Try
             End Try
 
 
@@ -444,6 +453,12 @@ SkipUS2:
 
 
                         NoCtOfDate = EqualGrade(ValueGradeS)
+
+                        If GSRecordFound = False Then
+                            For i = 1 To 32
+                                MyValueDBRec.ValueGrades(MyValueDBRec.ValueLatestQuarter, i) = 0
+                            Next i
+                        End If
 
                         If MyGreysheetActive = True Then
                             Dim MyGotSlab As Boolean
