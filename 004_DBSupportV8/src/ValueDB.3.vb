@@ -74,9 +74,8 @@ Partial Public Class ValueDB
         ReDim MyValueDBRecGS.ValueGrades(4, 32)     'Values by grades per collectible
         ReDim MyValueDBRecGS.ValueVals(4, 32)       'Values by collectible per grades
         ReDim MyValueDBRecGS.ValueSpec(4, 32)       'Values by grades per collectible
-        ' The length is taken from MyValueDBRec, which has the same ValueDBRecord type as the
-        ' GS record.
-        RealRecLength = Len(MyValueDBRec)
+        ' The length is taken from MyValueDBRecGS, which has just been sized above.
+        RealRecLength = Len(MyValueDBRecGS)
         If FileName = "" Then FileName = "Generic"
         If InitDB(AssignedFileNum, 3, DBInfo.Version, True) Then
             Status = True
@@ -284,9 +283,9 @@ Partial Public Class ValueDB
         Try
             If TryCoinNumber Then
                 CoinNumber = (nUnique - (nUnique Mod 4194304)) / 4194304
-                ' Only 1 to 158 are tried here. An empty or "reserved" entry falls through to
+                ' Only 1 to 159 are tried here. An empty or "reserved" entry falls through to
                 ' the name search.
-                If CoinNumber > 0 And CoinNumber < 159 Then
+                If CoinNumber > 0 And CoinNumber < 160 Then
                     GetDatabaseFileName = Trim(gblCoinNumNames(CoinNumber))
                     If GetDatabaseFileName <> "" And GetDatabaseFileName <> "reserved" Then
                         Exit Function
