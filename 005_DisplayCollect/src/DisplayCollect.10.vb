@@ -191,12 +191,12 @@ Partial Public Class DisplayCollect
                             ColumnHeads(MyCollectNum + 1) = VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))
                         End If
                         ' The value 1234567 displays as 1,234,567.
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = "#,##0"
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = "#,##0"
                         If V8ListingRecord.RepTotalsOnly = True Then
                             ' A column total is added only when the layout is set to totals. The
                             ' footer and the new summary, which is the last one at Count - 1, all
                             ' take RepColors(2).
-                            UltraGrid1.DisplayLayout.Bands(0).Summaries.Add(Infragistics.Win.UltraWinGrid.SummaryType.Sum, UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+                            UltraGrid1.DisplayLayout.Bands(0).Summaries.Add(Infragistics.Win.UltraWinGrid.SummaryType.Sum, UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
                             UltraGrid1.DisplayLayout.Override.SummaryFooterAppearance.BackColor = Color.FromArgb(V8ListingRecord.RepColors(2))
                             UltraGrid1.DisplayLayout.Override.SummaryFooterAppearance.BorderColor = Color.FromArgb(V8ListingRecord.RepColors(2))
                             UltraGrid1.DisplayLayout.Bands(0).Summaries(UltraGrid1.DisplayLayout.Bands(0).Summaries.Count - 1).Appearance.BorderColor = Color.FromArgb(V8ListingRecord.RepColors(2))
@@ -211,11 +211,11 @@ Partial Public Class DisplayCollect
                             UDSCollect.Band.Columns.Add(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum)), GetType(Date))
                             ColumnHeads(MyCollectNum + 1) = VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))
                         End If
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = "M/dd/yyyy"
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = "M/dd/yyyy"
                         ' Emptied date cells store Nothing and display blank instead of a null
                         ' placeholder.
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Nullable = Infragistics.Win.UltraWinGrid.Nullable.[Nothing]
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).NullText = ""
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Nullable = Infragistics.Win.UltraWinGrid.Nullable.[Nothing]
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).NullText = ""
                     Case 2, 17  'money/dbl
                         If UDSCollect.Band.Columns.Exists(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))) Then
                             UDSCollect.Band.Columns.Add(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum)) & "2", GetType(Decimal))
@@ -229,16 +229,16 @@ Partial Public Class DisplayCollect
                         ' no suffix, 1234.5 becomes $1,234.50.
                         Select Case V8ListingRecord.RepPLFormat(MyCollectNum)
                             Case 0
-                                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = "#,##0"
+                                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = "#,##0"
                             Case 1
-                                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = "#0.00%"
+                                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = "#0.00%"
                             Case 3 'false money no decimal 
-                                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = "#,##0"
+                                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = "#,##0"
                             Case Else  'money w/decimal
-                                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Format = VB.Trim(DBPrefRec.DefPrefix) & "#,##0.00" & VB.Trim(DBPrefRec.DefSuffix)
+                                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Format = VB.Trim(DBPrefRec.DefPrefix) & "#,##0.00" & VB.Trim(DBPrefRec.DefSuffix)
                         End Select
                         If V8ListingRecord.RepTotalsOnly = True Then
-                            UltraGrid1.DisplayLayout.Bands(0).Summaries.Add(Infragistics.Win.UltraWinGrid.SummaryType.Sum, UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+                            UltraGrid1.DisplayLayout.Bands(0).Summaries.Add(Infragistics.Win.UltraWinGrid.SummaryType.Sum, UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
                             UltraGrid1.DisplayLayout.Override.SummaryFooterAppearance.BackColor = Color.FromArgb(V8ListingRecord.RepColors(2))
                             UltraGrid1.DisplayLayout.Override.SummaryFooterAppearance.BorderColor = Color.FromArgb(V8ListingRecord.RepColors(2))
                             UltraGrid1.DisplayLayout.Bands(0).Summaries(UltraGrid1.DisplayLayout.Bands(0).Summaries.Count - 1).Appearance.BorderColor = Color.FromArgb(V8ListingRecord.RepColors(2))
@@ -267,26 +267,26 @@ Partial Public Class DisplayCollect
                         End If
 
                 End Select
-                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).HiddenWhenGroupBy = Infragistics.Win.DefaultableBoolean.False
+                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).HiddenWhenGroupBy = Infragistics.Win.DefaultableBoolean.False
                 ' The stored field length is scaled by gFactor to give the column width.
-                UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).Width = V8ListingRecord.RepPLLength(MyCollectNum) * gFactor
+                UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).Width = V8ListingRecord.RepPLLength(MyCollectNum) * gFactor
                 ' The sort mode is looked up by caption. Codes 0 and 1 use the grid's default
                 ' comparison, and codes 2 to 6 install a custom comparer. Any other code leaves
                 ' the column as it is.
                 MyRepltype = V8CollDef.GetSortMode(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum)))
                 Select Case MyRepltype
                     Case 0, 1 'replcode,numeric
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).ResetSortComparisonType()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).ResetSortComparisonType()
                     Case 2 'mixed
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).SortComparer = New MixedSortComparerC()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).SortComparer = New MixedSortComparerC()
                     Case 3 'adbc
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).SortComparer = New ADBCSortComparer()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).SortComparer = New ADBCSortComparer()
                     Case 4 'pds
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).SortComparer = New PDSSortComparer()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).SortComparer = New PDSSortComparer()
                     Case 5 'mixed2
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).SortComparer = New MixedSortComparer()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).SortComparer = New MixedSortComparer()
                     Case 6 'grade
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(VB.Trim(V8ListingRecord.RepPLCap(MyCollectNum))).SortComparer = New GradeSortComparer()
+                        UltraGrid1.DisplayLayout.Bands(0).Columns(ColumnHeads(MyCollectNum + 1)).SortComparer = New GradeSortComparer()
                     Case Else
                         'do qsort nothing to do
                 End Select
@@ -323,25 +323,23 @@ Partial Public Class DisplayCollect
                 End If
             Else
                 For K = 0 To 4
-                    ' The direction is set by position in SortedColumns. It lines up with K only
-                    ' while every earlier sort name was found and no group column was added before
-                    ' it.
+                    ' The direction is set on the column named in slot K.
                     If UltraGrid1.Rows.Band.Columns.Exists(CurrentSortNames(K)) = True Then
                         UltraGrid1.Rows.Band.SortedColumns.Add(CurrentSortNames(K), False, False)
                         If K = 0 Then
-                            UltraGrid1.Rows.Band.SortedColumns(0).SortIndicator = MyCollectDirection
+                            UltraGrid1.Rows.Band.Columns(CurrentSortNames(K)).SortIndicator = MyCollectDirection
                         End If
                         If K = 1 Then
-                            UltraGrid1.Rows.Band.SortedColumns(1).SortIndicator = MyCollectDir1
+                            UltraGrid1.Rows.Band.Columns(CurrentSortNames(K)).SortIndicator = MyCollectDir1
                         End If
                         If K = 2 Then
-                            UltraGrid1.Rows.Band.SortedColumns(2).SortIndicator = MyCollectDir2
+                            UltraGrid1.Rows.Band.Columns(CurrentSortNames(K)).SortIndicator = MyCollectDir2
                         End If
                         If K = 3 Then
-                            UltraGrid1.Rows.Band.SortedColumns(3).SortIndicator = MyCollectDir3
+                            UltraGrid1.Rows.Band.Columns(CurrentSortNames(K)).SortIndicator = MyCollectDir3
                         End If
                         If K = 4 Then
-                            UltraGrid1.Rows.Band.SortedColumns(4).SortIndicator = MyCollectDir4
+                            UltraGrid1.Rows.Band.Columns(CurrentSortNames(K)).SortIndicator = MyCollectDir4
                         End If
                     End If
 
@@ -365,6 +363,7 @@ Partial Public Class DisplayCollect
             ' When this shows, the print options below are not loaded.
             If FoundListing = False Then
                 MsgBox("Your installation is missing the file which controls the Collection Listing Grid, contact Fenmeno Development")
+                LoadingGrid = False
                 Exit Sub
             End If
         Catch ex As Exception
