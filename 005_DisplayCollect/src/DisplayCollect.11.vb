@@ -302,6 +302,7 @@ Partial Public Class DisplayCollect
                               ' A new date field shows no date.
                               Field1.DataEntry.Value = Nothing
                               Field1.MyID = MyFieldID
+                              Field1.MyRecord = UDSCollectible.Rows.Count - 1
                               Field1.DataEntry.Enabled = True
                               Field1.DataEntry.TabIndex = MyTabIndexSetting
                               ' Only date fields move the tab index on, so the next field of any
