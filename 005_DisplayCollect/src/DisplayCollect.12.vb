@@ -47,7 +47,7 @@ Partial Public Class DisplayCollect
                 ' This bubble sort orders by DoChange and swaps RowNumber and ChangeRow in step,
                 ' so the three arrays stay aligned.
                 For Pos1 = 0 To Count - 2
-                    For Pos2 = Pos1 To Count - 2
+                    For Pos2 = 0 To Count - 2 - Pos1
                         If DoChange(Pos2 + 1) < DoChange(Pos2) Then
                             Highest = DoChange(Pos2 + 1)
                             DoChange(Pos2 + 1) = DoChange(Pos2)
@@ -63,7 +63,7 @@ Partial Public Class DisplayCollect
                 Next Pos1
                 Highest = DoChange(0)
                 For Pos1 = 1 To Count - 1
-                    If DoChange(Pos1) <= Highest + 10 Or DoChange(Pos1) >= Highest - 10 Then
+                    If DoChange(Pos1) <= Highest + 10 AndAlso DoChange(Pos1) >= Highest - 10 Then
                         DoChange(Pos1) = Highest
                     Else
                         Highest = DoChange(Pos1)
@@ -74,11 +74,11 @@ Partial Public Class DisplayCollect
                 LowIndex = 0
                 LowValue = 0
                 Highest = DoChange(0)
-                For Pos1 = 1 To Count - 1
-                    If DoChange(Pos1) <> Highest Then
+                For Pos1 = 1 To Count
+                    If Pos1 = Count OrElse DoChange(Pos1) <> Highest Then
                         For Pos2 = LowIndex To Pos1 - 2
-                            For Pos3 = Pos2 To Pos1 - 2
-                                If DoChange(Pos3 + 1) < DoChange(Pos3) Then
+                            For Pos3 = LowIndex To Pos1 - 2
+                                If ChangeRow(Pos3 + 1) < ChangeRow(Pos3) Then
                                     Highest = DoChange(Pos3 + 1)
                                     DoChange(Pos3 + 1) = DoChange(Pos3)
                                     DoChange(Pos3) = Highest
@@ -172,11 +172,11 @@ Partial Public Class DisplayCollect
                     FieldMove(0, Move)
                 End If
                 Found = False
-                ' If any two of caption slots 1 to 7 match after the move, the method leaves
+                ' If any two non-empty captions of slots 1 to 7 match after the move, the method leaves
                 ' without writing the record or reloading the grid.
                 For ColChanges = 1 To 6
                     For NextCount = ColChanges + 1 To 7
-                        If Trim(V8ListingRecord.RepPLCap(ColChanges)) = Trim(V8ListingRecord.RepPLCap(NextCount)) Then
+                        If Trim(V8ListingRecord.RepPLCap(ColChanges)) <> "" AndAlso Trim(V8ListingRecord.RepPLCap(ColChanges)) = Trim(V8ListingRecord.RepPLCap(NextCount)) Then
                             Found = True
                             LoadingGrid = False
                             Exit Sub
@@ -371,8 +371,8 @@ Partial Public Class DisplayCollect
             If UDSCollect.Band.Columns.Exists(Trim(UCListFormat.Text)) Then
                 ' When the column is already listed, no column is added; its stored alignment and
                 ' display settings are shown instead.
-                UOFormat.CheckedIndex = V8ListingRecord.RepPLAlignment(UDSCollect.Band.Columns(Trim(UCListFormat.Text)).Index)
-                UODisplay.CheckedIndex = V8ListingRecord.RepPLFormat(UDSCollect.Band.Columns(Trim(UCListFormat.Text)).Index)
+                UOFormat.CheckedIndex = V8ListingRecord.RepPLAlignment(UDSCollect.Band.Columns(Trim(UCListFormat.Text)).Index - 1)
+                UODisplay.CheckedIndex = V8ListingRecord.RepPLFormat(UDSCollect.Band.Columns(Trim(UCListFormat.Text)).Index - 1)
             Else
                 UDSCollect.Band.Columns.Add(Trim(UCListFormat.Text))
                 NumColumns = UDSCollect.Band.Columns(Trim((UCListFormat.Text))).Index
@@ -410,6 +410,10 @@ Partial Public Class DisplayCollect
                     V8ListingRecord.RepPLAlignment(Index - 1) = V8ListingRecord.RepPLAlignment(Index)
                     V8ListingRecord.RepPLFormat(Index - 1) = V8ListingRecord.RepPLFormat(Index)
                     V8ListingRecord.RepPLLength(Index - 1) = V8ListingRecord.RepPLLength(Index)
+                    V8ListingRecord.RepPLFType(Index - 1) = V8ListingRecord.RepPLFType(Index)
+                    V8ListingRecord.RepPLIndex(Index - 1) = V8ListingRecord.RepPLIndex(Index)
+                    V8ListingRecord.RepPLComboIndex(Index - 1) = V8ListingRecord.RepPLComboIndex(Index)
+                    V8ListingRecord.RepPLRec(Index - 1) = V8ListingRecord.RepPLRec(Index)
                 Next Index
                 V8ListingRecord.RepNumFields -= 1
                 V8ListingFormat.DBFilePut(MyListingRecNum, V8ListingRecord)
@@ -446,22 +450,22 @@ Partial Public Class DisplayCollect
         Dim Index As Integer
         Try
             If Trim(txtNewName.Text) <> "" Then
-                ' Each record read in this scan overwrites V8ListingRecord. The new format is
-                ' therefore a copy of the last record in the file with the new name, or of the
-                ' current record when no format records exist.
+                ' The scan reads each record without replacing V8ListingRecord. The new format is
+                ' a copy of the current record with the new name.
                 For Index = 3 To V8ListingFormat.DBInfo.DBNumRecords - 1
                     V8ListingFormat.DBFileGet(Index)
-                    V8ListingRecord = V8ListingFormat.ListFmtDBRec
                     ' Names are compared after trimming, so "Summary " clashes with "Summary".
-                    If Trim(V8ListingRecord.RepName) = Trim(txtNewName.Text) Then
+                    If Trim(V8ListingFormat.ListFmtDBRec.RepName) = Trim(txtNewName.Text) Then
                         MsgBox("This report name is already used, please enter another!")
                         Exit Sub
                     End If
                 Next Index
+                Dim CurrentName As String = V8ListingRecord.RepName
                 V8ListingRecord.RepName = txtNewName.Text
                 V8ListingFormat.AddRec(V8ListingRecord)
                 UDSReports.Rows.Add()
                 UDSReports.Rows(UDSReports.Rows.Count - 1).SetCellValue(0, Trim(V8ListingRecord.RepName))
+                V8ListingRecord.RepName = CurrentName
                 UGBGetName.Visible = False
             End If
         Catch ex As Exception
