@@ -291,7 +291,7 @@ SetEndFlag:
                                 Else
                                     ' The CAC preference multiplier applies only when the CAC flag
                                     ' is set. Otherwise the multiplier is 1.
-                                    If V8CB0Record.DB0Bool(MyCACIndex) = True Then
+                                    If MyCACIndex >= 0 AndAlso V8CB0Record.DB0Bool(MyCACIndex) = True Then
                                         DBValue.CACMult = Convert.ToSingle(DBPrefRec.DefCACMultiplier)
                                     Else
                                         DBValue.CACMult = 1
@@ -323,7 +323,7 @@ SetEndFlag:
                             ' Automation zero date.
                             V8CB0Record.DB0Date(MyValueDateIndex) = CDate(DBValue.SourceDate)
                         Catch Exp As Exception
-                            V8CB0Record.DB0Date(MyValueDateIndex) = CDate("12/30/1899")
+                            V8CB0Record.DB0Date(MyValueDateIndex) = New Date(1899, 12, 30)
                         End Try
                         If MyCoinWorldAskIndex >= 0 Then
                             V8CB0Record.DBIC(MyCoinWorldAskIndex) = DBValue.CoinWorld
@@ -371,6 +371,11 @@ SetEndFlag:
                                 DBValue.ValueSetsRecords = NewChildRec
                                 DBValue.DBGetTotalSetsValue(V8CB0Record.DBIL(15), V8CB0Record.DBIS8(1), MyGrade, "Dollar", Weight, CoinageMetal, "CW", sScarce)
                             Else
+                                If MyCACIndex >= 0 AndAlso V8CB0Record.DB0Bool(MyCACIndex) = True Then
+                                    DBValue.CACMult = Convert.ToSingle(DBPrefRec.DefCACMultiplier)
+                                Else
+                                    DBValue.CACMult = 1
+                                End If
                                 DBValue.DBGetValue(V8CB0Record.DBIL(15), V8CB0Record.DBIS8(1), MyGrade, "Dollar", Weight, CoinageMetal, "CW", sScarce)
                             End If
                         Case "Paper Money", "Currency"
@@ -382,7 +387,7 @@ SetEndFlag:
                     Try
                         V8CB0Record.DB0Date(MyValueDateIndex) = CDate(DBValue.SourceDate)
                     Catch Exp As Exception
-                        V8CB0Record.DB0Date(MyValueDateIndex) = CDate("12/30/1899")
+                        V8CB0Record.DB0Date(MyValueDateIndex) = New Date(1899, 12, 30)
                     End Try
                     NewUnitValue = DBValue.GradeResult
                     If DBValue.BullionValue > 0 Then
@@ -403,9 +408,12 @@ SetEndFlag:
             ' combos or save fields again.
             If RedoSummary = True Then
                 OKToLoadCombos = False
-                UpdateTheData("V")
-                UpdateOneRow()
-                OKToLoadCombos = True
+                Try
+                    UpdateTheData("V")
+                    UpdateOneRow()
+                Finally
+                    OKToLoadCombos = True
+                End Try
             Else
                 UpdateOneRow()
             End If
