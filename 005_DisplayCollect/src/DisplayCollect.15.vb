@@ -44,6 +44,7 @@ Partial Public Class DisplayCollect
                 ' Only rows of type 17 are calculated; every other row is left untouched.
                 If UDSCollectible.Rows(ii).GetCellValue(5) = 17 Then
                     AmountA = 0
+                    AmountB = 0
                     jj = 0
                     Do
                         ' Column 35+jj marks amount jj as a fixed figure from column 28+jj.
@@ -55,6 +56,7 @@ Partial Public Class DisplayCollect
                             ' Find collectible proper value
                             ' For each collectible
                             MyCode = Trim(UDSCollectible.Rows(ii).GetCellValue(39 + jj))
+                            DBIthAmounts(jj) = 0
                             ' Only the first row with a matching code is used.
                             For tempint = 0 To UDSCollectible.Rows.Count - 1
                                 If (Trim(UDSCollectible.Rows(tempint).GetCellValue(1)) = MyCode) Then
