@@ -270,10 +270,10 @@ Partial Public Class DisplayCollect
                             MyDateDE.DataEntry.Text = ""
                         Else
                             TheStringDate = GetFieldValue(MyRecord, TheDataEntryField.MyDataType, TheDataEntryField.MyDataIndex, 0)
-                            ' Only strings of at least 10 characters can equal the 10-character
-                            ' placeholder. Shorter date text is shown as it is.
-                            If VB.Len(TheStringDate) > 9 Then
-                                If Mid(TheStringDate, 1, 10) = "12/30/1899" Then
+                            ' The placeholder date, in the current culture's short date format,
+                            ' is shown as an empty box. Other date text is shown as it is.
+                            If VB.Len(TheStringDate) > 0 Then
+                                If TheStringDate = New Date(1899, 12, 30).ToShortDateString Then
                                     MyDateDE.DataEntry.Text = ""
                                 Else
                                     MyDateDE.DataEntry.Text = GetFieldValue(MyRecord, TheDataEntryField.MyDataType, TheDataEntryField.MyDataIndex, 0)
@@ -282,11 +282,14 @@ Partial Public Class DisplayCollect
                                 MyDateDE.DataEntry.Text = GetFieldValue(MyRecord, TheDataEntryField.MyDataType, TheDataEntryField.MyDataIndex, 0)
                             End If
                         End If
-                    ' Check boxes are only cleared. Load mode does not set them from the record.
+                    ' Check boxes are cleared, or set from the record in load mode.
                     Case "CheckBox"
                         If Mode = "C" Then ' => Clear
                             DeMyCheck = CType(TheDataEntryField, DataCheck)
                             DeMyCheck.DataEntry.Checked = False
+                        Else
+                            DeMyCheck = CType(TheDataEntryField, DataCheck)
+                            DeMyCheck.DataEntry.Checked = (CStr(GetFieldValue(MyRecord, TheDataEntryField.MyDataType, TheDataEntryField.MyDataIndex, 0)) = "Checked")
                         End If
                     Case "Combo", "ComboBox", "ComboPlus"
                         DeCombo = CType(TheDataEntryField, DataCombo)
@@ -307,6 +310,8 @@ Partial Public Class DisplayCollect
         Catch ex As Exception
             ' Set True even on failure so combo loading is not left blocked.
             OKToLoadCombos = True
+            ErrorMessage.ErrorCaller = "DisplayCollect:UpdateTheData " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
         End Try
     End Sub
 End Class
