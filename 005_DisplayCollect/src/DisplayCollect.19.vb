@@ -113,7 +113,7 @@ Partial Public Class DisplayCollect
                     Case 12 'date
                         ' 30 December 1899 is day zero of OLE Automation dates, so a record
                         ' holding it is shown as an empty cell.
-                        If DateCandidate = CDate("12/30/1899") Then
+                        If DateCandidate = New Date(1899, 12, 30) Then
                             UDSCollect.Rows(j).SetCellValue(i, Nothing)
                         Else
                             UDSCollect.Rows(j).SetCellValue(i, DateCandidate)
