@@ -42,7 +42,7 @@ Partial Public Class DisplayCollect
                 ErrorMessage.DisplaySilentMsg(1, 0)
             End If
             For X = 0 To UltraGrid1.Rows.Count - 1
-                If UltraGrid1.Rows(X).Selected = True Then
+                If UltraGrid1.Rows(X).Selected = True And UltraGrid1.Rows(X).Hidden = False Then
                     ' Column 1 holds the collection file name and column 0 the record number. The
                     ' file is opened again for each selected row.
                     V8CollectDB.FileName = Trim(UltraGrid1.Rows(X).Cells(1).Text)
