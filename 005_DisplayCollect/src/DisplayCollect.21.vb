@@ -272,8 +272,10 @@ Partial Public Class DisplayCollect
                                     If Mid(Trim(V8CB1Record.DBIS64Pic(0)), Len(Trim(V8CB1Record.DBIS64Pic(0))) - 3, 4) = ".a01" Then
                                         V8CB1Record.DBIS64Pic(0) = tmpV8CB1Record.DBIS64Pic(0)
                                     End If
-                                    If Mid(Trim(V8CB1Record.DBIS64Pic(1)), Len(Trim(V8CB1Record.DBIS64Pic(1))) - 3, 4) = ".b01" Then
-                                        V8CB1Record.DBIS64Pic(1) = tmpV8CB1Record.DBIS64Pic(1)
+                                    If Len(Trim(V8CB1Record.DBIS64Pic(1))) > 3 Then
+                                        If Mid(Trim(V8CB1Record.DBIS64Pic(1)), Len(Trim(V8CB1Record.DBIS64Pic(1))) - 3, 4) = ".b01" Then
+                                            V8CB1Record.DBIS64Pic(1) = tmpV8CB1Record.DBIS64Pic(1)
+                                        End If
                                     End If
                                 End If
                                 ' Coin type and DBIS128(1) are refreshed only when this box is
@@ -305,15 +307,18 @@ Partial Public Class DisplayCollect
                                 ' still scanned and can overwrite the same coin again.
                                 tSearchPic = False
                             Else
-                                ' A miss in the first bullion database is already reported and
-                                ' saved with DBIL(15) = 0 before the second database is tried. If
+                                ' A miss in the first bullion database is not reported or saved;
+                                ' only a miss in the last database searched is reported and saved
+                                ' with DBIL(15) = 0. If
                                 ' the database had no records, tDate1, tMint1 and lVar1 are still
                                 ' "", so only the coin type is reported. The parts are joined with
                                 ' no separators.
-                                tReportLine = "Coin not identified, disconnected from values tables: " & Trim(V8CB0Record.DBIS32(tCoinTypeInd)) & tDate1 & tMint1 & lVar1
-                                SRepDev.WriteLine(tReportLine)
-                                V8CB0Record.DBIL(15) = 0
-                                V8CollectDB.DBFilePut(Y, V8CB0Record, V8CB1Record)
+                                If tSearchPic = False Or tFoundCovers = True Then
+                                    tReportLine = "Coin not identified, disconnected from values tables: " & Trim(V8CB0Record.DBIS32(tCoinTypeInd)) & tDate1 & tMint1 & lVar1
+                                    SRepDev.WriteLine(tReportLine)
+                                    V8CB0Record.DBIL(15) = 0
+                                    V8CollectDB.DBFilePut(Y, V8CB0Record, V8CB1Record)
+                                End If
                             End If
                         End If
                     End If
@@ -331,6 +336,7 @@ GetOut:
         Catch excep As Exception
             SRepDev.Close()
             ULStatusUpdate.Visible = False
+            MsgBox("Processing stopped before all coins were handled: " & excep.Message)
             Exit Sub
         End Try
     End Sub
