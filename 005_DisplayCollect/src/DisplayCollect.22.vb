@@ -85,7 +85,9 @@ Partial Public Class DisplayCollect
                 ' picked in UCCollSelect.
                 LoadCollection("Header", "SC")
             Catch ex As Exception
-
+                ErrorMessage.ErrorCaller = "DisplayCollect:Find " & ex.Message
+                ErrorMessage.DisplaySilentMsg(1, 0)
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
             Exit Sub
         End If
@@ -149,6 +151,7 @@ Partial Public Class DisplayCollect
             UDSCollect.Rows.Clear()
             For Ctr = 0 To nfilecollection.Count - 1
                 DirFileSpec = My.Computer.FileSystem.GetName((CType(nfilecollection.Item(Ctr), String)))
+                If LCase(Microsoft.VisualBasic.Right(DirFileSpec, 4)) <> ".cl8" Then Continue For
                 ' This drops the last four characters, which assumes a four-character extension.
                 ' For example, "Coins.cl8" becomes "Coins".
                 DirFileSpec = Mid(DirFileSpec, 1, Len(DirFileSpec) - 4)
@@ -195,8 +198,10 @@ Partial Public Class DisplayCollect
             Return
 
         Catch ex As Exception
-
-
+            ULState.Text = ""
+            ErrorMessage.ErrorCaller = "DisplayCollect:Find " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
