@@ -367,9 +367,9 @@ Partial Public Class DisplayCollect
                             'short int , long integer double currency
 
                             Case "Between"
-                                ' Between keeps values above the low bound and up to the high
-                                ' bound. With 10 and 20, a value of 10 is dropped and 20 is kept.
-                                If DRDBVal <= DRVal Or DRDBVal > DR2Val Then IncludeMe = False
+                                ' Between keeps values from the low bound up to the high
+                                ' bound. With 10 and 20, both 10 and 20 are kept.
+                                If DRDBVal < DRVal Or DRDBVal > DR2Val Then IncludeMe = False
                             Case ">"
                                 If DRDBVal <= DRVal Then IncludeMe = False
                             Case "="
@@ -384,14 +384,14 @@ Partial Public Class DisplayCollect
                     Case 12 'date
                         DTDBVal = CDate(Format(DSDBVal, "General Date"))
                         DTVal = CDate(Format(nPars(2, i), "General Date"))
-                        DT2Val = CDate(Format(nPars(3, i), "General Date"))
+                        If nPars(4, i) = "Between" Then DT2Val = CDate(Format(nPars(3, i), "General Date"))
 
                         Select Case nPars(4, i)
 
                             Case "Between"
-                                ' Same bounds as the numeric Between: the low date is excluded and
-                                ' the high date included.
-                                If DTDBVal <= DTVal Or DTDBVal > DT2Val Then IncludeMe = False
+                                ' Same bounds as the numeric Between: both the low and the high
+                                ' date are included.
+                                If DTDBVal < DTVal Or DTDBVal > DT2Val Then IncludeMe = False
                             Case ">"
                                 If DTDBVal <= DTVal Then IncludeMe = False
                             Case "="
@@ -479,14 +479,12 @@ Partial Public Class DisplayCollect
 
             Next
 
-' Every exception is swallowed, and the function returns IncludeMe as it stood when thrown.
-' Partway through FTA that is False. Inside the criteria loop it is always True, because a failed
-' criterion exits the loop first, so a criterion that throws (for example CDate on text that is
-' not a date) keeps the record and skips the remaining criteria.
+' Every exception is swallowed, and the function returns False, so a criterion that throws
+' (for example CDate on text that is not a date) excludes the record.
 OutOfHere:
 
         Catch ex As Exception
-
+            IncludeMe = False
         End Try
 
     End Function
