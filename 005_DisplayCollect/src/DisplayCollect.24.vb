@@ -112,9 +112,9 @@ Partial Public Class DisplayCollect
 
                     Next i
 
-                    ' A match returns here, so the find below runs, and the mode is cleared, only
-                    ' when no saved name matches the combo text.
-                    Exit Sub
+                    ' A match stops the scan here; the find below runs and the mode is cleared
+                    ' whether or not a saved name matches the combo text.
+                    Exit For
 
                 End If
 
@@ -436,6 +436,24 @@ AddDateNo:
             End If
 
         Catch ex As Exception
+
+            ErrorMessage.ErrorCaller = "DisplayCollect:Print " + ex.Message
+            ErrorMessage.DisplaySilentMsg(ErrorMsg.ErrorMsg.MsgType.RegularMsg, 0)
+
+            If Trim(eMode) = "Current Collection - Selected Items" Then
+
+                ' Cycle thru the rows and show the hidden ones again
+                For i = 0 To (UltraGrid1.Rows.Count - 1)
+
+                    If Not UltraGrid1.Rows(i).Selected = True Then
+
+                        UltraGrid1.Rows(i).Hidden = False
+
+                    End If
+
+                Next
+
+            End If
 
         End Try
 
