@@ -476,6 +476,9 @@ Partial Public Class DisplayCollect
                     DBValue.GreysheetActive = CDNGSExists
 
                     CostPer = V8CB0Record.DBIC(MyUnitValueIndex)
+                    If MyIndexGrade >= 0 Then
+                        MyGrade = V8CB0Record.DBIS12(MyIndexGrade)
+                    End If
 
                     If MyScarceIndex >= 0 Then
                         sScarce = V8CB0Record.DB0Bool(MyScarceIndex)
@@ -510,12 +513,18 @@ Partial Public Class DisplayCollect
                     End Select
 
 
-                    ' Unlike the branch above, value info, source and bullion value are written
-                    ' here without checking their indexes.
-                    V8CB0Record.DBIS64(MyValueInfoIndex) = DBValue.ValueSourceInfo
-                    V8CB0Record.DBIS32(MyValueSourceIndex) = DBValue.ValueSourceFound
+                    ' As in the branch above, value info, source and bullion value are written
+                    ' only when their indexes are set.
+                    If MyValueInfoIndex >= 0 Then
+                        V8CB0Record.DBIS64(MyValueInfoIndex) = DBValue.ValueSourceInfo
+                    End If
+                    If MyValueSourceIndex >= 0 Then
+                        V8CB0Record.DBIS32(MyValueSourceIndex) = DBValue.ValueSourceFound
+                    End If
 
-                    V8CB0Record.DBIC(MyBullionValueIndex) = DBValue.BullionValue 'bullion value
+                    If MyBullionValueIndex >= 0 Then
+                        V8CB0Record.DBIC(MyBullionValueIndex) = DBValue.BullionValue 'bullion value
+                    End If
 
                     Try
                         V8CB0Record.DB0Date(MyValueDateIndex) = DBValue.SourceDate
@@ -524,7 +533,9 @@ Partial Public Class DisplayCollect
                     End Try
 
                     CostPer = DBValue.GradeResult
-                    V8CB0Record.DBIC(MyBullionValueIndex) = DBValue.BullionValue
+                    If MyBullionValueIndex >= 0 Then
+                        V8CB0Record.DBIC(MyBullionValueIndex) = DBValue.BullionValue
+                    End If
                     V8CB0Record.DBIC(MyUnitValueIndex) = CostPer
                 End If
 
