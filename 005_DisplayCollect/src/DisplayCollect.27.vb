@@ -23,19 +23,19 @@ Partial Public Class DisplayCollect
     End Sub
 
     Private Sub MnuFormat_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFormat.Click, mnuUnGroup.Click, mnuAddColumn.Click, mnuChangeGrid.Click, AddRemoveColumnsToolStripMenuItem.Click, GridSettingsToolStripMenuItem.Click, CustomizeToolStripMenuItem.Click
-        ' ReDim without Preserve puts a new empty array of the given upper bound on each field.
+        ' ReDim Preserve gives each field the given upper bound while keeping its current contents.
         ' DBIS64Pic(19) gives slots 0 to 19, which the link routines index into.
-        ReDim V8CB1Record.DBIEstate32(31)
-        ReDim V8CB1Record.DBIS64Pic(19)
-        ReDim V8CB1Record.DBISAL(23)
-        ReDim V8CB1Record.DBIS1024(2)
-        ReDim V8CB1Record.ISAS(23)
-        ReDim V8CB1Record.IArrowX(19)
-        ReDim V8CB1Record.IArrowY(19)
-        ReDim V8CB1Record.IArrowP(19)
-        ReDim V8CB1Record.IArrowA(19)
-        ReDim V8CB1Record.IEstateBool(31)
-        ReDim V8CB1Record.IChildren(31)
+        ReDim Preserve V8CB1Record.DBIEstate32(31)
+        ReDim Preserve V8CB1Record.DBIS64Pic(19)
+        ReDim Preserve V8CB1Record.DBISAL(23)
+        ReDim Preserve V8CB1Record.DBIS1024(2)
+        ReDim Preserve V8CB1Record.ISAS(23)
+        ReDim Preserve V8CB1Record.IArrowX(19)
+        ReDim Preserve V8CB1Record.IArrowY(19)
+        ReDim Preserve V8CB1Record.IArrowP(19)
+        ReDim Preserve V8CB1Record.IArrowA(19)
+        ReDim Preserve V8CB1Record.IEstateBool(31)
+        ReDim Preserve V8CB1Record.IChildren(31)
         Try
 
             ' Actions are chosen by the clicked item's caption. Renaming a menu item silently
