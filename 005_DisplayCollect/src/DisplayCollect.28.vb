@@ -231,7 +231,7 @@ Partial Public Class DisplayCollect
 
             ' A design name matching one of slots 91 to 131 overrides the type-number code. The
             ' first match wins. With no match and no usable type, the result is "".
-            For X As Integer = 91 To 132
+            For X As Integer = 91 To 131
                 If Trim(NameArray(X)) = Trim(V8CB0Record.DBIS32(3)) Then
                     TempString = AbbrArray(X)
                     Exit For
@@ -427,7 +427,7 @@ Partial Public Class DisplayCollect
                 TempString = AbbrArray(nType)
             End If
 
-            For X As Integer = 91 To 132
+            For X As Integer = 91 To 131
                 If Trim(NameArray(X)) = Trim(V8CB0Record.DBIS32(3)) Then
                     TempString = AbbrArray(X)
                     Exit For
