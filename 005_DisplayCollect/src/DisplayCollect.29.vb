@@ -58,7 +58,7 @@ Partial Public Class DisplayCollect
             ' every section below.
             Dim HeaderText As String = ""
             ' Header.txt must exist under Reports. If it can't be loaded, the outer Catch ends the
-            ' build and the report comes back with no sections.
+            ' build and the error is passed on to the caller.
             RTBText.LoadFile(MyGblMainDirectory & "Reports\Header.txt", RichTextBoxStreamType.PlainText) 'Open the file in RichTextBox and get the records
             ' "$O" becomes the owner text and "$D" becomes today's date, each padded with a space
             ' on both sides. Adding 1 to i skips the token letter. Any other "$" is copied as it
@@ -200,8 +200,8 @@ Partial Public Class DisplayCollect
                     UGCollections.DisplayLayout.Bands(0).Columns(1).Hidden = True
                     UGPrintDoc.Grid = UGCollections
                     UGDEReports.Margins = Margins
-                    UGDEReports.Export(UGCollections, SecP)
                     UGDEReports.TargetPaperOrientation = PageOrientation.Portrait
+                    UGDEReports.Export(UGCollections, SecP)
 
                     'Adding Footer
                     AddFooter(SecP, "")
@@ -245,7 +245,6 @@ Partial Public Class DisplayCollect
                         If TitleFirst = True Then
                             TitleFirst = False
 
-                            AddHeader(SecP, HeaderText)
                             Dim Text As IText
 
                             Text = SecP.AddText()
@@ -336,6 +335,7 @@ Partial Public Class DisplayCollect
                             UGCollections.Rows(i).Hidden = True
                         End If
                     Next i
+                    UGCollections.DisplayLayout.Bands(0).Columns(1).Hidden = True
 
                     UGDEReports.TargetPaperSize = PageSize
                     UGDEReports.Margins = Margins
@@ -464,10 +464,11 @@ Partial Public Class DisplayCollect
         Catch ex As Exception
             ErrorMessage.ErrorCaller = "Generate Report " & ex.Message
             ErrorMessage.DisplaySilentMsg(1, 0)
+            Throw
         End Try
 
-        ' Failures above are caught and shown silently. The report returned then holds only the
-        ' sections built before the error, and Publish still runs on it.
+        ' Failures above are shown silently and then passed on to the caller, so no partial
+        ' report is returned and Publish does not run on it.
         Return Report
     End Function
 
@@ -566,6 +567,7 @@ Partial Public Class DisplayCollect
         Catch ex As Exception
             ErrorMessage.ErrorCaller = "Generate Report-Publish PDF " & ex.Message
             ErrorMessage.DisplaySilentMsg(1, 0)
+            MsgBox("The report could not be created: " & ex.Message)
         End Try
 
     End Sub
