@@ -114,7 +114,7 @@ Partial Public Class DisplayCollect
             Next
             UGPrintDoc.Header.TextCenter = thisString
 
-            UGPrintDoc.Footer.TextCenter = "Page " & Format(UGPrintDoc.PageNumber, "#0")
+            UGPrintDoc.Footer.TextCenter = "Page [Page #]"
             ' Page margins are in hundredths of an inch, so a preference of 0.5 becomes 50, half
             ' an inch.
             UGPrintDoc.DefaultPageSettings.Margins.Left = CInt(DBPrefRec.DefFontMarginX * 100)
@@ -371,8 +371,10 @@ Partial Public Class DisplayCollect
 
                         V8CollectDB.DBFileGet(I)
                         V8CB0Record = V8CollectDB.V5CB0DBRec
+                        V8CB1Record = V8CollectDB.V5CB1DBRec
                     End If
 
+                    DeleteSetCollection = False
                     If V8CB0Record.DB0Type = 1 Then
                         firstLineX = True
                         GradeStr = V8CB0Record.DBIS12(addGradeF)
@@ -422,7 +424,7 @@ Partial Public Class DisplayCollect
                     ' that has a non-blank value, and only when the set record had none.
                     If Trim(GradeStr) = "" And Trim(V8CB0Record.DBIS12(addGradeF)) <> "" Then GradeStr = V8CB0Record.DBIS12(addGradeF)
                     If Trim(DenomStr) = "" And Trim(V8CB0Record.DBIS32(addMintMark)) <> "" Then DenomStr = V8CB0Record.DBIS32(addMintMark)
-                    If Trim(DescStr) = "" And Trim(V8CB0Record.DBIS32(addDescriptionF)) <> "" Then DescStr = V8CB0Record.DBIS256(addDescriptionF)
+                    If Trim(DescStr) = "" And Trim(V8CB0Record.DBIS256(addDescriptionF)) <> "" Then DescStr = V8CB0Record.DBIS256(addDescriptionF)
                     If Trim(noteStr) = "" And Trim(V8CB1Record.DBISNote) <> "" Then noteStr = V8CB1Record.DBISNote
 
                     If DeleteSetCollection = True Then
