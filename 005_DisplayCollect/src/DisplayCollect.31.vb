@@ -165,8 +165,8 @@ Partial Public Class DisplayCollect
             Dim I As Integer
             Dim C As String
             Dim lxt As String
-            Dim lxx As Long
-            Dim lxy As Long
+            Dim lxx As Double
+            Dim lxy As Double
             Try
                 lxt = ""
                 ' Every digit and dot is kept and the rest dropped, so "Lot 3-7" reads as 37 and
@@ -180,8 +180,8 @@ Partial Public Class DisplayCollect
                             'Do nothing char is not numeric or . for decimal
                     End Select
                 Next I
-                ' Storing into a Long rounds away fractions, so 3.2 and 3.4 both become 3 and
-                ' compare equal.
+                ' Storing into a Double keeps fractions, so 3.2 and 3.4 stay distinct and
+                ' are ordered.
                 lxx = Val(lxt)
                 lxt = ""
                 For I = 1 To Len(ly)
