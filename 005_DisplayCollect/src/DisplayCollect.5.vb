@@ -29,15 +29,19 @@ Partial Public Class DisplayCollect
         Dim CollectionFound As Boolean
         Dim FileName As String
 
-        ' The first block swallows every error without a message. The second block below still
-        ' runs whether or not this one finished.
+        ' The first block reports an error silently and ends the load. The second block below
+        ' runs only when this one finished.
         Try
             MySearchModes = ""
             RealCollectionName = Me.Text
             MyCalledSearch = False
-            ' An exception here, such as a missing help file, jumps to the empty Catch, so the
-            ' flag resets, the preference load and the colors below do not run for this form.
-            RTBHelp.LoadFile(MainDir & "ReportHelp.rtf")
+            ' A missing help file is skipped, so the flag resets, the preference load and the
+            ' colors below still run for this form.
+            Try
+                RTBHelp.LoadFile(MainDir & "ReportHelp.rtf")
+            Catch ex As Exception
+
+            End Try
             ErrorMessage.MainDir = MainDir
             PendingChange = False
             DisableFieldChange = False
@@ -131,7 +135,9 @@ Partial Public Class DisplayCollect
             UBFindCollect.Enabled = False
 
         Catch ex As Exception
-
+            ErrorMessage.ErrorCaller = "Display Collect:Load" & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
+            Exit Sub
         End Try
         Try
             MoveActive = False
@@ -269,7 +275,7 @@ Partial Public Class DisplayCollect
             For X = 0 To DirList.Count - 1
                 DirName = My.Computer.FileSystem.GetName(DirList(X))
                 ' Keeps files ending in .vsd and drops the extension, so Coin.vsd lists as Coin.
-                If Mid(DirName, Len(DirName) - 3, 4) = ".vsd" Then
+                If Len(DirName) > 3 AndAlso Mid(DirName, Len(DirName) - 3, 4) = ".vsd" Then
                     DirName = Mid(DirName, 1, Len(DirName) - 4)
                     Try
                         ' A failing row add skips only that type. The rest of the list still
