@@ -254,7 +254,7 @@ Partial Public Class DisplayCollect
                         Case 12
                             ' 12/30/1899 is day zero of an OLE Automation date, which is what an
                             ' unset date holds. It is stored as Nothing so the cell shows blank.
-                            If TempDate = CDate("12/30/1899") Then
+                            If TempDate = #12/30/1899# Then
                                 UDSCollect.Rows(UDSCollect.Rows.Count - 1).SetCellValue(I, Nothing)
                             Else
                                 UDSCollect.Rows(UDSCollect.Rows.Count - 1).SetCellValue(I, TempDate)
@@ -492,6 +492,9 @@ NextStep:
             End If
 
         Catch ex As Exception
+            ErrorMessage.ErrorCaller = "DisplayCollect:Save Sort Order " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
+            MsgBox("The sort order could not be saved. " & ex.Message, MsgBoxStyle.OkOnly)
         End Try
 
     End Sub
