@@ -62,19 +62,19 @@ Partial Public Class DisplayCollect
                     ' Slot 0 takes the main direction and slots 1 to 4 take MyCollectDir1 to
                     ' MyCollectDir4, each 1 for ascending or 2 for descending.
                     If Y = 0 Then
-                        UltraGrid1.Rows.Band.SortedColumns(0).SortIndicator = MyCollectDirection
+                        UltraGrid1.Rows.Band.SortedColumns(CurrentSortNames(Y)).SortIndicator = MyCollectDirection
                     End If
                     If Y = 1 Then
-                        UltraGrid1.Rows.Band.SortedColumns(1).SortIndicator = MyCollectDir1
+                        UltraGrid1.Rows.Band.SortedColumns(CurrentSortNames(Y)).SortIndicator = MyCollectDir1
                     End If
                     If Y = 2 Then
-                        UltraGrid1.Rows.Band.SortedColumns(2).SortIndicator = MyCollectDir2
+                        UltraGrid1.Rows.Band.SortedColumns(CurrentSortNames(Y)).SortIndicator = MyCollectDir2
                     End If
                     If Y = 3 Then
-                        UltraGrid1.Rows.Band.SortedColumns(3).SortIndicator = MyCollectDir3
+                        UltraGrid1.Rows.Band.SortedColumns(CurrentSortNames(Y)).SortIndicator = MyCollectDir3
                     End If
                     If Y = 4 Then
-                        UltraGrid1.Rows.Band.SortedColumns(4).SortIndicator = MyCollectDir4
+                        UltraGrid1.Rows.Band.SortedColumns(CurrentSortNames(Y)).SortIndicator = MyCollectDir4
                     End If
                 End If
 
@@ -87,6 +87,8 @@ Partial Public Class DisplayCollect
                 Y = Y + 1
             Loop Until Y > 4
         Catch ex As Exception
+            ErrorMessage.ErrorCaller = "DisplayCollect:Update Sorts On Grid " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
         End Try
 
     End Sub
