@@ -275,6 +275,8 @@ Partial Public Class DisplayCollect
                 Next
             End If
         Catch ex As Exception
+            ErrorMessage.ErrorCaller = "DisplayCollect:Load Collectible " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
         End Try
 
         Try
@@ -410,6 +412,8 @@ Partial Public Class DisplayCollect
 
 
         Catch ex As Exception
+            ErrorMessage.ErrorCaller = "DisplayCollect:Load Collectible " & ex.Message
+            ErrorMessage.DisplaySilentMsg(1, 0)
         End Try
         Try
             ' These arrays are sized before any record is read into them. Each per-column array
