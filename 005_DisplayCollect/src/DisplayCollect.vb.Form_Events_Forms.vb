@@ -253,9 +253,8 @@ Partial Public Class DisplayCollect
                     ErrCnt = ErrCnt + 1
                 End If
             Next
-            ' This needs at least three rows in the grid. With fewer, the exception is caught
-            ' silently and the red-heading warning is never shown.
-            UGImport.ActiveRow = UGImport.Rows(2)
+            ' The third row is made active only when the grid has at least three rows.
+            If UGImport.Rows.Count > 2 Then UGImport.ActiveRow = UGImport.Rows(2)
             If ErrCnt > 0 Then
                 MsgBox("Columns with red headings are not recognized, please modify the column heading to be consistent with the desired information field and then import again. If you proceed without correcting these headings, data in these columns will be ignored!")
             End If
@@ -281,7 +280,7 @@ Partial Public Class DisplayCollect
         Dim curstring As String
         Dim cell As String
         Dim FSO As New FileIO.FileSystem
-        Dim OutStream As System.IO.StreamWriter
+        Dim OutStream As System.IO.StreamWriter = Nothing
         Try
             ' When Append is checked, new lines are added to the end of CAExport.txt. Otherwise
             ' the file is overwritten.
@@ -313,8 +312,12 @@ Partial Public Class DisplayCollect
             Next
             OutStream.Close()
         Catch ex As Exception
+            MsgBox("Export did not complete: " & ex.Message)
+            Exit Sub
+        Finally
+            If OutStream IsNot Nothing Then OutStream.Close()
         End Try
-        ' Runs even if the export failed, because exceptions above are swallowed.
+        ' Runs only when the export completed.
         UGBExport.Visible = False
     End Sub
 #End Region
@@ -325,7 +328,7 @@ Partial Public Class DisplayCollect
         Dim currentRow() As String
         Dim col As Integer
         Dim rownum As Integer
-        Dim splitter As TextFieldParser
+        Dim splitter As TextFieldParser = Nothing
         Dim malform As MalformedLineException
         Try
             splitter = My.Computer.FileSystem.OpenTextFieldParser(MainDir + "Import.txt")
@@ -362,6 +365,8 @@ Partial Public Class DisplayCollect
         Catch ex As Exception
             ' Any other failure, including a missing file, ends the read and shows this message.
             MsgBox("Import requires a tab delimited text file named import.txt located in the folder c:\CollectorAssistant\")
+        Finally
+            If splitter IsNot Nothing Then splitter.Close()
         End Try
     End Sub
     Private Sub UBImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UBImport.Click
