@@ -364,6 +364,7 @@ Partial Public Class DisplayDB : Inherits DisplayWin.DisplayWin
                                     SCount = "False"
                                 End If
                             Case 16, 2016
+                                SCount = ""
                             Case 17 '(Dec calc)
                                 ICCount = thisV5CB0Record.DBICCalc(CInt(Me.UDSCollectible.Rows(fieldRef(i)).GetCellValue(6)))
                             Case 19 '(Picks)
