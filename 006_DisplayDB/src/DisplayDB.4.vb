@@ -34,9 +34,10 @@ Partial Public Class DisplayDB
 		Catch ex As Exception
 			errSM.ErrorCaller = "DisplayDB:Load Collectible - Get VSD " & ex.Message
 			errSM.DisplaySilentMsg(1, 0)
+			Exit Sub
 		End Try
 
-		' Any exception in this block stops the remaining fields with no message; controls already
+		' Any exception in this block stops the remaining fields and reports it; controls already
 		' created stay in the group box and in both collections.
 		Try
 			Dim FieldDefColor As Long
@@ -283,7 +284,8 @@ Partial Public Class DisplayDB
 			Next
 
 		Catch ex As Exception
-
+			errSM.ErrorCaller = "DisplayDB:Load Collectible - Fields " & ex.Message
+			errSM.DisplaySilentMsg(1, 0)
         End Try
 
 		' This pass appends every record of the All layout after the type-specific rows, without
