@@ -44,10 +44,12 @@ Partial Public Class DisplayDB
             V8CollDef.MainDir = MyGblMainDirectory & "Video\"
             V8CollDef.FileName = CollectibleType
             V8CollDef.FileExt = ".vsd"
-            ' Failures here are swallowed without a message, yet V8CollDef is still used for sort
+            ' Failures here are logged, yet V8CollDef is still used for sort
             ' modes below.
             V8CollDef.DB_CollScreenDBInit()
         Catch ex As Exception
+            errSM.ErrorCaller = "DisplayDB:Load Listing Format " + ex.Message
+            errSM.DisplaySilentMsg(1, 0)
         End Try
 
         'Init to valiates the array sizes for the listing records. Database will not take an array
