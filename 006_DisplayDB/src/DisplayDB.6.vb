@@ -148,7 +148,7 @@ Partial Public Class DisplayDB
                             sMessage = Mid(sMessage, Len(MyGblMainDirectory & "\StdDB\World Coin\"), 100) '10Sep10
                             treeNodeGZ = New Infragistics.Win.UltraWinTree.UltraTreeNode '5Aug10
                             treeNodeGZ.Text = sMessage '5Aug10
-                            treeNodeGZ.Key = sMessage '5Aug10
+                            treeNodeGZ.Key = "World Coin\" & sMessage '5Aug10
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Coin").Nodes("World Coin").Nodes.Add(treeNodeGZ) '5Aug10
                             DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Coin\" & sMessage & "\")) '27Dec
@@ -158,7 +158,7 @@ Partial Public Class DisplayDB
                                 treeNodeGZE = New Infragistics.Win.UltraWinTree.UltraTreeNode '5Aug10
                                 treeNodeGZE.Text = sMessage '5Aug10
                                 treeNodeGZE.Key = treeNodeGZ.Text & sMessage '5Aug10
-                                UTreeDB.Nodes("Coin").Nodes("World Coin").Nodes(treeNodeGZ.Text).Nodes.Add(treeNodeGZE) '5Aug10
+                                UTreeDB.Nodes("Coin").Nodes("World Coin").Nodes(treeNodeGZ.Key).Nodes.Add(treeNodeGZE) '5Aug10
                             Next Z
                         Next Y
                         UTreeDB.Nodes("Coin").Nodes("World Coin").CollapseAll()
