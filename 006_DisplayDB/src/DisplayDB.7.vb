@@ -81,7 +81,10 @@ Partial Public Class DisplayDB
                 FieldValue = ""
                 ' Both boxes are cleared first, so a picture that fails to load shows nothing
                 ' instead of the previous item's image.
+                Dim OldPic1 As Object = UPB1.Image : Dim OldPic2 As Object = UPB2.Image
                 UPB1.Image = "" : UPB2.Image = ""
+                If TypeOf OldPic1 Is Image Then CType(OldPic1, Image).Dispose()
+                If TypeOf OldPic2 Is Image Then CType(OldPic2, Image).Dispose()
                 Try
                     FieldValue = Trim(V8CB1Record.DBIS64Pic(0))
                     ' Picture names of two characters or fewer are not made into a path. FromFile
