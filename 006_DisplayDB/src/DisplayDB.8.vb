@@ -241,7 +241,10 @@ Partial Public Class DisplayDB
 
             sOutputfile.Close()
         Catch ex As Exception
-
+            errSM.ErrorCaller = "DisplayDB:Export " + ex.Message
+            errSM.DisplaySilentMsg(1, 0)
+        Finally
+            If sOutputfile IsNot Nothing Then sOutputfile.Close()
         End Try
 
     End Sub
@@ -416,7 +419,8 @@ Partial Public Class DisplayDB
                 End If
             End If
         Catch ex As Exception
-
+            errSM.ErrorCaller = "DisplayDB:Find " + ex.Message
+            errSM.DisplaySilentMsg(1, 0)
         End Try
 
     End Sub
