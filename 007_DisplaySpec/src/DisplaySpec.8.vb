@@ -46,13 +46,13 @@ Partial Public Class DisplaySpec
             TotalPalladium = 0
 
             ' Columns 3, 6, 9 and 12 are summed as the gold, silver, platinum and palladium
-            ' amounts. Each cell is formatted and then read back with Val, so text that does not
+            ' amounts. Each cell is formatted and then read back as a number, so text that does not
             ' parse as a number counts as 0.
             For MyRow = 0 To UDSContent.Rows.Count - 1
-                TotalGold = TotalGold + Val(Format(UDSContent.Rows(MyRow).GetCellValue(3), "General Number"))
-                TotalSilver = TotalSilver + Val(Format(UDSContent.Rows(MyRow).GetCellValue(6), "General Number"))
-                TotalPlatinum = TotalPlatinum + Val(Format(UDSContent.Rows(MyRow).GetCellValue(9), "General Number"))
-                TotalPalladium = TotalPalladium + Val(Format(UDSContent.Rows(MyRow).GetCellValue(12), "General Number"))
+                TotalGold = TotalGold + ToNumber(UDSContent.Rows(MyRow).GetCellValue(3))
+                TotalSilver = TotalSilver + ToNumber(UDSContent.Rows(MyRow).GetCellValue(6))
+                TotalPlatinum = TotalPlatinum + ToNumber(UDSContent.Rows(MyRow).GetCellValue(9))
+                TotalPalladium = TotalPalladium + ToNumber(UDSContent.Rows(MyRow).GetCellValue(12))
             Next MyRow
 
             ' In value mode each metal's total weight is multiplied by its spot price. For
@@ -76,19 +76,19 @@ Partial Public Class DisplaySpec
                     ' "insufficient data" message cannot appear in these two modes.
                     UDSGraph.Rows.Add()
                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, "Gold")
-                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(TotalGold, "General Number")))
+                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, TotalGold)
 
                     UDSGraph.Rows.Add()
                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, "Silver")
-                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(TotalSilver, "General Number")))
+                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, TotalSilver)
 
                     UDSGraph.Rows.Add()
                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, "Platinum")
-                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(TotalPlatinum, "General Number")))
+                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, TotalPlatinum)
 
                     UDSGraph.Rows.Add()
                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, "Palladium")
-                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(TotalPalladium, "General Number")))
+                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, TotalPalladium)
                 Case Else
                     ' Column 0 supplies the collection name used as the slice label.
                     Select Case MetalSelection
@@ -97,37 +97,37 @@ Partial Public Class DisplaySpec
                             For MyRow = 0 To UDSContent.Rows.Count - 1
                                 ' Only collections with a positive amount of the chosen metal get
                                 ' a slice.
-                                If Val(Format(UDSContent.Rows(MyRow).GetCellValue(3), "General Number")) > 0 Then
+                                If ToNumber(UDSContent.Rows(MyRow).GetCellValue(3)) > 0 Then
                                     UDSGraph.Rows.Add()
                                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, UDSContent.Rows(MyRow).GetCellValue(0))
-                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(UDSContent.Rows(MyRow).GetCellValue(3), "General Number")))
+                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, ToNumber(UDSContent.Rows(MyRow).GetCellValue(3)))
                                 End If
                             Next
                         Case 1
                             ULChartPie.TitleTop.Text() = "Silver Content by Collection"
                             For MyRow = 0 To UDSContent.Rows.Count - 1
-                                If Val(Format(UDSContent.Rows(MyRow).GetCellValue(6), "General Number")) > 0 Then
+                                If ToNumber(UDSContent.Rows(MyRow).GetCellValue(6)) > 0 Then
                                     UDSGraph.Rows.Add()
                                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, UDSContent.Rows(MyRow).GetCellValue(0))
-                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(UDSContent.Rows(MyRow).GetCellValue(6), "General Number")))
+                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, ToNumber(UDSContent.Rows(MyRow).GetCellValue(6)))
                                 End If
                             Next MyRow
                         Case 2
                             ULChartPie.TitleTop.Text() = "Platinum Content by Collection"
                             For MyRow = 0 To UDSContent.Rows.Count - 1
-                                If Val(Format(UDSContent.Rows(MyRow).GetCellValue(9), "General Number")) > 0 Then
+                                If ToNumber(UDSContent.Rows(MyRow).GetCellValue(9)) > 0 Then
                                     UDSGraph.Rows.Add()
                                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, UDSContent.Rows(MyRow).GetCellValue(0))
-                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(UDSContent.Rows(MyRow).GetCellValue(9), "General Number")))
+                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, ToNumber(UDSContent.Rows(MyRow).GetCellValue(9)))
                                 End If
                             Next
                         Case 3
                             ULChartPie.TitleTop.Text() = "Palladium Content by Collection"
                             For MyRow = 0 To UDSContent.Rows.Count - 1
-                                If Val(Format(UDSContent.Rows(MyRow).GetCellValue(12), "General Number")) > 0 Then
+                                If ToNumber(UDSContent.Rows(MyRow).GetCellValue(12)) > 0 Then
                                     UDSGraph.Rows.Add()
                                     UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, UDSContent.Rows(MyRow).GetCellValue(0))
-                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(UDSContent.Rows(MyRow).GetCellValue(12), "General Number")))
+                                    UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, ToNumber(UDSContent.Rows(MyRow).GetCellValue(12)))
                                 End If
                             Next MyRow
                     End Select
@@ -146,6 +146,12 @@ Partial Public Class DisplaySpec
 
         End Try
     End Sub
+
+    Private Function ToNumber(ByVal Value As Object) As Double
+        Dim Result As Double
+        If Double.TryParse(Format(Value, "General Number"), Result) Then Return Result
+        Return 0
+    End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Call DisplayGraphics()
@@ -258,12 +264,15 @@ Partial Public Class DisplaySpec
                 Try
                     ULChart.Visible = True
 
+                    UDSGraph.Band.Columns.Add("Category", GetType(System.String))
+                    UDSGraph.Band.Columns.Add("Value", GetType(System.Double))
+
                     ' Copies the results table as label and value pairs. The first row is the
                     ' empty one added before the Select.
                     For MyYear = 0 To UDSResults.Rows.Count - 1
                         UDSGraph.Rows.Add()
                         UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(0, UDSResults.Rows(MyYear).GetCellValue(0))
-                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, Val(Format(UDSResults.Rows(MyYear).GetCellValue(1), "General Number")))
+                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(1, ToNumber(UDSResults.Rows(MyYear).GetCellValue(1)))
                     Next MyYear
 
                     ULChart.DataBind()
@@ -271,7 +280,7 @@ Partial Public Class DisplaySpec
                 Catch ex As Exception
                     ULChart.Visible = False
                 End Try
-            Case "Else"
+            Case Else
                 ULChart.Visible = False
         End Select
     End Sub
