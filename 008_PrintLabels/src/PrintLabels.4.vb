@@ -50,8 +50,8 @@ Partial Public Class PrintLabels
         End Set
     End Property
     Private Sub PrintLabels_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The empty Catch ends the load silently at the first failure, and every later step,
-        ' including SetButtons, is skipped.
+        ' The Catch ends the load at the first failure, reports it, and turns the style buttons
+        ' off; every later step is skipped.
         Try
             Dim K, J As Integer
 
@@ -135,7 +135,8 @@ Partial Public Class PrintLabels
             UScrollV.Minimum = 0
             UScrollV.Maximum = pbDesignBack.Height
         Catch ex As Exception
-
+            SetButtons(False)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub SetButtons(ByVal nMode As Boolean)
@@ -190,9 +191,8 @@ Partial Public Class PrintLabels
                 gblUsedObjects(I) = False
             Next
             MoveActive = False
-            ' The buttons are enabled before SelectedIndex is checked, so they are on even when
-            ' nothing is selected.
-            SetButtons(True)
+            ' The buttons are enabled only when a style is selected.
+            SetButtons(UCStyleName.SelectedIndex >= 0)
             gblNumDesignObjects = 0
             gblDesignScrollY = 0
             If UCStyleName.SelectedIndex >= 0 Then
@@ -242,6 +242,8 @@ Partial Public Class PrintLabels
                 UNESpaceColumn.Value = 0
             End If
         Catch exep As Exception
+            SetButtons(False)
+            MsgBox(exep.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
