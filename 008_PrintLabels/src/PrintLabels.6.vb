@@ -55,7 +55,7 @@ Partial Public Class PrintLabels
                     MsgBox("You must select a field to modify!", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
-                FontDialog.ShowDialog()
+                If FontDialog.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 V8LabelRecord.RepFieldFont(gblCurrentField) = FontDialog.Font.Name
                 ' CInt rounds to the nearest whole point with ties to even. 10.5 is stored as
                 ' 10 and 11.5 as 12.
@@ -70,7 +70,7 @@ Partial Public Class PrintLabels
                     MsgBox("You must select a field to modify!", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
-                ColorDialog.ShowDialog()
+                If ColorDialog.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 ' The colour is stored as a packed ARGB integer. LoadObject reads it back with
                 ' Color.FromArgb.
                 V8LabelRecord.RepFieldFontColor(gblCurrentField) = ColorDialog.Color.ToArgb
@@ -84,6 +84,7 @@ Partial Public Class PrintLabels
             ' call.
             LoadObject()
         Catch excep As Exception
+            MsgBox(excep.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -302,7 +303,7 @@ Partial Public Class PrintLabels
             ' RepFieldIncludeLabel for the new slot is set only inside the With block below,
             ' so only the save at the end of this method carries it.
             V8LabelDB.DBFilePutLabel(UDSStyleNames.Rows(UCStyleName.SelectedIndex).GetCellValue(1), V8LabelRecord)
-            deLabels(gblCFieldIndex).DataCap.Font = newFont
+            myTempLabel.DataCap.Font = newFont
             myTempLabel.MyType = "Label"
             With myTempLabel.DataCap
                 .Font = newFont
@@ -331,6 +332,7 @@ Partial Public Class PrintLabels
             deLabels.Add(myTempLabel, Format(iFldNum, "000"))
             V8LabelDB.DBFilePutLabel(UDSStyleNames.Rows(UCStyleName.SelectedIndex).GetCellValue(1), V8LabelRecord)
         Catch ex As Exception
+            MsgBox("Unable to add the field: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -365,6 +367,7 @@ Partial Public Class PrintLabels
             ' every field from the shifted record.
             deLabels(gblCFieldIndex).DataCap.Dispose()
         Catch ex As Exception
+            MsgBox("Unable to delete the field: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
