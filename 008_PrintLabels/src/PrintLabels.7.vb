@@ -130,7 +130,7 @@ Partial Public Class PrintLabels
             numItemsPerPage = V8LabelRecord.LSCols * V8LabelRecord.LSRows
             'this gives us the number of visible labels remaining on 1st page - to be used to calc. the 
             'the number of pages given a number of labels
-            BadItems = numItemsPerPage - (StRow - 1) * StCol - (StCol - 1)
+            BadItems = numItemsPerPage - (StRow - 1) * V8LabelRecord.LSCols - (StCol - 1)
             ' This check must come before the Mod below, which throws on a zero divisor.
             If numItemsPerPage <= 0 Then
                 MsgBox("Number of rows and columns per page must be greater than 0!")
@@ -160,6 +160,7 @@ Partial Public Class PrintLabels
             ' The preview dialog renders the document, which calls PrintPage once for each sheet.
             UPPLabel.ShowDialog()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -178,6 +179,7 @@ Partial Public Class PrintLabels
         If numCurrentPage < 1 Then numCurrentPage = 1
         numCurrentLabelItem = 4
         numLastPage = numCurrentPage
+        gblLabelPageNumber = 1
 
         Try
             Dim numItemsPerPage As Integer
@@ -188,7 +190,7 @@ Partial Public Class PrintLabels
             numItemsPerPage = V8LabelRecord.LSCols * V8LabelRecord.LSRows
             'this gives us the number of visible labels remaining on 1st page - to be used to calc. the 
             'the number of pages given a number of labels
-            BadItems = numItemsPerPage - (LRow - 1) * LCol - (LCol - 1)
+            BadItems = numItemsPerPage - (LRow - 1) * V8LabelRecord.LSCols - (LCol - 1)
             numTotItems = (V8CollectDB.DBInfo.DBNumRecords - 4) / 2
             LastPage = 1
             Dim looptempnum As Integer
@@ -296,7 +298,9 @@ Partial Public Class PrintLabels
                                             'rectangle to draw picture into
                                             Dim MyPictureRectangle As New RectangleF(NewPoint, NewSize)
                                             'go ahead and draw the rectangle
-                                            e.Graphics.DrawImage(Image.FromFile(fullPath), MyPictureRectangle)
+                                            Using picImage As Image = Image.FromFile(fullPath)
+                                                e.Graphics.DrawImage(picImage, MyPictureRectangle)
+                                            End Using
                                         End If
                                         picctr = picctr + 1
                                     Loop Until picctr > 3
@@ -317,6 +321,7 @@ Partial Public Class PrintLabels
                                     'no default labels for fields that cannot be printed (description fields are no label)
                                     If V8LabelRecord.RepAsgField(j) <= 0 Then
                                         'print date or page number if up
+                                        LrecordData1 = ""
                                         Select Case Trim$(V8LabelRecord.RepPLCap(j))
                                             Case "%D"
                                             Case "%C"
@@ -344,9 +349,9 @@ Partial Public Class PrintLabels
                                             LrecordData = LrecordData1 & " " & Format$(V8CB0Record.DBIL(fldindex), "General Number")
                                         Case 2  'currency
                                             If fldformat = 2 Then
-                                                ' At most two decimals with no padding: 12.5 prints
-                                                ' as $12.5.
-                                                fldval = Format$(V8CB0Record.DBIC(fldindex), "$#.##")
+                                                ' Always two decimals: 12.5 prints as $12.50 and
+                                                ' 0.5 as $0.50.
+                                                fldval = Format$(V8CB0Record.DBIC(fldindex), "$#0.00")
                                             ElseIf fldformat = 1 Then
                                                 ' The % format multiplies by 100: 0.125 prints as
                                                 ' 12.50%.
@@ -382,7 +387,7 @@ Partial Public Class PrintLabels
                                             ' number are appended. For example, 42 adds -42.
                                             If MyInventoryCode = fldindex And MyInventoryCodeActive = True Then
                                                 'we need special behavior here
-                                                LrecordData = LrecordData1 & " " & Trim(LrecordData) & "-" & Format(V8CB0Record.DBIL(0), "#0")
+                                                LrecordData = Trim(LrecordData) & "-" & Format(V8CB0Record.DBIL(0), "#0")
                                             End If
                                         Case 12  'date field
                                             Dim Datetext As String
@@ -390,10 +395,9 @@ Partial Public Class PrintLabels
                                             If Len(Datetext) > 9 Then
                                                 ' 12/30/1899 is the OLE Automation zero date,
                                                 ' treated as no date so only the caption prints. The
-                                                ' test compares culture-formatted text, so it
-                                                ' matches only where ToString writes dates as
-                                                ' MM/dd/yyyy.
-                                                If Mid(Datetext, 1, 10) = "12/30/1899" Then
+                                                ' test compares the date value, so it does not
+                                                ' depend on the culture's date format.
+                                                If V8CB0Record.DB0Date(fldindex).Date = New Date(1899, 12, 30) Then
                                                     LrecordData = LrecordData1
                                                 Else
                                                     LrecordData = LrecordData1 & " " & V8CB0Record.DB0Date(fldindex).ToShortDateString
@@ -423,7 +427,7 @@ Partial Public Class PrintLabels
                                             LrecordData = LrecordData1 & " " & Trim$(V8CB1Record.DBISNotePlus)
                                         Case 17  'calculated currency
                                             If fldformat = 2 Then
-                                                fldval = Format$(V8CB0Record.DBICCalc(fldindex), "$#.##")
+                                                fldval = Format$(V8CB0Record.DBICCalc(fldindex), "$#0.00")
                                             ElseIf fldformat = 1 Then
                                                 fldval = Format$(V8CB0Record.DBICCalc(fldindex), "###.00%")
                                             ElseIf fldformat = 3 Then
@@ -475,6 +479,8 @@ Partial Public Class PrintLabels
                                     Dim NewPoint As Point = New Point((V8LabelRecord.RepFieldULX(j) + LeftOffset) * 100, (V8LabelRecord.RepFieldULY(j) + TopOffset) * 100)
                                     Dim myLayoutRectangle As New RectangleF(NewPoint, NewSize)
                                     e.Graphics.DrawString(Trim(LrecordData), myFont, BBrush, myLayoutRectangle, myStringFormat)
+                                    myFont.Dispose()
+                                    BBrush.Dispose()
                                 Else
                                     bldfont = Nothing
                                     'Set default format for font name for report style 
@@ -506,6 +512,8 @@ Partial Public Class PrintLabels
                                     ' Fields with no data field print only their caption text,
                                     ' such as a heading or the page number.
                                     e.Graphics.DrawString(Trim(LrecordData1), myFont, BBrush, myLayoutRectangle, myStringFormat)
+                                    myFont.Dispose()
+                                    BBrush.Dispose()
                                 End If
                             Next j
 
@@ -518,6 +526,7 @@ Partial Public Class PrintLabels
             LCol = 1
             'increase the page number up by 1 to reflect a new page is printing
             numCurrentPage = numCurrentPage + 1
+            gblLabelPageNumber = gblLabelPageNumber + 1
 
             ' Sheets keep coming until the page number passes the numLastPage worked out for this
             ' run.
