@@ -89,6 +89,7 @@ Partial Public Class PrintLabels
                     'routine to parse the query.
                     If V8LabelRecord.RepAsgField(Cnt) <= 0 Then
                         lReturnValue = Trim(V8LabelRecord.RepPLCap(Cnt))
+                        ReturnValue = ""
                         ' Only %P produces text here, for example "Page 3" when gblLabelPageNumber
                         ' is 3.
                         If lReturnValue = "%D" Then
@@ -113,9 +114,9 @@ Partial Public Class PrintLabels
                             DisplayString = ReturnValue & " " & Format(V8CB0Record.DBIL(occurANum), "General Number")
                         Case Is = 2
                             If Vedit = 2 Then
-                                ' "$#.##" drops trailing and leading zeros: 12.5 gives "$12.5" and
-                                ' 0.5 gives "$.5".
-                                CalcString = Format(V8CB0Record.DBIC(occurANum), "$#.##")
+                                ' "$#0.00" keeps two decimals: 12.5 gives "$12.50" and
+                                ' 0.5 gives "$0.50".
+                                CalcString = Format(V8CB0Record.DBIC(occurANum), "$#0.00")
                             ElseIf Vedit = 1 Then
                                 ' The percent format multiplies by 100: 0.125 gives "12.50%".
                                 CalcString = Format(V8CB0Record.DBIC(occurANum), "###.00%")
@@ -149,13 +150,13 @@ Partial Public Class PrintLabels
                             ' The DBIL(0) suffix is added only when the inventory code is active
                             ' and this is its field.
                             If MyInventoryCode = occurANum And MyInventoryCodeActive Then
-                                DisplayString = ReturnValue & " " & Trim(DisplayString) & "-" & Format(V8CB0Record.DBIL(0), "#0")
+                                DisplayString = Trim(DisplayString) & "-" & Format(V8CB0Record.DBIL(0), "#0")
                                 ' need to add V8CB0Record.DBIL(0) to the string.  80% of the time - this instance will not be used.
                             End If
                         Case Is = 12
-                            ibcDateTest = V8CB0Record.DB0Date(occurANum).ToString
+                            ibcDateTest = V8CB0Record.DB0Date(occurANum).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                             ' Only strings of 10 or more characters are checked for the empty
-                            ' date, and the check matches only when the date renders month first.
+                            ' date, which is rendered month first here whatever the culture.
                             If Len(ibcDateTest) > 9 Then
                                 ' 12/30/1899 is the OLE Automation zero date, so it is treated as
                                 ' no date and only the caption is printed.
@@ -189,7 +190,7 @@ Partial Public Class PrintLabels
                             DisplayString = ReturnValue & " " & Trim(V8CB1Record.DBISNotePlus)
                         Case Is = 17 'calc variable
                             If Vedit = 2 Then
-                                CalcString = Format(V8CB0Record.DBICCalc(occurANum), "$#.##")
+                                CalcString = Format(V8CB0Record.DBICCalc(occurANum), "$#0.00")
                             ElseIf Vedit = 1 Then
                                 CalcString = Format(V8CB0Record.DBICCalc(occurANum), "###.00%")
                             ElseIf Vedit = 3 Then
@@ -199,7 +200,7 @@ Partial Public Class PrintLabels
                             End If
                             DisplayString = ReturnValue & " " & CalcString
                     End Select
-                    ' Any exception ends the fill silently, so labels after the failing field keep
+                    ' Any exception ends the fill and is reported, so labels after the failing field keep
                     ' their earlier text.
                     deLabels(Cnt).DataCap.Text = Trim(DisplayString)
                 Else
@@ -213,7 +214,7 @@ Partial Public Class PrintLabels
                 gblLastItemPreview = gblLastItemPreview + 2
             End If
         Catch excpt As Exception
-
+            MsgBox(excpt.Message)
         End Try
     End Sub
 
@@ -276,22 +277,33 @@ Partial Public Class PrintLabels
                                 Select Case Cnt
                                     Case Is = 0
                                         ' Image.FromFile keeps the file locked until the image is
-                                        ' disposed. A missing file throws, and the later slots are
-                                        ' then not loaded.
-                                        pbPicture0.Image = System.Drawing.Image.FromFile(fullPath)
+                                        ' disposed. A file that cannot be loaded is reported, and the
+                                        ' later slots are still loaded.
+                                        SetPicture(pbPicture0, fullPath)
                                     Case Is = 1
-                                        pbPicture1.Image = System.Drawing.Image.FromFile(fullPath)
+                                        SetPicture(pbPicture1, fullPath)
                                     Case Is = 2
-                                        pbPicture2.Image = System.Drawing.Image.FromFile(fullPath)
+                                        SetPicture(pbPicture2, fullPath)
                                     Case Is = 3
-                                        pbPicture3.Image = System.Drawing.Image.FromFile(fullPath)
+                                        SetPicture(pbPicture3, fullPath)
                                 End Select
                         End Select
                     End If
                 End If
             Next
         Catch excpt As Exception
+            MsgBox(excpt.Message)
+        End Try
+    End Sub
 
+    Private Sub SetPicture(ByVal pb As Infragistics.Win.UltraWinEditors.UltraPictureBox, ByVal picPath As String)
+        Try
+            Dim newImage As System.Drawing.Image = System.Drawing.Image.FromFile(picPath)
+            Dim oldImage As System.Drawing.Image = TryCast(pb.Image, System.Drawing.Image)
+            pb.Image = newImage
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        Catch excpt As Exception
+            MsgBox(excpt.Message)
         End Try
     End Sub
 
