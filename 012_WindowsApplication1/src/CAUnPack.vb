@@ -2,7 +2,7 @@ Public Class CAUnPack
     Private Sub UltraButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraButton1.Click
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim Path = System.IO.Directory.GetCurrentDirectory
+            Dim Path = System.IO.Directory.GetCurrentDirectory.TrimEnd("\"c) & "\"
 
             UltraButton1.Visible = False
             If System.IO.Directory.Exists(Path & "CollectorAssistantCAPackGo") Then
