@@ -129,9 +129,9 @@ FieldFound1:
                 Else
                     deFields(MyIndex + 1).DataImageBox.Width = 100
                 End If
-                ' Height is read from the width entry as well, giving a square box.
-                If VB.Val(VB.Format(UTEPicWidth.Text, "General Number")) > 50 Then
-                    deFields(MyIndex + 1).DataImageBox.Height = VB.Val(VB.Format(UTEPicWidth.Text, "General Number"))
+                ' Height is read from the height entry.
+                If VB.Val(VB.Format(UTEPicHeight.Text, "General Number")) > 50 Then
+                    deFields(MyIndex + 1).DataImageBox.Height = VB.Val(VB.Format(UTEPicHeight.Text, "General Number"))
                 Else
                     deFields(MyIndex + 1).DataImageBox.Height = 100
                 End If
@@ -139,6 +139,7 @@ FieldFound1:
                 Call UpdateDataEntry("N", MyCurrentRow, MyIndex, deFields(MyIndex + 1).DataImageBox.Top, deFields(MyIndex + 1).DataImageBox.Left, deFields(MyIndex + 1).DataImageBox.Height, deFields(MyIndex + 1).DataImageBox.Width)
             End If
         Catch exp As Exception
+            MsgBox("Unable to place the picture: " & exp.Message)
         End Try
 
     End Sub
@@ -178,14 +179,15 @@ FieldFound1:
                 Else
                     deFields(MyIndex + 1).DataImageBox.Width = 100
                 End If
-                If VB.Val(VB.Format(UTEPicWidth.Text, "General Number")) > 50 Then
-                    deFields(MyIndex + 1).DataImageBox.Height = VB.Val(VB.Format(UTEPicWidth.Text, "General Number"))
+                If VB.Val(VB.Format(UTEPicHeight.Text, "General Number")) > 50 Then
+                    deFields(MyIndex + 1).DataImageBox.Height = VB.Val(VB.Format(UTEPicHeight.Text, "General Number"))
                 Else
                     deFields(MyIndex + 1).DataImageBox.Height = 100
                 End If
                 Call UpdateDataEntry("N", MyCurrentRow, MyIndex, deFields(MyIndex + 1).DataImageBox.Top, deFields(MyIndex + 1).DataImageBox.Left, deFields(MyIndex + 1).DataImageBox.Height, deFields(MyIndex + 1).DataImageBox.Width)
             End If
         Catch exp As Exception
+            MsgBox("Unable to place the picture: " & exp.Message)
         End Try
 
     End Sub
