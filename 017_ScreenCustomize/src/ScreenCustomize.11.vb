@@ -38,8 +38,8 @@ Partial Public Class ScreenCustomize
                 Else
                     deFields(ctr + 1).DataImageBox.Width = 200
                 End If
-                If Val(Format(UTEPicWidth.Text, "General Number")) > 50 Then
-                    deFields(ctr + 1).DataImageBox.Height = Val(Format(UTEPicWidth.Text, "General Number"))
+                If Val(Format(UTEPicHeight.Text, "General Number")) > 50 Then
+                    deFields(ctr + 1).DataImageBox.Height = Val(Format(UTEPicHeight.Text, "General Number"))
                 Else
                     deFields(ctr + 1).DataImageBox.Height = 200
                 End If
@@ -48,6 +48,7 @@ Partial Public Class ScreenCustomize
                 UpdateDataEntry("N", MyCurrentRow, ctr, CLng(deFields(ctr + 1).DataImageBox.Top), CLng(deFields(ctr + 1).DataImageBox.Left), CLng(deFields(ctr + 1).DataImageBox.Height), CLng(deFields(ctr + 1).DataImageBox.Width))
             End If
         Catch ex As Exception
+            MsgBox("Unable to place the picture: " & ex.Message)
             Exit Sub
         End Try
 
