@@ -14,8 +14,8 @@ Partial Public Class ScreenCustomize
     ''' <summary>
     ''' Applies one edit, picked by Mode, to the screen-definition file and mirrors it into the
     ''' grid row MyCurrentRow. MyRec is the record number, or a thumbnail index for "I", "J" and
-    ''' "N". Any failure is swallowed, so a failed edit leaves no message, and the file may or may
-    ''' not have been written.
+    ''' "N". Any failure is shown in a message box, and the file may or may not have been
+    ''' written.
     ''' </summary>
     Sub UpdateDataEntry(ByVal Mode As String, ByVal MyRow As Integer, ByVal MyRec As Integer, ByVal LabTop As Long, ByVal LabLeft As Long, ByVal FieldTop As Long, ByVal FieldLeft As Long)
         Dim I2 As Integer
@@ -47,7 +47,7 @@ Partial Public Class ScreenCustomize
                    ' Positions snap down to a multiple of 4, so 23 becomes 20. In VB, Mod keeps
                    ' the sign of the left value, so -5 becomes -4.
                    V8CollDefRecordTemp.CSRLL = CInt(LabLeft - (LabLeft Mod 4))
-                   V8CollDefRecordTemp.CSRLT = CInt(FieldTop - (FieldTop Mod 4))
+                   V8CollDefRecordTemp.CSRLT = CInt(LabTop - (LabTop Mod 4))
                    V8CollDefRecordTemp.CSRTT = CInt(FieldTop - (FieldTop Mod 4))
                    V8CollDefRecordTemp.CSRTL = CInt(FieldLeft - (FieldLeft Mod 4))
                    V8CollDef.DBFilePut(MyRec, V8CollDefRecordTemp)
@@ -251,7 +251,7 @@ Partial Public Class ScreenCustomize
                    UDSCollectible.Rows(MyCurrentRow).SetCellValue(1, "DELETEDFIELD")
            End Select
        Catch ex As Exception
-
+           MsgBox(ex.Message)
        End Try
         ' Runs even when the edit failed, so the shared file object always ends pointed back at
         ' the ".vsd" file.
@@ -270,7 +270,7 @@ Partial Public Class ScreenCustomize
                deLabels(MyCurrentLabelIndex).DataCap.Visible = False
                deFields(MyCurrentLabelIndex).DataEntry.Visible = False
                ' The controls are hidden first, so they stay hidden even if the file update
-               ' fails; UpdateDataEntry swallows its own errors.
+               ' fails; UpdateDataEntry reports its own errors.
                UpdateDataEntry("D", MyCurrentRow, MyCurrentRec, 0, 0, 0, 0)
                ' Cleared so that a second click cannot delete the same field again.
                MyCurrentLabelIndex = -1
