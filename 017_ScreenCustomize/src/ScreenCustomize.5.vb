@@ -157,14 +157,18 @@ Partial Public Class ScreenCustomize
                         UOptDEObject.CheckedItem = UOptDEObject.Items(0)
                     Case "ComboBox", "ComboPlus"
                         UCELinks.Checked = False
-                        UCComboNames.Text = Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(23))
+                        If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
+                            UCComboNames.Text = Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(23))
+                        End If
                         UCCombosToLink.SelectedIndex = -1
                         UOptDEObject.CheckedItem = UOptDEObject.Items(1)
                     Case "ComboChild"
                         UCELinks.Checked = True
-                        MyName = Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(2))
+                        If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
+                            MyName = Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(2))
+                        End If
+                        UCCombosToLink.SelectedIndex = -1
                         If MyName <> "" Then
-                            UCCombosToLink.SelectedIndex = -1
                             ' The parent combo is found by matching trimmed cell 2 against cell 0
                             ' of UDSComboRefs. If nothing matches, or the name is blank, no link
                             ' is selected.
@@ -177,7 +181,9 @@ Partial Public Class ScreenCustomize
                         End If
                         ' The combo name for a child is built from the field name, so a field
                         ' "Size" shows "LinkSize".
-                        UCComboNames.Text = "Link" & Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(1))
+                        If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
+                            UCComboNames.Text = "Link" & Trim(UDSCollectible.Rows(MyCurrentRow).GetCellValue(1))
+                        End If
                         UOptDEObject.CheckedItem = UOptDEObject.Items(3)
                     Case "OptionSet"
                         UCELinks.Checked = False
@@ -217,14 +223,16 @@ Partial Public Class ScreenCustomize
                 MyCurrentLabelIndex = CureentDataEntry
                 MyCurrentRow = deFields(CureentDataEntry).MyRecord
 
-                CEObject = UDSCollectible.Rows(MyCurrentRow).GetCellValue(5)
-                For j = 0 To UDSDataTypes.Rows.Count - 1
-                    If UDSDataTypes.Rows(j).GetCellValue(3) = CEObject Then
-                        UCDataType.SelectedRow = UCDataType.Rows(j)
-                        UCDataType.Text = UDSDataTypes.Rows(j).GetCellValue(0)
-                        Exit For
-                    End If
-                Next j
+                If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
+                    CEObject = UDSCollectible.Rows(MyCurrentRow).GetCellValue(5)
+                    For j = 0 To UDSDataTypes.Rows.Count - 1
+                        If UDSDataTypes.Rows(j).GetCellValue(3) = CEObject Then
+                            UCDataType.SelectedRow = UCDataType.Rows(j)
+                            UCDataType.Text = UDSDataTypes.Rows(j).GetCellValue(0)
+                            Exit For
+                        End If
+                    Next j
+                End If
 
                 If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
                     MyCurrentRec = UDSCollectible.Rows(MyCurrentRow).Tag
@@ -249,26 +257,26 @@ Partial Public Class ScreenCustomize
                 MyCurrentRow = deFields(CureentDataEntry).MyRecord
                 If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
                     MyCurrentRec = UDSCollectible.Rows(MyCurrentRow).Tag
-                End If
-                If UDSCollectible.Rows(MyCurrentRow).GetCellValue(26) <= 0 Then
-                    UCESearch.Checked = False
-                Else
-                    UCESearch.Checked = True
-                End If
-                Try
-                    UCEDataEntry.Checked = UDSCollectible.Rows(MyCurrentRow).GetCellValue(43)
-                Catch ex As Exception
-                    UCEDataEntry.Checked = False
-                End Try
-
-                CEObject = UDSCollectible.Rows(MyCurrentRow).GetCellValue(5)
-                For j = 0 To UDSDataTypes.Rows.Count - 1
-                    If UDSDataTypes.Rows(j).GetCellValue(3) = CEObject Then
-                        UCDataType.SelectedRow = UCDataType.Rows(j)
-                        UCDataType.Text = UDSDataTypes.Rows(j).GetCellValue(0)
-                        Exit For
+                    If UDSCollectible.Rows(MyCurrentRow).GetCellValue(26) <= 0 Then
+                        UCESearch.Checked = False
+                    Else
+                        UCESearch.Checked = True
                     End If
-                Next j
+                    Try
+                        UCEDataEntry.Checked = UDSCollectible.Rows(MyCurrentRow).GetCellValue(43)
+                    Catch ex As Exception
+                        UCEDataEntry.Checked = False
+                    End Try
+
+                    CEObject = UDSCollectible.Rows(MyCurrentRow).GetCellValue(5)
+                    For j = 0 To UDSDataTypes.Rows.Count - 1
+                        If UDSDataTypes.Rows(j).GetCellValue(3) = CEObject Then
+                            UCDataType.SelectedRow = UCDataType.Rows(j)
+                            UCDataType.Text = UDSDataTypes.Rows(j).GetCellValue(0)
+                            Exit For
+                        End If
+                    Next j
+                End If
                 If MoveActive Then
                     UpdateDataEntry("L", MyCurrentRow, MyCurrentRec, sender.Top, sender.Left, sender.Top, sender.Left)
                 End If
