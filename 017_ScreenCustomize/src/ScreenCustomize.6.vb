@@ -25,7 +25,8 @@ Partial Public Class ScreenCustomize
 
             Next
         Catch ex As Exception
-            ' Any failure is swallowed, so rows after the failing one keep their old counts.
+            ' Any failure is reported, and rows after the failing one keep their old counts.
+            MsgBox("The free field counts could not be refreshed: " & ex.Message)
             Exit Sub
         End Try
 
@@ -292,6 +293,7 @@ Partial Public Class ScreenCustomize
 
         Catch ex As Exception
             ' A failure partway through leaves any sides already set on the box unsaved.
+            MsgBox("The picture could not be changed. Select a picture and enter valid sizes: " & ex.Message)
             Exit Sub
         End Try
 
