@@ -35,15 +35,15 @@ Partial Public Class ScreenCustomize
             Else
                 deFields.Item(MyValue + 1).DataImageBox.Width = 50
             End If
-            If Val(Format(UTEPicWidth.Text, "General Number")) > 50 Then
-                deFields.Item(MyValue + 1).DataImageBox.Height = Val(Format(UTEPicWidth.Text, "General Number"))
+            If Val(Format(UTEPicHeight.Text, "General Number")) > 50 Then
+                deFields.Item(MyValue + 1).DataImageBox.Height = Val(Format(UTEPicHeight.Text, "General Number"))
             Else
                 deFields.Item(MyValue + 1).DataImageBox.Height = 50
             End If
             'save to array
             UpdateDataEntry("N", MyCurrentRow, MyValue, deFields.Item(MyValue + 1).DataImageBox.Top, deFields.Item(MyValue + 1).DataImageBox.Left, deFields.Item(MyValue + 1).DataImageBox.Height, deFields.Item(MyValue + 1).DataImageBox.Width)
         Catch ex As Exception
-
+            MsgBox("Unable to place the picture: " & ex.Message)
         End Try
     End Sub
     Private Sub LoadComboNames()
