@@ -11,6 +11,9 @@ Partial Public Class ScreenCustomize
     Private Sub UTreeDB_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles UTreeDB.AfterSelect
         Dim Dbtp As String
         Dim DbName As String = ""
+        Dim PrevCollectibleType As String = CollectibleType
+        Dim PrevCurrentCollectible As String = CurrentCollectible
+        Dim PrevExtension As String = DEExtension
         Dbtp = "Coin"
         If UTreeDB.ActiveNode.Nodes.Count > 0 Then                    ''''''''''''''''''''''return when groupname is clicked
             Exit Sub
@@ -46,7 +49,17 @@ Partial Public Class ScreenCustomize
             UpdateTypes() 'dont change
 
         Catch ex As Exception
-
+            ' Go back to the previously selected collectible and tell the user.
+            CollectibleType = PrevCollectibleType
+            CurrentCollectible = PrevCurrentCollectible
+            DEExtension = PrevExtension
+            Try
+                LoadCollectible(PrevCollectibleType)
+                LoadComboNames()
+                UpdateTypes()
+            Catch ex2 As Exception
+            End Try
+            MsgBox("The collectible " & Dbtp & " could not be loaded: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
