@@ -20,7 +20,7 @@ Partial Public Class ScreenCustomize
 	''' <summary>
 	''' Builds one field control and its caption from V8CollDefRecord, places it on the tab
 	''' group box chosen by CSRTab, and registers both under the same key. Any exception is
-	''' swallowed by the empty Catch. Steps already done stay done, so a control parented before
+	''' written to the error log. Steps already done stay done, so a control parented before
 	''' the failure shows on the tab but may be missing from deFields or deLabels and have no
 	''' mouse handlers.
 	''' </summary>
@@ -472,7 +472,8 @@ Partial Public Class ScreenCustomize
 
 			End Select
 		Catch ex As Exception
-
+			ErrorMessage.ErrorCaller = "ScreenCustomize:AddFieldToTab " & ex.Message
+			ErrorMessage.DisplaySilentMsg(1, 0)
 		End Try
 	End Sub
 #End Region
