@@ -212,9 +212,7 @@ Partial Public Class CollectionProcessing
             HistoryDB.DB_HistoryDBInit()
 
             UDSCollections.Rows.Clear()
-            ' Every file in the group folder is opened as a .cl8 collection, whatever its own
-            ' extension.
-            nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\"))
+            nextFile = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(GblDataDirectory & MyGroupFolder & "\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.cl8"))
 
             For k = 0 To nextFile.Count - 1
                 V8CollectDB.MainDir = GblDataDirectory & MyGroupFolder & "\"

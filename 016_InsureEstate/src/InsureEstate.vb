@@ -338,7 +338,7 @@ Public Class InsureEstate
                     End If
                 Next Xi
                 If CollectName <> "History" Then
-                    FileList = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(Trim(GblDataDirectory) & CollectName & "\"))
+                    FileList = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(Trim(GblDataDirectory) & CollectName & "\", Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.cl8"))
                     For Xi = 0 To FileList.Count - 1
                         FileString = My.Computer.FileSystem.GetName(FileList.Item(Xi))
                         V8CollDB.MainDir = MyGblDataDirectory & CollectName & "\"
