@@ -280,10 +280,10 @@ Partial Public Class DisplayDB
             Dim i As Integer
             Dim tvx As String
             Dim tvy As String
-            Dim vx As Long
-            Dim vy As Long
+            Dim vx As Double
+            Dim vy As Double
             ' Only digits and dots are kept, so "12a" and "12b" compare equal. Val reads up to the
-            ' second dot, and CLng then rounds to a whole number. Text with no digits counts as 0.
+            ' second dot, fractions included. Text with no digits counts as 0.
             ' If an error is caught, the function falls through and returns 0.
             Try
                 tvx = ""
@@ -293,7 +293,7 @@ Partial Public Class DisplayDB
                             tvx = tvx & Mid(myvaluex, CInt(i), 1)
                     End Select
                 Next i
-                vx = CLng(Val(tvx))
+                vx = Val(tvx)
 
                 tvy = ""
                 For i = 1 To Len(myvaluey)
@@ -302,7 +302,7 @@ Partial Public Class DisplayDB
                             tvy = tvy & Mid(myvaluey, CInt(i), 1)
                     End Select
                 Next i
-                vy = CLng(Val(tvy))
+                vy = Val(tvy)
 
                 If vx = vy Then
                     Return 0
