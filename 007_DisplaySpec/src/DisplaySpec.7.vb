@@ -345,7 +345,7 @@ Partial Public Class DisplaySpec
                             Select Case cn
                                 Case 1, 3, 4
                                     If IsNumeric(UDSHistory.Rows(counter).GetCellValue(cn)) Then
-                                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(cn, Val(Format(UDSHistory.Rows(counter).GetCellValue(cn), "General Number")))
+                                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(cn, ToNumber(UDSHistory.Rows(counter).GetCellValue(cn)))
                                     Else
                                         ' A blank or non-numeric price is plotted as 0, so it
                                         ' shows as a drop rather than a gap.
@@ -355,7 +355,7 @@ Partial Public Class DisplaySpec
                                     If IsNumeric(UDSHistory.Rows(counter).GetCellValue(cn)) Then
                                         ' Column 2 is plotted at 50 times its value. For example,
                                         ' 20 becomes 1000.
-                                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(cn, 50 * Val(Format(UDSHistory.Rows(counter).GetCellValue(cn), "General Number")))
+                                        UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(cn, 50 * ToNumber(UDSHistory.Rows(counter).GetCellValue(cn)))
                                     Else
                                         UDSGraph.Rows(UDSGraph.Rows.Count - 1).SetCellValue(cn, 0)
                                     End If
