@@ -154,4 +154,45 @@ Public Class CollectionProcessingTests
             host.Close()
         End Using
     End Sub
+
+    ''' <summary>A backup copy beside the collection is no collection, and a comma in a picture name stays in its column.</summary>
+    <Fact>
+    Public Sub ExportsWriteEachItemOnceInFixedColumns()
+        Using t As New TestFolder
+            Dim host = Start(t, "1|2|10|15", "3|1|5|4")
+            Dim db As V5DB0 = Items(t)
+            db.DBFileGet(4)
+            Dim r1 As V5DB0.V5CB1DBRecord = db.V5CB1DBRec
+            r1.DBIS64Pic(0) = "Morgan, 1881.jpg"
+            db.DBFilePut(4, db.V5CB0DBRec, r1)
+            File.Copy(t.Path & "MyData/My Collections/My Coins.cl8", t.Path & "MyData/My Collections/My Coins.bak")
+            Run(host, "Export To Mobile")
+            Dim lines() As String = File.ReadAllLines(t.Path & "Program/Transfer/CAAllCollectionsFromWindows.csv")
+            Assert.Equal(3, lines.Length)
+            Assert.All(lines.Skip(1), Sub(l) Assert.Equal(48, l.Split(","c).Length))
+            Run(host, "Export To MAC")
+            lines = File.ReadAllLines(t.Path & "Program/Transfer/CAAllCollectionsFromWindows.csv")
+            Assert.Equal(2, lines.Length)
+            Assert.Equal(lines(1).Split(","c).Length, lines(0).Split(","c).Length)
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssignInventoryCodeHRaisesTheMaximumPastANumberInUse()
+        Using t As New TestFolder
+            Dim host = Start(t, "1|2|10|15")
+            Dim db As V5DB0 = Items(t)
+            db.DBFileGet(4)
+            Dim r0 As V5DB0.V5CB0DBRecord = db.V5CB0DBRec
+            r0.DBIL(0) = 1
+            db.DBFilePut(4, r0, db.V5CB1DBRec)
+            Dim raised As Long = -1
+            Dim w As CollectionProcessing.CollectionProcessing = host.OpenProcessing("Assign Inventory Code-H", "My Collections", 0, "Coin")
+            AddHandler w.UpdateUniqueMax, Sub(max As Long) raised = max
+            w.UniversalDataAnalyzer(w.Text)
+            Assert.Equal(2L, raised)
+            host.Close()
+        End Using
+    End Sub
 End Class

@@ -100,6 +100,24 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Import clears the scratch pair for each new item; the pair last read may be a sub-item.
+    <Fact>
+    Public Sub ClearedRecordAfterReadingSubItemAddsPlainItem()
+        Using f As New TestFolder
+            Dim db = MakeCollection(f.Dir)
+            db.ClearRecord()
+            Dim s1 = db.V5CB1DBRec
+            s1.DBIS1024(0) = "sub-item text"
+            db.InsertSubItem(4, db.V5CB0DBRec, s1)
+            db.DBFileGet(6)
+            db.ClearRecord()
+            db.AddRec(db.V5CB0DBRec, db.V5CB1DBRec)
+            db.DBFileGet(10)
+            Assert.Equal(0, db.V5CB0DBRec.DB0Type)
+            Assert.Equal("", Trim(db.V5CB1DBRec.DBIS1024(0)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub UserPrefsKeepAddedUser()
         Using f As New TestFolder
@@ -198,6 +216,38 @@ Public Class DataLayerTests
             Assert.Equal(200D, v.RealValue)
             Assert.Equal("01/01/2020", v.SourceDate)
             Assert.Equal(f.Dir, v.MainDir)
+        End Using
+    End Sub
+
+    ' A coin found only in the greysheet must not be priced from the price-guide record last scanned.
+    <Fact>
+    Public Sub GreysheetOnlyCoinIsNotPricedFromAnotherCoin()
+        Using f As New TestFolder
+            Dim coinA As Long = 1L * 4194304 + 5, coinB As Long = 1L * 4194304 + 6
+            For Each sub1 In {"2020", "Greysheet"}
+                Directory.CreateDirectory(Path.Combine(f.Path, "StdDB", "United States Coin", "values", sub1))
+                Dim w As New ValueDB
+                w.MainDir = f.Dir & "StdDB\United States Coin\values\" & sub1 & "\"
+                w.FileName = "Half Cent"
+                w.FileExt = ".vl8"
+                w.DB_ValueDBInit()
+                Dim r = w.ValueDBRec
+                r.ValueID = If(sub1 = "2020", coinA, coinB)
+                r.ValueLatestQuarter = 1
+                If sub1 = "2020" Then
+                    r.ValueGrades(1, 1) = 65
+                    r.ValueVals(1, 1) = 250D
+                End If
+                w.AddRec(r)
+            Next
+
+            Dim v As New ValueDB
+            v.CurrentCollectible = "Coin"
+            v.MainDir = f.Dir
+            v.ValueYear = 2020
+            v.GreysheetActive = True
+            v.DBGetValue(coinB, "", "MS-65", "", "", "", "", False)
+            Assert.Equal(0D, v.GradeResult)
         End Using
     End Sub
 

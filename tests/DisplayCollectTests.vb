@@ -353,4 +353,215 @@ Public Class DisplayCollectTests
             host.Close()
         End Using
     End Sub
+
+    ' Collection window: layout and loading
+
+    ''' <summary>A record of the Coin listing formats file.</summary>
+    Private Shared Function Listing(ByVal t As TestFolder, ByVal rec As Integer) As ListFormatDB.ListFmtDBRecord
+        Dim db As New ListFormatDB
+        db.MainDir = t.Dir & "Program\Video\"
+        db.FileName = "Coin"
+        db.FileExt = ".rpt"
+        db.DB_ListFmtDBInit()
+        db.DBFileGet(rec)
+        Return db.ListFmtDBRec
+    End Function
+
+    <Fact>
+    Public Sub NewFormatCopiesCurrentAndKeepsIt()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            ' Standard (record 3, 11 columns) is shown; the Database format (5 columns) is last.
+            Part(Of Control)(w, "txtNewName").Text = "Mine"
+            Handler(w, "UBOKName_Click")
+            Dim mine = Listing(t, 5)
+            Assert.Equal("Mine", Trim(mine.RepName))
+            Assert.Equal(11, mine.RepNumFields)
+            Assert.Equal("Inventory Code", Trim(mine.RepPLCap(11)))
+            ' A column added next goes into Standard, which keeps its name.
+            Part(Of Control)(w, "UCListFormat").Text = "Country"
+            Handler(w, "UBAddColumn_Click")
+            Dim standard = Listing(t, 3)
+            Assert.Equal("Standard", Trim(standard.RepName))
+            Assert.Equal(12, standard.RepNumFields)
+            Assert.Equal("Inventory Code", Trim(standard.RepPLCap(11)))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedSortDirectionAfterUnlistedSortColumn()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D", "Dollar-Morgan|1900|O")
+            ' The saved main sort names Country, which the Standard format does not list; the
+            ' second sort is Date, descending.
+            Dim db = Items(t)
+            db.DBFileGetHdr()
+            Dim h = db.CollectHeaderDBRec
+            h.CollectSortNames(0) = "Country"
+            h.CollectSortNames(1) = "Date"
+            h.CollectDirection1 = 2
+            db.DBFilePutHdr(h)
+            Dim w = OpenMyCoins(host, 3)
+            Assert.Contains("1921", Rows(w)(0))
+            Assert.Contains("1881", Rows(w)(2))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ColumnMoveSavedInShortFormat()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            ' The Database format lists five columns, so its slots 6 and 7 have no caption.
+            Part(Of Control)(w, "UCListFormatSelect").Text = "Database"
+            Pump(Function() Not Grid(w).DisplayLayout.Bands(0).Columns.Exists("Grade"), 3000)
+            ' Date (grid column 3) dragged in front of Coin Type.
+            Dim col = Grid(w).DisplayLayout.Bands(0).Columns("Date")
+            col.Header.VisiblePosition = 2
+            Handler(w, "UltraGrid1_AfterColPosChanged1", New AfterColPosChangedEventArgs(PosChanged.Moved, {col.Header}))
+            Dim database = Listing(t, 4)
+            Assert.Equal("Date", Trim(database.RepPLCap(1)))
+            Assert.Equal("Coin Type", Trim(database.RepPLCap(2)))
+            host.Close()
+        End Using
+    End Sub
+
+    ' Collection window: editing, search and values
+
+    ''' <summary>Runs a search in the Search window: the row of this label gets the operator and the values (a second one for Between).</summary>
+    Private Shared Function SearchFor(ByVal host As Global.Main.MainWindow, ByVal caption As String, ByVal op As String, ByVal ParamArray values() As String) As Form
+        Dim w = host.OpenCollect("My Collections", "Search", "Search")
+        Pump(Function() Grid(w).Rows.Count >= 2 AndAlso Not Part(Of Control)(w, "UGBWait").Visible)
+        Dim box = Part(Of Control)(w, "UGBSearch")
+        Dim label = box.Controls.Cast(Of Control).First(Function(c) c.Text = caption)
+        box.Controls.Cast(Of Control).First(Function(c) TypeOf c Is Infragistics.Win.UltraWinEditors.UltraComboEditor AndAlso c.Top = label.Top).Text = op
+        Dim fields = box.Controls.Cast(Of Control).Where(Function(c) TypeOf c Is Infragistics.Win.UltraWinMaskedEdit.UltraMaskedEdit AndAlso c.Top = label.Top).OrderBy(Function(c) c.Left).ToList()
+        For i As Integer = 0 To values.Length - 1
+            fields(i).Text = values(i)
+        Next
+        Handler(w, "UBFindCollect_Click")
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub SearchBetweenKeepsLowBound()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S|10", "Dollar-Morgan|1921|D|30")
+            Dim w = SearchFor(host, "Cost", "Between", "10", "20")
+            Assert.Equal(1, Grid(w).Rows.Count)
+            Assert.Contains("1881", Rows(w)(0))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchDateAfter()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            ' Purchase Date (type 12, index 1) made a search field; the 1881 coin bought 6/1/2010, the other has no date.
+            Dim screen As New CollScreenDB With {.MainDir = t.Dir & "Program\Video\", .FileName = "Coin", .FileExt = ".vsd"}
+            screen.DB_CollScreenDBInit()
+            For j As Integer = 4 To CInt(screen.DBInfo.DBNumRecords) - 1
+                screen.DBFileGet(j)
+                If Trim(screen.CollScreenDBRec.CSRScreenCap) = "Purchase Date" Then
+                    Dim rec = screen.CollScreenDBRec
+                    rec.CSRSearchField = 1
+                    screen.DBFilePut(j, rec)
+                End If
+            Next
+            Dim db = Items(t)
+            db.DBFileGet(4)
+            Dim r0 = db.V5CB0DBRec
+            r0.DB0Date(1) = #6/1/2010#
+            db.DBFilePut(4, r0, db.V5CB1DBRec)
+            Dim w = SearchFor(host, "Purchase Date", ">", "1/1/2005")
+            Assert.Equal(1, Grid(w).Rows.Count)
+            Assert.Contains("1881", Rows(w)(0))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ValidateCoinWithOnlyFrontPicture()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            ' A front picture from the catalogue (".a01") and no back picture.
+            Dim db = Items(t)
+            db.DBFileGet(4)
+            Dim r1 = db.V5CB1DBRec
+            r1.DBIS64Pic(0) = "1881S.a01"
+            r1.DBIS64Pic(1) = ""
+            db.DBFilePut(4, db.V5CB0DBRec, r1)
+            Dim w = OpenMyCoins(host, 1)
+            Using a As New Answerer
+                Handler(w, "UBValidate_Click")
+                Assert.Equal(0, a.Count)
+            End Using
+            db.DBFileGet(4)
+            Assert.True(db.V5CB0DBRec.DBIL(15) > 0)
+            host.Close()
+        End Using
+    End Sub
+
+    ' Collection window: reports, lots, import and export
+
+    <Fact>
+    Public Sub GridMenuKeepsLinksOfCurrentItem()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim db = Items(t)
+            db.DBFileGet(4)
+            Dim r1 As V5DB0.V5CB1DBRecord = db.V5CB1DBRec
+            r1.DBIS64Pic(10) = "http://first.example"
+            db.DBFilePut(4, db.V5CB0DBRec, r1)
+            Dim w = OpenMyCoins(host, 1)
+            SelectRow(w, 0)
+            ' The grid menu's "Clear Groups and Sorts", then a second link attached to the item.
+            w.GetType().GetMethod("MnuFormat_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, New Object() {MenuItem(w, "mnuUnGroup"), EventArgs.Empty})
+            w.AttachLink("http://second.example")
+            db = Items(t)
+            db.DBFileGet(CInt(Val(Grid(w).Rows(0).Cells(0).Text)))
+            Assert.Equal("http://first.example", Trim(db.V5CB1DBRec.DBIS64Pic(10)))
+            Assert.Equal("http://second.example", Trim(db.V5CB1DBRec.DBIS64Pic(11)))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportWarnsOfUnknownHeadingWithOneDataLine()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            File.WriteAllText(t.Path & "Program/Import.txt", "Coin Type" & vbTab & "Colour" & vbCrLf & "Dollar-Peace" & vbTab & "Red" & vbCrLf)
+            Handler(w, "ImportDataFromOtherApplicationsToolStripMenuItem_Click")
+            Handler(w, "UBGetFile_Click")
+            Using a As New Answerer
+                Handler(w, "UBAssignColumns_Click")
+                Pump(Function() a.Count = 1, 3000)
+                Assert.Equal(1, a.Count)
+            End Using
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PdfWithoutHeaderFileIsNotPublished()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            File.Delete(t.Path & "Program/Reports/Header.txt")
+            CType(Part(Of Control)(w, "UCEDetail"), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Checked = True
+            Part(Of Control)(w, "UTEPDFFileName").Text = "Coins"
+            Using a As New Answerer
+                Handler(w, "UBCreatePDF_Click")
+                Pump(Function() a.Count = 1, 3000)
+                Assert.Equal(1, a.Count)
+            End Using
+            Assert.False(File.Exists(t.Path & "Program/Reports/Coins.pdf"))
+            host.Close()
+        End Using
+    End Sub
 End Class

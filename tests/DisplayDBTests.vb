@@ -157,6 +157,30 @@ Public Class DisplayDBTests
     End Sub
 
     <Fact>
+    Public Sub TypeSixteenColumnDoesNotRepeatThePreviousColumn()
+        Using f As New TestFolder
+            Dim main As String = f.Dir
+            MakeScreen(main, "Date", "Mint", "Denomination")
+            MakeListing(main, "Mint", "Denomination")
+            MakeItems(main & "StdDB\United States Coin\", Catalogue, ".ty8", {"1909", "S", "101"})
+            MakeItems(main & "MyData\My Collections\", "My Coins", ".cl8")
+            ' Denomination becomes a field of type 16; the grid has no text of its own for it.
+            Dim sd As New CollScreenDB With {.MainDir = main & "Video\", .FileName = "Coin", .FileExt = ".vsd"}
+            sd.DB_CollScreenDBInit()
+            sd.DBFileGet(6)
+            Dim r As CollScreenDB.CollScreenDBRecord = sd.CollScreenDBRec
+            r.CSRSMDN = 16
+            sd.DBFilePut(6, r)
+            Using db = Open(main)
+                SelectCatalogue(db, Catalogue & ".ty8")
+                Dim g = Grid(db)
+                Assert.Equal("S", Trim(g.Rows(0).Cells(2).Text))
+                Assert.Equal("", Trim(g.Rows(0).Cells(3).Text))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopiedRowsLandInTheCollection()
         Using f As New TestFolder, db = Open(MakeData(f))
             Dim updated As String = Nothing

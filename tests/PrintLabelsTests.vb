@@ -197,6 +197,63 @@ Public Class PrintLabelsTests
         End Using
     End Sub
 
+    ''' <summary>A field added with its caption included keeps that setting in the style.</summary>
+    <Fact>
+    Public Sub AddedFieldKeepsItsCaption()
+        Using t As New TestFolder, closer = DisplayDBTests.CloseMessageBoxes()
+            Dim host = StartHost(t)
+            Dim w = host.ShowPrintLabels("Coin")
+            Pump(Function() Field(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(w, "UDSStyleNames").Rows.Count = 1, 3000)
+            SelectStyle(w, "Plain")
+            Part(Of Infragistics.Win.UltraWinEditors.UltraCheckEditor)(w, "UCEIncludeLabel").Checked = True
+            Part(Of Control)(w, "UCEFieldNames").Text = "Mint"
+            Click(w, "cmdAddObject_Click", "UBAddObject")
+            Assert.True(Plain(t).RepFieldIncludeLabel(4))
+            Assert.Equal("Mint: (Mint)", w.deLabels(4).DataCap.Text)
+            host.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 27 items from row 2, column 2 of the 3 x 10 Plain sheet: 26 fit the first page (4 cells
+    ''' skipped), so the last item needs a second page.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintFromLaterCellCountsSkippedCells()
+        Using t As New TestFolder
+            Dim host = StartHost(t)
+            Dim db As New V5DB0
+            db.MainDir = t.Dir & "Program\"
+            db.FileName = "Label99"
+            db.FileExt = ".cl8"
+            db.DB_V5CB0DBInit()
+            db.DBInfo.DBNumRecords = 4
+            For i As Integer = 1 To 27
+                db.ClearRecord()
+                Dim r0 As V5DB0.V5CB0DBRecord = db.V5CB0DBRec
+                r0.DBIS32(3) = "Dollar-Morgan"
+                r0.DBIS8(1) = CStr(1877 + i)
+                db.AddRec(r0, db.V5CB1DBRec)
+            Next
+            Dim w = host.ShowPrintLabels("Coin")
+            Pump(Function() Field(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(w, "UDSStyleNames").Rows.Count = 1, 3000)
+            SelectStyle(w, "Plain")
+            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartRow").Value = 2
+            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartColumn").Value = 2
+            Dim preview = Field(Of Infragistics.Win.Printing.UltraPrintPreviewDialog)(w, "UPPLabel")
+            Dim pages As New List(Of Integer)
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        If preview.Visible Then pages.Add(preview.PageCount) : preview.Close()
+                                    End Sub
+            closer.Start()
+            Click(w, "UBPrint_Click", "UBPrint")
+            closer.Dispose()
+            Assert.Equal(New Integer() {2}, pages.ToArray())
+            host.Close()
+        End Using
+    End Sub
+
     Private Shared Function Same(ByVal a As Bitmap, ByVal b As Bitmap) As Boolean
         For x As Integer = 0 To a.Width - 1 Step 1
             For y As Integer = 0 To a.Height - 1

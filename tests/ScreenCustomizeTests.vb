@@ -228,4 +228,43 @@ Public Class ScreenCustomizeTests
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
+
+    ' Designer: field list and edits
+    <Fact>
+    Public Sub DraggedCaptionStoresItsOwnTop()
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
+            Dim cap = PickLabel(sc, "Date")
+            sc.OnDataClickDown(cap, Left1)
+            sc.OnDataClickMove(cap, New MouseEventArgs(MouseButtons.Left, 0, 45, 20, 0))
+            sc.OnDataClickUp(cap, Left1)
+            ' The entry box follows 2 above the caption, so its top snaps to 4 less.
+            Assert.Equal(40, cap.Top)
+            Assert.Equal(40, Field(f.Dir, 4).CSRLT)
+        End Using
+    End Sub
+
+    ' Designer: pictures, placement and types
+
+    ''' <summary>Each way of placing a picture stores the height typed in the height box, not the width.</summary>
+    <Fact>
+    Public Sub PlacedPicturesKeepTheTypedHeight()
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
+            Part(sc, "UOptPicNum").CheckedIndex = 1
+            Part(sc, "UTEPicLeft").Text = "60"
+            Part(sc, "UTEPicTop").Text = "72"
+            Part(sc, "UTEPicWidth").Text = "120"
+            Part(sc, "UTEPicHeight").Text = "80"
+            Click(sc, "UBAddPic_Click")
+            Click(sc, "AddToBuyAndSellTabToolStripMenuItem_Click")
+            Click(sc, "AddToItemDetailTabToolStripMenuItem_Click")
+            Dim sd As New CollScreenDB With {.MainDir = f.Dir & "Video\", .FileName = "Coin", .FileExt = ".vsd"}
+            sd.DB_CollScreenDBInit()
+            sd.DBFileGetHeader()
+            ' Picture 1 by the button, 0 by the buy-and-sell menu, 2 by the item-detail menu.
+            For Each k In {1, 0, 2}
+                Assert.Equal(120, sd.CBSDBRec.CSRThumbs(k, 1))
+                Assert.Equal(80, sd.CBSDBRec.CSRThumbs(k, 3))
+            Next
+        End Using
+    End Sub
 End Class
