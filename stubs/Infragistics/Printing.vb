@@ -18,15 +18,16 @@ Namespace Infragistics.Win.Printing
         Public Property TextRight As String = ""
         Friend ReadOnly Font As New Font("Arial", 9)
 
-        ' Draws the three texts at the top (or bottom) of r and returns the height used.
-        Friend Function Draw(g As Graphics, r As Rectangle, atTop As Boolean) As Integer
+        ' Draws the three texts at the top (or bottom) of r, "[Page #]" as the page number, and
+        ' returns the height used.
+        Friend Function Draw(g As Graphics, r As Rectangle, atTop As Boolean, page As Integer) As Integer
             If (TextLeft & TextCenter & TextRight) = "" Then Return 0
             Dim h = CInt(Font.GetHeight(g)) + 4
             Dim band As New Rectangle(r.Left, If(atTop, r.Top, r.Bottom - h), r.Width, h)
             Dim texts = {TextLeft, TextCenter, TextRight}
             For i = 0 To 2
                 Using f As New StringFormat With {.Alignment = CType(i, StringAlignment), .LineAlignment = StringAlignment.Center}
-                    g.DrawString(texts(i), Font, Brushes.Black, band, f)
+                    g.DrawString(texts(i).Replace("[Page #]", page.ToString()), Font, Brushes.Black, band, f)
                 End Using
             Next
             Return h
@@ -110,9 +111,9 @@ Namespace Infragistics.Win.Printing
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
             PageNumber += 1
             Dim r = e.MarginBounds
-            Dim top = Header.Draw(e.Graphics, r, True)
+            Dim top = Header.Draw(e.Graphics, r, True, PageNumber)
             RaiseEvent PageFooterPrinting(Me, New HeaderFooterPrintingEventArgs)
-            Dim bottom = Footer.Draw(e.Graphics, r, False)
+            Dim bottom = Footer.Draw(e.Graphics, r, False, PageNumber)
             PrintBody(e, Rectangle.FromLTRB(r.Left, r.Top + top, r.Right, r.Bottom - bottom))
         End Sub
 
