@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The processing window (001_CollectionProcessing): its caption picks the job, run over the
+''' The processing window (CollectionProcessing): its caption picks the job, run over the
 ''' collections of a group folder; the settings come from the user preferences. Its events store
 ''' the item counter and refresh the collection windows.
 ''' </summary>

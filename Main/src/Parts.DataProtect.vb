@@ -1,4 +1,4 @@
-''' <summary>Backup and restore (003_DataProtect): a restored collection refreshes the Collections menu.</summary>
+''' <summary>Backup and restore (DataProtect): a restored collection refreshes the Collections menu.</summary>
 Partial Class MainWindow
     Private Sub AddDataProtect()
         AddEntry("Backup and Restore", Sub() ShowDataProtect())

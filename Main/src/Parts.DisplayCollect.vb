@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The collection window (005_DisplayCollect): opened on a collection (caption = its name), on
+''' The collection window (DisplayCollect): opened on a collection (caption = its name), on
 ''' "Search" and on the collection summaries; its host-only methods sit in the menu, and its
 ''' events store the item counter, rename the file and refresh the list of collections.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The standard catalogue window (006_DisplayDB). It opens on the collection of the active
+''' The standard catalogue window (DisplayDB). It opens on the collection of the active
 ''' collection window; its events refresh that window and store the item counter and its own
 ''' place in the user's preferences.
 ''' </summary>

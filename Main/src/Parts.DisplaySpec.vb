@@ -1,5 +1,5 @@
 ''' <summary>
-''' The bullion and coin calculators (007_DisplaySpec): one form, whose Contents and caption name
+''' The bullion and coin calculators (DisplaySpec): one form, whose Contents and caption name
 ''' the view; the spot prices come from the user's preferences.
 ''' </summary>
 Partial Class MainWindow

@@ -1,4 +1,4 @@
-''' <summary>Insurance and estate planning (016_InsureEstate): the caption picks the panel.</summary>
+''' <summary>Insurance and estate planning (InsureEstate): the caption picks the panel.</summary>
 Partial Class MainWindow
     Private Sub AddInsureEstate()
         AddEntry("Insurance Planning", Sub() ShowInsureEstate("Insurance Planning"))

@@ -1,4 +1,4 @@
-''' <summary>The label printer (008_PrintLabels), opened on the collection window's PrintLabels.</summary>
+''' <summary>The label printer (PrintLabels), opened on the collection window's PrintLabels.</summary>
 Partial Class MainWindow
     ''' <summary>
     ''' The collection window's PrintLabels: it has written the selected items to Label99.cl8 in

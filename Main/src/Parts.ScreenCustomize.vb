@@ -1,5 +1,5 @@
 ''' <summary>
-''' The screen designer (017_ScreenCustomize): lays out the fields of a screen definition
+''' The screen designer (ScreenCustomize): lays out the fields of a screen definition
 ''' (Video\*.vsd) for the collectible type of the active collection window, or Coin.
 ''' </summary>
 Partial Class MainWindow

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The update manager (010_Updates) and the web pane (011_WebHolder): an update's address
+''' The update manager (Updates) and the web pane (WebHolder): an update's address
 ''' (DisplayWebSub) and a collection's link (ShowWeb) open in a WebHolder.
 ''' </summary>
 Partial Class MainWindow
