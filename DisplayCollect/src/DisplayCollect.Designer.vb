@@ -1,7 +1,7 @@
 Partial Class DisplayCollect
     Inherits DisplayWin.DisplayWin
 
-    'Private WithEvents deLabels As Microsoft.VisualBasic.Collection (declared with New in DisplayCollect.2.vb)
+    'Private WithEvents deLabels As Microsoft.VisualBasic.Collection (declared with New in DisplayCollect.Constructor.vb)
     Friend WithEvents UDSCollect As Infragistics.Win.UltraWinDataSource.UltraDataSource
     Friend WithEvents UDSCollectible As Infragistics.Win.UltraWinDataSource.UltraDataSource
     Friend WithEvents UGBListFormat As Infragistics.Win.Misc.UltraGroupBox

@@ -11,7 +11,7 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class CollectionProcessing
   Inherits DisplayWin.DisplayWin
 
-    ' Version: declared in CollectionProcessing.2.vb (backed by MyVersion)
+    ' Version: declared in CollectionProcessing.Properties.vb (backed by MyVersion)
 
     '-------------------
 

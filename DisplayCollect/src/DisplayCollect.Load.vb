@@ -21,7 +21,7 @@ Imports System.Collections.ObjectModel
 Partial Public Class DisplayCollect
     Inherits DisplayWin.DisplayWin
 
-    Private Sub DisplayCollect_LoadA(ByVal sender As Object, ByVal e As System.EventArgs) ' run by Timer1_Tick (DisplayCollect.4.vb), once
+    Private Sub DisplayCollect_LoadA(ByVal sender As Object, ByVal e As System.EventArgs) ' run by Timer1_Tick (DisplayCollect.Properties.vb), once
         Dim DirList As New ArrayList
         Dim DirX As Integer
         Dim DirName As String

@@ -8,9 +8,9 @@ Imports DBSupportV8
 Partial Public Class ScreenCustomize
     Inherits DisplayWin.DisplayWin
     'Diplays and allows user to edit data entry specs
-    ' deLabels: declared in ScreenCustomize.2.vb
+    ' deLabels: declared in ScreenCustomize.Constructor.vb
     'current record and row
-    ' CollectibleType: declared in ScreenCustomize.3.vb (backed by MyCollectibleType)
+    ' CollectibleType: declared in ScreenCustomize.Events.vb (backed by MyCollectibleType)
     ''' <summary>
     ''' Applies one edit, picked by Mode, to the screen-definition file and mirrors it into the
     ''' grid row MyCurrentRow. MyRec is the record number, or a thumbnail index for "I", "J" and

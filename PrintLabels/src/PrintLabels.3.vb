@@ -1,3 +1,0 @@
-Partial Public Class PrintLabels
-    Inherits DisplayWin.DisplayWin
-End Class
