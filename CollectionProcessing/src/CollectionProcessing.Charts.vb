@@ -265,7 +265,7 @@ Partial Public Class CollectionProcessing
         UBAnalyze()
     End Sub
 
-    Private Sub UBPrintValueCbange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UBPrintValueCbange.Click
+    Private Sub UBPrintValueChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UBPrintValueCbange.Click
         MyAnalyzeCaller = "Other"
         MyAnalyzerFunction = "Print"
         UBAnalyze()

@@ -424,7 +424,6 @@ Partial Public Class CollectionProcessing
                 End If
             Next i
         Catch excpt As Exception
-            hrow = hrow
         End Try
     End Sub
     ''' <summary>

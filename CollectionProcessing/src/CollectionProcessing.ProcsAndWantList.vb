@@ -609,19 +609,19 @@ Partial Public Class CollectionProcessing
     Private Function DeleteWant(ByVal Mode As String) As Double
         Dim Y As Integer
         Dim ThisSum, LastSum As Double
-        Dim ThisTicket As Integer = 0
+        Dim PickedRow As Integer = 0
         LastSum = Val(Format(UDSResults.Rows(0).GetCellValue(2), "General Number"))
         For Y = 1 To UDSResults.Rows.Count - 1
             ThisSum = Val(Format(UDSResults.Rows(Y).GetCellValue(2), "General Number"))
             If Mode = "L" And ThisSum < LastSum Then
-                ThisTicket = Y
+                PickedRow = Y
                 LastSum = ThisSum
             ElseIf Mode = "M" And ThisSum > LastSum Then
-                ThisTicket = Y
+                PickedRow = Y
                 LastSum = ThisSum
             End If
         Next Y
-        UDSResults.Rows.RemoveAt(ThisTicket)
+        UDSResults.Rows.RemoveAt(PickedRow)
         DeleteWant = LastSum
     End Function
 End Class

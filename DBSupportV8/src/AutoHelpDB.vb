@@ -52,7 +52,7 @@ Public Class AutoHelpDB
 	End Sub
 	Public Sub AddRec(ByVal SAutoHelpDBRec As AutoHelpDBRecord)
 		AssignedFileNum = FreeFile
-		FileOpen(AssignedFileNum, MainDir & (Trim(CStr(FileName)) & Trim(CStr(FileExt))), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
+		FileOpen(AssignedFileNum, MainDir & (Trim(FileName) & Trim(FileExt)), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
 		Try
 			' The new record goes into slot DBNumRecords before the count rises, and record 1 is then
 			' rewritten so the stored header carries the new count.
@@ -68,7 +68,7 @@ Public Class AutoHelpDB
 	Public Sub DBFileGet(ByVal RecNum As Long)
 		Try
 			AssignedFileNum = FreeFile
-			FileOpen(AssignedFileNum, MainDir & (Trim(CStr(FileName)) & Trim(CStr(FileExt))), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
+			FileOpen(AssignedFileNum, MainDir & (Trim(FileName) & Trim(FileExt)), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
 			' Fills the shared MyAutoHelpDBRec, so callers check Status before reading
 			' AutoHelpDBRec.
 			FileGet(AssignedFileNum, MyAutoHelpDBRec, RecNum)
@@ -83,7 +83,7 @@ Public Class AutoHelpDB
 	Public Sub DBFilePut(ByVal RecNum As Long, ByVal SAutoHelpDBRec As AutoHelpDBRecord)
 		Try
 			AssignedFileNum = FreeFile
-			FileOpen(AssignedFileNum, MainDir & (Trim(CStr(FileName)) & Trim(CStr(FileExt))), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
+			FileOpen(AssignedFileNum, MainDir & (Trim(FileName) & Trim(FileExt)), OpenMode.Random, OpenAccess.Default, OpenShare.Shared, RealRecLength)
 			FilePut(AssignedFileNum, SAutoHelpDBRec, RecNum)
 			FileClose(AssignedFileNum)
 			Status = True

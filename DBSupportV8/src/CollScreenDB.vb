@@ -218,7 +218,7 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim$(CStr(FileName)) & Trim$(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim$(FileName) & Trim$(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
         DBInfo.DBNumRecords = NewSize
 
@@ -248,7 +248,7 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim$(CStr(FileName)) & Trim$(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim$(FileName) & Trim$(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
         recsize = Len(SCollScreenDBRec)
 
@@ -279,7 +279,7 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim(CStr(FileName)) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
         FileGet(AssignedFileNum, MyCollScreenDBRec, RecNum)
 
@@ -305,7 +305,7 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim(CStr(FileName)) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
         FileGet(AssignedFileNum, MyCBSDBRec, 3)
 
@@ -331,7 +331,7 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim(CStr(FileName)) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
         FilePut(AssignedFileNum, SCollScreenHeaderRecord, 3)
 
@@ -358,9 +358,9 @@ Trap:
 
         AssignedFileNum = FreeFile()
 
-        FileOpen(AssignedFileNum, MainDir & Trim(CStr(FileName)) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
+        FileOpen(AssignedFileNum, MainDir & Trim(FileName) & Trim(FileExt), OpenMode.Random, , OpenShare.Shared, RealRecLength)
 
-        FilePut(AssignedFileNum, SCollScreenDBRecord, CLng(RecNum))
+        FilePut(AssignedFileNum, SCollScreenDBRecord, RecNum)
 
         FileClose(AssignedFileNum)
 

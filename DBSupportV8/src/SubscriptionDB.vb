@@ -79,7 +79,7 @@ Public Class SubscriptionDB
         ' count is raised only after the record is written.
         Try
             FilePut(AssignedFileNum, SSubscriptionDBRec, DBInfo.DBNumRecords)
-            DBInfo.DBNumRecords = CInt(DBInfo.DBNumRecords + 1)
+            DBInfo.DBNumRecords = DBInfo.DBNumRecords + 1
             FilePut(AssignedFileNum, DBInfo, 1)
         Finally
             FileClose(AssignedFileNum)

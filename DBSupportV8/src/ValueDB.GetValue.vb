@@ -16,16 +16,16 @@ Partial Public Class ValueDB
 
         Dim nDate As String
         Dim workDir As String
-        Dim FriedMood As Boolean
+        Dim FriedMode As Boolean
 
         Dim CountryFolder As String
         Dim CountryCode As Long
         Dim StartWith As Long
         Dim MySpec As String
-        Dim MyGrsht As Integer
+        Dim DecodeResult As Integer
 
 
-        FriedMood = False
+        FriedMode = False
 
         nDate = ""
         CountryFolder = "United States Coin"
@@ -132,10 +132,10 @@ Partial Public Class ValueDB
             ' Years before 2015 switch currency matching to range mode.
             If nDate = 1900 Then Exit Sub
             If nDate < 2015 Then
-                FriedMood = True
+                FriedMode = True
             End If
             If nDate = 2015 Then
-                FriedMood = False
+                FriedMode = False
             End If
 
             GSRecordFound = False
@@ -206,8 +206,8 @@ Partial Public Class ValueDB
                     If CurrentCollectible = "Paper Money" Or CurrentCollectible = "Currency" Then
                         DBFileGetC(StartWith)
                         MyValueDBCRec = ValueDBCRec
-                        If FriedMood = True Then
-                            MyGrsht = Decode(MyValueDBCRec.ValueID)
+                        If FriedMode = True Then
+                            DecodeResult = Decode(MyValueDBCRec.ValueID)
                             ' In range mode a record matches when the note number lies within
                             ' MyFriedN1 to MyFriedN2, which are read right after Decode is
                             ' called on the record's ID. A miss goes to the next record.
@@ -478,8 +478,6 @@ SkipUS2:
                                     MySpec = "RB"
                                 ElseIf MySpec = "M" Then
                                     MySpec = "C"
-                                Else
-                                    MySpec = MySpec
                                 End If
                                 If CDbl(Trim(CStr(MyValueDBRecGS.ValueGrades(1, StartWith)))) = 0 Then
                                     If StartWith < 31 Then
@@ -521,8 +519,6 @@ Out2:
                                         MySpec = "RB"
                                     ElseIf MySpec = "M" Then
                                         MySpec = "C"
-                                    Else
-                                        MySpec = MySpec
                                     End If
                                     If CDbl(Trim(CStr(MyValueDBRecGS.ValueGrades(1, StartWith)))) = 0 Then
                                         If StartWith < 31 Then
@@ -561,8 +557,6 @@ Out3:
                                 MySpec = "RB"
                             ElseIf MySpec = "M" Then
                                 MySpec = "C"
-                            Else
-                                MySpec = MySpec
                             End If
 
                             ' A zero grade code marks a gap, and the list counts as ended only

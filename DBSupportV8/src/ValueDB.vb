@@ -846,11 +846,11 @@ Partial Public Class ValueDB
                 End If
                 DBFileGet(searchPositionMid)
                 MyValueDBRec = ValueDBRec
-                If CLng(nCoin) = MyValueDBRec.ValueID Then
+                If nCoin = MyValueDBRec.ValueID Then
                     foundItFlag = True
                     searchPositionEnd = searchPositionMid
                     Exit Do
-                ElseIf CLng(nCoin) > MyValueDBRec.ValueID Then
+                ElseIf nCoin > MyValueDBRec.ValueID Then
                     searchPosition = searchPositionMid + 1
                 Else
                     searchPositionEnd = searchPositionMid - 1
@@ -866,7 +866,7 @@ Partial Public Class ValueDB
                     DBFileGet(searchPositionMid)
                     MyValueDBRec = ValueDBRec
 
-                    If CLng(nCoin) = MyValueDBRec.ValueID Then
+                    If nCoin = MyValueDBRec.ValueID Then
                         foundItFlag = True
                         Exit For
                     End If
@@ -927,8 +927,6 @@ xgo:
                                 bSpecStr = "RB"
                             ElseIf bSpecStr = "M" Then
                                 bSpecStr = "C"
-                            Else
-                                bSpecStr = bSpecStr
                             End If
 
                             ' A zero grade code marks an empty slot and is skipped. The scan

@@ -25,7 +25,7 @@ namespace ErrorMsg
             set { MyMsgNumber = value; }
         }
 
-        public short UserIntruct
+        public short UserInstruct
         {
             get { return MyInstruct; }
             set { MyInstruct = value; }
@@ -48,14 +48,12 @@ namespace ErrorMsg
         /// </summary>
         public object DisplayMsg(short ThisMsgNumber, short ThisInstruct)
         {
-            object DisplayMsgRet = default;
             // Both indexes go straight into the arrays with no range check: ThisMsgNumber must be
             // 0 to 26 and ThisInstruct 0 to 2, and anything else (including a negative short)
             // throws IndexOutOfRangeException to the caller. For example, 2 and 2 shows the
             // picture message followed by the printer instruction.
             Interaction.MsgBox(errMsgs[ThisMsgNumber] + " " + ErrInsts[ThisInstruct], MsgBoxStyle.OkOnly);
-            DisplayMsgRet = "";
-            return DisplayMsgRet;
+            return "";
         }
 
         public void ClearErrorFile()
@@ -72,9 +70,7 @@ namespace ErrorMsg
                 // folder name.
                 var fileWriter = My.MyProject.Computer.FileSystem.OpenTextFileWriter(MyMainDir + "CAErrorLog.txt", false);
                 // Open the file for updating. Create the file if it does not exist.
-                string fp;
-                fp = "New Error Log";
-                fileWriter.WriteLine(fp);
+                fileWriter.WriteLine("New Error Log");
                 fileWriter.Close();
             }
             catch (Exception)
@@ -93,9 +89,7 @@ namespace ErrorMsg
                 // ignored here and only the caller name is written, with no dialog shown.
                 var fileWriter = My.MyProject.Computer.FileSystem.OpenTextFileWriter(MyMainDir + "CAErrorLog.txt", true);
                 // Open the file for updating. Create the file if it does not exist.
-                string fp;
-                fp = "Function:" + MyCaller;
-                fileWriter.WriteLine(fp);
+                fileWriter.WriteLine("Function:" + MyCaller);
                 fileWriter.Close();
             }
             catch (Exception)
