@@ -255,13 +255,13 @@ Partial Public Class DisplayCollect
         End Try
     End Sub
 
-    Private Sub SyncronizeMobileInput()
+    Private Sub SynchronizeMobileInput()
     End Sub
 
     Private Sub OutputCollectionToMobile()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As System.EventArgs) Handles newCollName.Click
+    Private Sub newCollName_Click(sender As Object, e As System.EventArgs) Handles newCollName.Click
         Try
             ' An empty new name is ignored. Otherwise the rename is raised and this screen closes.
             If newCName.Text = "" Then

@@ -36,7 +36,7 @@ Partial Public Class DisplayCollect
         Dim DBIthAmounts(4) As Double
         Dim tempint As Integer
         Dim MyCode As String
-        Const MAX_COLLECT_TYPES As Integer = 4
+        Const AMOUNT_COUNT As Integer = 4
         ' Any error ends the pass silently. Rows already stored keep their new values.
         Try
 
@@ -79,7 +79,7 @@ Partial Public Class DisplayCollect
                             Next
                         End If
                         jj = jj + 1
-                    Loop Until jj > MAX_COLLECT_TYPES - 1
+                    Loop Until jj > AMOUNT_COUNT - 1
 
                     ' An unknown operator between amounts 0 and 1 falls back to addition.
                     Select Case UDSCollectible.Rows(ii).GetCellValue(32)

@@ -27,8 +27,6 @@ Partial Public Class DisplayCollect
         Dim Ctr As Integer
         Dim DirFileSpec As String
 
-        Dim DomainOK As Boolean
-        Dim CName As String
         Dim nfilecollection As New ArrayList
         Dim FGVFieldIndex As Integer
         Dim cfieldbox As DataEnter
@@ -143,7 +141,6 @@ Partial Public Class DisplayCollect
                     nPars(4, ParCtr) = ccombo.DataEntry.Text
                 End If
             Next Ctr
-            MyGblDataDirectory = MyGblDataDirectory
 
             nfilecollection = System.Collections.ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblDataDirectory & MyGroupFolder))
             ' The rows are cleared once before the loop, so matches from several files build up in
@@ -155,19 +152,15 @@ Partial Public Class DisplayCollect
                 ' This drops the last four characters, which assumes a four-character extension.
                 ' For example, "Coins.cl8" becomes "Coins".
                 DirFileSpec = Mid(DirFileSpec, 1, Len(DirFileSpec) - 4)
-                DomainOK = thisCollectionSelected(DirFileSpec)
-
-                If DomainOK = True Then
+                If thisCollectionSelected(DirFileSpec) = True Then
                     V8CollectDB.MainDir = Me.GblDataDirectory & MyGroupFolder & "\"
                     V8CollectDB.FileName = DirFileSpec
                     V8CollectDB.FileExt = ".cl8"
                     V8CollectDB.DB_V5CB0DBInit()
                     V8CollectDB.DBFileGetHdr()
                     V8CollectHeader = V8CollectDB.CollectHeaderDBRec
-                    CName = Trim(V8CollectHeader.CollectType)
-
                     ' Only files whose header type equals the current collectible are searched.
-                    If CName = CurrentCollectible Then
+                    If Trim(V8CollectHeader.CollectType) = CurrentCollectible Then
                         ULState.Text = "Please Wait - Searching collection - " & DirFileSpec
                         ' The label is repainted now because the search that follows runs on this
                         ' thread and would otherwise hold off the redraw.

@@ -593,8 +593,7 @@ Partial Public Class DisplayCollect
 
                     ' Cells(1) holds the item's file name and Cells(0) its record number. The file
                     ' name must be set before the init and fetch calls.
-                    Dim MyItemRec As String = Trim(UltraGrid1.Rows(X).Cells(1).Text)
-                    V8CollectDB.FileName = MyItemRec
+                    V8CollectDB.FileName = Trim(UltraGrid1.Rows(X).Cells(1).Text)
                     V8CollectDB.DB_V5CB0DBInit()
 
                     Dim MyRecNum As Long = Val(UltraGrid1.Rows(X).Cells(0).Text)  'this is db rec number
@@ -606,9 +605,9 @@ Partial Public Class DisplayCollect
 
                     ' Both values come from the fetched record. They are not taken from the grid
                     ' text.
-                    Dim ValueChangeDollar As Decimal = CDec(V8CB0Record.DBIC(MyValueChangeIndex)) 'Value Change Dollar
+                    Dim ValueChangeDollar As Decimal = V8CB0Record.DBIC(MyValueChangeIndex) 'Value Change Dollar
 
-                    Dim CurrentValue As Decimal = CDec(V8CB0Record.DBIC(MyUnitValueIndex))   'Current Value
+                    Dim CurrentValue As Decimal = V8CB0Record.DBIC(MyUnitValueIndex)   'Current Value
 
                     Select Case Type
 

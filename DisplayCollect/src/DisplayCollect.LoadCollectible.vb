@@ -251,7 +251,7 @@ Partial Public Class DisplayCollect
                     ' CSRSMDI 3 becomes 3*4+20 = 32, and the copy gets 33.
                     If V8CollDefRecord.CSRSMDN = 16 Then
                         V8CollDefRecord.CSRSMDN = 5
-                        V8CollDefRecord.CSRSMDI = CInt(V8CollDefRecord.CSRSMDI * 4 + 20)
+                        V8CollDefRecord.CSRSMDI = V8CollDefRecord.CSRSMDI * 4 + 20
                         did_change = True
                         V8CollDefRecord.CSRFieldType = 1
                     End If
@@ -262,14 +262,14 @@ Partial Public Class DisplayCollect
                     ' and 30 down from the rescaled original.
                     If did_change Then
                         V8CollDefRecord.CSRSMDN = 5
-                        V8CollDefRecord.CSRSMDI = CInt(V8CollDefRecord.CSRSMDI + 1)
+                        V8CollDefRecord.CSRSMDI = V8CollDefRecord.CSRSMDI + 1
                         V8CollDefRecord.CSRScreenCap2 = V8CollDefRecord.CSRScreenCap
                         V8CollDefRecord.CSRScreenCap = bSave
                         V8CollDefRecord.CSRFieldType = 3
-                        V8CollDefRecord.CSRLL = CInt(V8CollDefRecord.CSRLL + 50)
-                        V8CollDefRecord.CSRTL = CInt(V8CollDefRecord.CSRTL + 60)
-                        V8CollDefRecord.CSRLT = CInt(V8CollDefRecord.CSRLT + 30)
-                        V8CollDefRecord.CSRTT = CInt(V8CollDefRecord.CSRTT + 30)
+                        V8CollDefRecord.CSRLL = V8CollDefRecord.CSRLL + 50
+                        V8CollDefRecord.CSRTL = V8CollDefRecord.CSRTL + 60
+                        V8CollDefRecord.CSRLT = V8CollDefRecord.CSRLT + 30
+                        V8CollDefRecord.CSRTT = V8CollDefRecord.CSRTT + 30
                         V8CollDef.AddRec(V8CollDefRecord)
                     End If
                 Next

@@ -52,7 +52,6 @@ Partial Public Class DisplayCollect
             Dim tLVInd As Integer
             Dim tGradeInd As Integer
             Dim Y As Long
-            Dim tReportLine As String
             Dim tSearchPic As Boolean
             Dim tFoundCovers As Boolean
             Dim tMintDevMark As Boolean
@@ -85,7 +84,7 @@ Partial Public Class DisplayCollect
             ' Records are read from 4 in steps of 2. With DBNumRecords = 100, the first pass shows
             ' "Processing Coin 2 of 50".
             For Y = 4 To V8CollectDB.DBInfo.DBNumRecords - 1 Step 2
-                ULStatusUpdate.Text = "Processing Coin " & CStr(Format(Y / 2, "General Number")) & " of " & CStr(Format(V8CollectDB.DBInfo.DBNumRecords / 2, "General Number"))
+                ULStatusUpdate.Text = "Processing Coin " & Format(Y / 2, "General Number") & " of " & Format(V8CollectDB.DBInfo.DBNumRecords / 2, "General Number")
                 ULStatusUpdate.Refresh()
                 V8CollectDB.DBFileGet(Y)
                 V8CB0Record = V8CollectDB.V5CB0DBRec
@@ -314,8 +313,7 @@ Partial Public Class DisplayCollect
                                 ' "", so only the coin type is reported. The parts are joined with
                                 ' no separators.
                                 If tSearchPic = False Or tFoundCovers = True Then
-                                    tReportLine = "Coin not identified, disconnected from values tables: " & Trim(V8CB0Record.DBIS32(tCoinTypeInd)) & tDate1 & tMint1 & lVar1
-                                    SRepDev.WriteLine(tReportLine)
+                                    SRepDev.WriteLine("Coin not identified, disconnected from values tables: " & Trim(V8CB0Record.DBIS32(tCoinTypeInd)) & tDate1 & tMint1 & lVar1)
                                     V8CB0Record.DBIL(15) = 0
                                     V8CollectDB.DBFilePut(Y, V8CB0Record, V8CB1Record)
                                 End If

@@ -125,22 +125,22 @@ Partial Public Class DisplayCollect
                     End Try
 SetEndFlag:
                     NewValue = sender.Text
-                    SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
+                    SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
                 ' This sets RedoSummary but not UpdateCombos, so the summary is refreshed without
                 ' repricing.
                 Case "UltraMaskedEdit"
                     RedoSummary = True
                     NewValue = sender.Text
-                    SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
+                    SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
                 Case "UltraDateTimeEditor"
                     NewValue = sender.Text
-                    SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
+                    SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
                 Case "UltraCheckEditor"
                     ' The check state is stored as the text "Checked" or "UnChecked".
                     If sender.Checked = True Then
-                        SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), "Checked", "")
+                        SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), "Checked", "")
                     Else
-                        SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), "UnChecked", "")
+                        SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), "UnChecked", "")
                     End If
                     Dim MyHold As String
                     MyHold = ""
@@ -194,7 +194,7 @@ SetEndFlag:
                                 RedoSummary = False
                         End Select
                         NewValue = sender.Text
-                        SetFieldValue(CLng(GetRow), Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
+                        SetFieldValue(GetRow, Val(Mid(sender.Tag, 1, 4)), Val(Mid(sender.Tag, 5, 8)), NewValue, "")
 
                         ' If the chosen value names a child band, any dependent combo whose
                         ' MyComboChild matches this tag's field name is bound to that band.

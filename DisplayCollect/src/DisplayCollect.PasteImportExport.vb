@@ -192,11 +192,9 @@ Partial Public Class DisplayCollect
             ' no active row, the exception is swallowed and nothing changes.
             Cell0Text = Trim(UGValues.ActiveRow.Cells(0).Text)
             Dim Ctrl As DataEntryBase
-            Dim CtrlType As String
             Dim DataCbo1 As DataCombo
             For Each Ctrl In deFields
-                CtrlType = Ctrl.MyType
-                Select Case CtrlType
+                Select Case Ctrl.MyType
                     Case "Combo", "ComboBox", "ComboPlus"
                         DataCbo1 = CType(Ctrl, DataCombo)
                         ' Only the combo tagged with the grade field ID is updated, and the loop

@@ -99,7 +99,7 @@ Partial Public Class DisplayCollect
                         Dim GStyle As String = ""
                         Dim GAbbr As String
                         Dim FNameO As String
-                        Dim FNamer As String
+                        Dim FNameR As String
 
                         ' Grade text is trimmed and upper-cased before matching. Anything not
                         ' listed, including an empty grade, uses the "ms" pictures.
@@ -127,20 +127,20 @@ Partial Public Class DisplayCollect
                         ' name just follows it.
                         GAbbr = GetGradeAbbrII()
                         FNameO = GblMainDirectory & "Grading Assistant II\BinP\o" & GAbbr & GStyle
-                        FNamer = GblMainDirectory & "Grading Assistant II\BinP\r" & GAbbr & GStyle
+                        FNameR = GblMainDirectory & "Grading Assistant II\BinP\r" & GAbbr & GStyle
                         If FileIO.FileSystem.FileExists(FNameO & ".jpg") = True Then
                             FNameO = FNameO & ".jpg"
-                            FNamer = FNamer & ".jpg"
+                            FNameR = FNameR & ".jpg"
                         Else
                             GAbbr = GetGradeAbbr()
                             FNameO = GblMainDirectory & "Grading Assistant\BinP\o" & GAbbr & GStyle
-                            FNamer = GblMainDirectory & "Grading Assistant\BinP\r" & GAbbr & GStyle
+                            FNameR = GblMainDirectory & "Grading Assistant\BinP\r" & GAbbr & GStyle
                             If FileIO.FileSystem.FileExists(FNameO & ".jpg") = True Then
                                 FNameO = FNameO & ".jpg"
-                                FNamer = FNamer & ".jpg"
+                                FNameR = FNameR & ".jpg"
                             ElseIf FileIO.FileSystem.FileExists(FNameO & ".bmp") = True Then
                                 FNameO = FNameO & ".bmp"
-                                FNamer = FNamer & ".bmp"
+                                FNameR = FNameR & ".bmp"
                             Else
                                 ' With no file found, the record is left unwritten and the
                                 ' image boxes are not reloaded.
@@ -151,7 +151,7 @@ Partial Public Class DisplayCollect
                         ' Grading pictures always go to slots 0 and 1, whatever CurrentPicture
                         ' is.
                         V8CB1Record.DBIS64Pic(0) = FNameO
-                        V8CB1Record.DBIS64Pic(1) = FNamer
+                        V8CB1Record.DBIS64Pic(1) = FNameR
                         V8CollectDB.DBFilePut(DBCnum, V8CB0Record, V8CB1Record)
 
                     Catch ex As Exception

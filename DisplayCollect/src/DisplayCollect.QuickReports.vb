@@ -306,7 +306,7 @@ Partial Public Class DisplayCollect
     ''' </summary>
     Public Sub RedisplayCurrentCollection()
         Dim RecIX As Long
-        Dim dsValserts As DBSupportV8.ValueDB.ValueSetsRecord
+        Dim dsValSets As DBSupportV8.ValueDB.ValueSetsRecord
         Dim CV8ICX As Long
         Dim CostPer As Decimal
         Dim PreviousGrade As String
@@ -314,7 +314,7 @@ Partial Public Class DisplayCollect
 
         ' This gives 32 slots (0 to 31), matching the child-value loops. The same structure is
         ' reused for every item.
-        ReDim dsValserts.ChildVals(31)
+        ReDim dsValSets.ChildVals(31)
         Try
             ' Diagnostic modes above 1 log entry into this routine.
             If DBPrefRec.DefDiagMode > 1 Then
@@ -393,16 +393,16 @@ Partial Public Class DisplayCollect
                                     Try
                                         'make sure all childvals are initialized
                                         For CV8ICX = 0 To 31
-                                            dsValserts.ChildVals(CV8ICX) = 0
+                                            dsValSets.ChildVals(CV8ICX) = 0
                                         Next CV8ICX
                                         For CV8ICX = 0 To 31
-                                            dsValserts.ChildVals(CV8ICX) = V8CB1Record.IChildVals(CV8ICX)
+                                            dsValSets.ChildVals(CV8ICX) = V8CB1Record.IChildVals(CV8ICX)
                                         Next CV8ICX
 
                                     Catch ex As Exception
 
                                     End Try
-                                    DBValue.ValueSetsRecords = dsValserts
+                                    DBValue.ValueSetsRecords = dsValSets
 
                                     DBValue.DBGetTotalSetsValue(V8CB0Record.DBIL(15), V8CB0Record.DBIS8(1), MyGrade, "Dollar", PreviousGradeCustom, PreviousGrade, "CW", sScarce)
                                 Else
@@ -492,13 +492,13 @@ Partial Public Class DisplayCollect
                                 'kennedy sets (six) - display as one
                                 Try
                                     For CV8ICX = 0 To 31
-                                        dsValserts.ChildVals(CV8ICX) = V8CB1Record.IChildVals(CV8ICX)
+                                        dsValSets.ChildVals(CV8ICX) = V8CB1Record.IChildVals(CV8ICX)
                                     Next CV8ICX
 
                                 Catch ex As Exception
 
                                 End Try
-                                DBValue.ValueSetsRecords = dsValserts
+                                DBValue.ValueSetsRecords = dsValSets
 
                                 DBValue.DBGetTotalSetsValue(V8CB0Record.DBIL(15), V8CB0Record.DBIS8(1), MyGrade, "Dollar", PreviousGradeCustom, PreviousGrade, "CW", sScarce)
 

@@ -270,7 +270,7 @@ Partial Public Class DisplayCollect
         Try
 
             ' The label text doubles as the expanded or collapsed state.
-            Select Case CStr(UltraLabel12.Text)
+            Select Case UltraLabel12.Text
 
                 Case "More ..."
 

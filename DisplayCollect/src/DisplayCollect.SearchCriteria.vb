@@ -20,7 +20,7 @@ Partial Public Class DisplayCollect
         'if it fits then set CDBInME(RowReturn) to true (or false if it doesn't work)
 
         Dim i As Integer
-        Dim jjj As Integer
+        Dim LastStart As Integer
         Dim k As Integer
         Dim DRVal As Double
         Dim DR2Val As Double
@@ -71,11 +71,11 @@ Partial Public Class DisplayCollect
                             Case False
 
                                 'evaluate the field by comparing the selected parameter with the database value
-                                jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
                                         If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                             IncludeMe = True
@@ -98,11 +98,11 @@ Partial Public Class DisplayCollect
                         End If
 
                         'evaluate the field by comparing the selected parameter with the database value
-                        jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                        LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                        If jjj > 0 Then
+                        If LastStart > 0 Then
 
-                            For k = 1 To jjj
+                            For k = 1 To LastStart
                                 If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                     IncludeMe = True
@@ -128,11 +128,11 @@ Partial Public Class DisplayCollect
                             Case False
 
                                 'evaluate the field by comparing the selected parameter with the database value
-                                jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
                                         If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                             IncludeMe = True
@@ -154,11 +154,11 @@ Partial Public Class DisplayCollect
                         End If
 
                         'evaluate the field by comparing the selected parameter with the database value
-                        jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                        LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                        If jjj > 0 Then
+                        If LastStart > 0 Then
 
-                            For k = 1 To jjj
+                            For k = 1 To LastStart
                                 If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                     IncludeMe = True
@@ -180,11 +180,11 @@ Partial Public Class DisplayCollect
                         End If
 
                         'evaluate the field by comparing the selected parameter with the database value
-                        jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                        LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                        If jjj > 0 Then
+                        If LastStart > 0 Then
 
-                            For k = 1 To jjj
+                            For k = 1 To LastStart
                                 If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                     IncludeMe = True
@@ -209,11 +209,11 @@ Partial Public Class DisplayCollect
                             Case False
 
                                 'evaluate the field by comparing the selected parameter with the database value
-                                jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
                                         If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                             IncludeMe = True
@@ -235,11 +235,11 @@ Partial Public Class DisplayCollect
                         End If
 
                         'evaluate the field by comparing the selected parameter with the database value
-                        jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                        LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                        If jjj > 0 Then
+                        If LastStart > 0 Then
 
-                            For k = 1 To jjj
+                            For k = 1 To LastStart
                                 If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                     IncludeMe = True
@@ -264,11 +264,11 @@ Partial Public Class DisplayCollect
                             Case False
 
                                 'evaluate the field by comparing the selected parameter with the database value
-                                jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
                                         If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                             IncludeMe = True
@@ -288,11 +288,11 @@ Partial Public Class DisplayCollect
                     End If
 
                     'evaluate the field by comparing the selected parameter with the database value
-                    jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                    LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                    If jjj > 0 Then
+                    If LastStart > 0 Then
 
-                        For k = 1 To jjj
+                        For k = 1 To LastStart
                             If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                 IncludeMe = True
@@ -317,11 +317,11 @@ Partial Public Class DisplayCollect
                                 End If
 
                                 'evaluate the field by comparing the selected parameter with the database value
-                                jjj = Len(DSDBVal) - Len(DSDBHVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSDBHVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
                                         If (Mid(DSDBVal, k, Len(DSDBHVal))) = DSDBHVal Then
 
                                             IncludeMe = True
@@ -444,11 +444,11 @@ Partial Public Class DisplayCollect
 
 
 
-                                jjj = Len(DSDBVal) - Len(DSVal) + 1
+                                LastStart = Len(DSDBVal) - Len(DSVal) + 1
 
-                                If jjj > 0 Then
+                                If LastStart > 0 Then
 
-                                    For k = 1 To jjj
+                                    For k = 1 To LastStart
 
                                         If (Mid(DSDBVal, k, Len(DSVal))) = DSVal Then
 

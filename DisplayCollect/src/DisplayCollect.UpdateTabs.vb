@@ -72,10 +72,10 @@ Partial Public Class DisplayCollect
                             Else
                                 MyDataEntryBig.DataEntry.Multiline = True
                             End If
-                            MyDataEntryBig.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                            MyDataEntryBig.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                            MyDataEntryBig.DataEntry.Left = CSng(V8CollDefRecord.CSRTL * nWidth)
-                            MyDataEntryBig.DataEntry.Top = CSng(V8CollDefRecord.CSRTT * nHeight)
+                            MyDataEntryBig.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                            MyDataEntryBig.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                            MyDataEntryBig.DataEntry.Left = V8CollDefRecord.CSRTL * nWidth
+                            MyDataEntryBig.DataEntry.Top = V8CollDefRecord.CSRTT * nHeight
                             MyDataEntryBig.MyDataType = V8CollDefRecord.CSRSMDN
                             MyDataEntryBig.MyDataIndex = V8CollDefRecord.CSRSMDI
                             ' The tag is the data type followed by the data index, each padded to
@@ -120,10 +120,10 @@ Partial Public Class DisplayCollect
                         Case 12 'DATE
                             MyDataEntryDate = New DataDate
                             MyDataEntryDate.DataEntry.Visible = True
-                            MyDataEntryDate.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                            MyDataEntryDate.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                            MyDataEntryDate.DataEntry.Left = CSng(V8CollDefRecord.CSRTL * nWidth)
-                            MyDataEntryDate.DataEntry.Top = CSng(V8CollDefRecord.CSRTT * nHeight)
+                            MyDataEntryDate.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                            MyDataEntryDate.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                            MyDataEntryDate.DataEntry.Left = V8CollDefRecord.CSRTL * nWidth
+                            MyDataEntryDate.DataEntry.Top = V8CollDefRecord.CSRTT * nHeight
                             MyDataEntryDate.MyDataType = V8CollDefRecord.CSRSMDN
                             MyDataEntryDate.MyDataIndex = V8CollDefRecord.CSRSMDI
                             MyDataEntryDate.DataEntry.Tag = Format(MyDataEntryDate.MyDataType, "0000") & Format(MyDataEntryDate.MyDataIndex, "0000")
@@ -157,10 +157,10 @@ Partial Public Class DisplayCollect
 
                             MyDataEntry = New DataEnter
                             MyDataEntry.DataEntry.Visible = True
-                            MyDataEntry.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                            MyDataEntry.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                            MyDataEntry.DataEntry.Left = CSng(V8CollDefRecord.CSRTL * nWidth)
-                            MyDataEntry.DataEntry.Top = CSng(V8CollDefRecord.CSRTT * nHeight)
+                            MyDataEntry.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                            MyDataEntry.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                            MyDataEntry.DataEntry.Left = V8CollDefRecord.CSRTL * nWidth
+                            MyDataEntry.DataEntry.Top = V8CollDefRecord.CSRTT * nHeight
                             MyDataEntry.MyDataType = V8CollDefRecord.CSRSMDN
                             MyDataEntry.MyDataIndex = V8CollDefRecord.CSRSMDI
                             ' Data types 1 and 13 are always edited with the "#,###" format. Types
@@ -227,9 +227,9 @@ Partial Public Class DisplayCollect
                     MyDataLabel = New DataLabel
                     MyDataLabel.DataCap.Visible = True
                     MyDataLabel.DataCap.Text = Trim(V8CollDefRecord.CSRScreenCap)
-                    MyDataLabel.DataCap.Left = CSng(V8CollDefRecord.CSRLL * nWidth)
-                    MyDataLabel.DataCap.Top = CSng(V8CollDefRecord.CSRLT * nHeight)
-                    MyDataLabel.DataCap.Height = CSng(V8CollDefRecord.CSRLH * nHeight)
+                    MyDataLabel.DataCap.Left = V8CollDefRecord.CSRLL * nWidth
+                    MyDataLabel.DataCap.Top = V8CollDefRecord.CSRLT * nHeight
+                    MyDataLabel.DataCap.Height = V8CollDefRecord.CSRLH * nHeight
                     MyDataLabel.DataCap.Enabled = True
                     MyDataLabel.MyDataType = V8CollDefRecord.CSRSMDN
                     MyDataLabel.MyDataIndex = V8CollDefRecord.CSRSMDI
@@ -257,11 +257,11 @@ Partial Public Class DisplayCollect
                     ''Changed to Show Check Boxes because we now have a yes/no field type in Collections.
                     MyDataCheck = New DataCheck
                     MyDataCheck.DataEntry.Visible = True
-                    MyDataCheck.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                    MyDataCheck.DataEntry.Height = CSng(V8CollDefRecord.CSRLH * nHeight)
+                    MyDataCheck.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                    MyDataCheck.DataEntry.Height = V8CollDefRecord.CSRLH * nHeight
                     MyDataCheck.DataEntry.Text = Trim(V8CollDefRecord.CSRScreenCap)
-                    MyDataCheck.DataEntry.Left = CSng(V8CollDefRecord.CSRLL * nWidth)
-                    MyDataCheck.DataEntry.Top = CSng(V8CollDefRecord.CSRLT * nHeight)
+                    MyDataCheck.DataEntry.Left = V8CollDefRecord.CSRLL * nWidth
+                    MyDataCheck.DataEntry.Top = V8CollDefRecord.CSRLT * nHeight
                     Select Case V8CollDefRecord.CSRTab
                         Case 0
                             MyDataCheck.DataEntry.Parent = UGB0
@@ -288,10 +288,10 @@ Partial Public Class DisplayCollect
                     MyDataEntryCombo = New DataCombo
 
                     MyDataEntryCombo.DataEntry.Visible = True
-                    MyDataEntryCombo.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                    MyDataEntryCombo.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                    MyDataEntryCombo.DataEntry.Left = CSng(V8CollDefRecord.CSRTL * nWidth)
-                    MyDataEntryCombo.DataEntry.Top = CSng(V8CollDefRecord.CSRTT * nHeight)
+                    MyDataEntryCombo.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                    MyDataEntryCombo.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                    MyDataEntryCombo.DataEntry.Left = V8CollDefRecord.CSRTL * nWidth
+                    MyDataEntryCombo.DataEntry.Top = V8CollDefRecord.CSRTT * nHeight
                     Select Case V8CollDefRecord.CSRTab
                         Case 0
                             MyDataEntryCombo.DataEntry.Parent = UGB0
@@ -341,9 +341,9 @@ Partial Public Class DisplayCollect
                     MyDataLabel = New DataLabel
                     MyDataLabel.DataCap.Visible = True
                     MyDataLabel.DataCap.Text = Trim(V8CollDefRecord.CSRScreenCap)
-                    MyDataLabel.DataCap.Left = CSng(V8CollDefRecord.CSRLL * nWidth)
-                    MyDataLabel.DataCap.Top = CSng(V8CollDefRecord.CSRLT * nHeight)
-                    MyDataLabel.DataCap.Height = CSng(V8CollDefRecord.CSRLH * nHeight)
+                    MyDataLabel.DataCap.Left = V8CollDefRecord.CSRLL * nWidth
+                    MyDataLabel.DataCap.Top = V8CollDefRecord.CSRLT * nHeight
+                    MyDataLabel.DataCap.Height = V8CollDefRecord.CSRLH * nHeight
                     MyDataLabel.DataCap.Enabled = True
                     MyDataLabel.MyDataType = V8CollDefRecord.CSRSMDN
                     MyDataLabel.MyDataIndex = V8CollDefRecord.CSRSMDI
@@ -375,10 +375,10 @@ Partial Public Class DisplayCollect
                     MyDataEntryComboPlus1 = New DataCombo
 
                     MyDataEntryComboPlus1.DataEntry.Visible = True
-                    MyDataEntryComboPlus1.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                    MyDataEntryComboPlus1.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                    MyDataEntryComboPlus1.DataEntry.Left = CSng(V8CollDefRecord.CSRTL * nWidth)
-                    MyDataEntryComboPlus1.DataEntry.Top = CSng(V8CollDefRecord.CSRTT * nHeight)
+                    MyDataEntryComboPlus1.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                    MyDataEntryComboPlus1.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                    MyDataEntryComboPlus1.DataEntry.Left = V8CollDefRecord.CSRTL * nWidth
+                    MyDataEntryComboPlus1.DataEntry.Top = V8CollDefRecord.CSRTT * nHeight
                     ' The parent records the second caption as its child and the first caption as
                     ' its own name.
                     MyDataEntryComboPlus1.MyComboChild = V8CollDefRecord.CSRScreenCap2
@@ -429,9 +429,9 @@ Partial Public Class DisplayCollect
                     MyDataLabel = New DataLabel
                     MyDataLabel.DataCap.Visible = True
                     MyDataLabel.DataCap.Text = Trim(V8CollDefRecord.CSRScreenCap)
-                    MyDataLabel.DataCap.Left = CSng(V8CollDefRecord.CSRLL * nWidth)
-                    MyDataLabel.DataCap.Top = CSng(V8CollDefRecord.CSRLT * nHeight)
-                    MyDataLabel.DataCap.Height = CSng(V8CollDefRecord.CSRLH * nHeight)
+                    MyDataLabel.DataCap.Left = V8CollDefRecord.CSRLL * nWidth
+                    MyDataLabel.DataCap.Top = V8CollDefRecord.CSRLT * nHeight
+                    MyDataLabel.DataCap.Height = V8CollDefRecord.CSRLH * nHeight
                     MyDataLabel.DataCap.Enabled = True
                     MyDataLabel.MyDataType = V8CollDefRecord.CSRSMDN
                     MyDataLabel.MyDataIndex = V8CollDefRecord.CSRSMDI
@@ -462,10 +462,10 @@ Partial Public Class DisplayCollect
                     MyDataEntryComboPlus = New DataCombo
 
                     MyDataEntryComboPlus.DataEntry.Visible = True
-                    MyDataEntryComboPlus.DataEntry.Width = CSng(V8CollDefRecord.CSRTW * nWidth)
-                    MyDataEntryComboPlus.DataEntry.Height = CSng(V8CollDefRecord.CSRTH * nHeight)
-                    MyDataEntryComboPlus.DataEntry.Left = CSng((V8CollDefRecord.CSRTL + 200) * nWidth)
-                    MyDataEntryComboPlus.DataEntry.Top = CSng((V8CollDefRecord.CSRTT + 400) * nHeight)
+                    MyDataEntryComboPlus.DataEntry.Width = V8CollDefRecord.CSRTW * nWidth
+                    MyDataEntryComboPlus.DataEntry.Height = V8CollDefRecord.CSRTH * nHeight
+                    MyDataEntryComboPlus.DataEntry.Left = (V8CollDefRecord.CSRTL + 200) * nWidth
+                    MyDataEntryComboPlus.DataEntry.Top = (V8CollDefRecord.CSRTT + 400) * nHeight
                     MyDataEntryComboPlus.MyComboChild = V8CollDefRecord.CSRScreenCap
                     MyDataEntryComboPlus.MyComboName = V8CollDefRecord.CSRScreenCap2
                     Select Case V8CollDefRecord.CSRTab
@@ -506,9 +506,9 @@ Partial Public Class DisplayCollect
                     ' The child's caption comes from the second screen caption. The parent's
                     ' caption comes from the first.
                     MyDataLabel.DataCap.Text = Trim(V8CollDefRecord.CSRScreenCap2)
-                    MyDataLabel.DataCap.Left = CSng((V8CollDefRecord.CSRLL + 200) * nWidth)
-                    MyDataLabel.DataCap.Top = CSng((V8CollDefRecord.CSRLT + 400) * nHeight)
-                    MyDataLabel.DataCap.Height = CSng(V8CollDefRecord.CSRLH * nHeight)
+                    MyDataLabel.DataCap.Left = (V8CollDefRecord.CSRLL + 200) * nWidth
+                    MyDataLabel.DataCap.Top = (V8CollDefRecord.CSRLT + 400) * nHeight
+                    MyDataLabel.DataCap.Height = V8CollDefRecord.CSRLH * nHeight
                     MyDataLabel.DataCap.Enabled = True
                     MyDataLabel.MyDataType = V8CollDefRecord.CSRSMDN
                     MyDataLabel.MyDataIndex = V8CollDefRecord.CSRSMDI
