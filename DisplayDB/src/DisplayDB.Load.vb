@@ -14,7 +14,7 @@ Partial Public Class DisplayDB
         Dim sMessage As String
         Dim V8DirArray As New ArrayList
         Dim V8DBFilesArray As New ArrayList
-        Dim DBFoldget2Array As New ArrayList()
+        Dim DBFolderFilesArray As New ArrayList()
 
         Dim treeNodeGZ As Infragistics.Win.UltraWinTree.UltraTreeNode
         Dim treeNodeGZE As Infragistics.Win.UltraWinTree.UltraTreeNode
@@ -119,9 +119,9 @@ Partial Public Class DisplayDB
                             treeNodeGZ.Key = sMessage '5Aug10
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Coin").Nodes("World Bullion").Nodes.Add(treeNodeGZ) '5Aug10
-                            DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Bullion\" & sMessage & "\")) '27Dec
-                            For Z = 0 To DBFoldget2Array.Count - 1
-                                sMessage = DBFoldget2Array(Z) '16Jun11
+                            DBFolderFilesArray = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Bullion\" & sMessage & "\")) '27Dec
+                            For Z = 0 To DBFolderFilesArray.Count - 1
+                                sMessage = DBFolderFilesArray(Z) '16Jun11
                                 ' Uses treeNodeGZ.Text rather than sMessage, because inside this
                                 ' loop sMessage already holds the previous file name, not the
                                 ' folder name.
@@ -151,9 +151,9 @@ Partial Public Class DisplayDB
                             treeNodeGZ.Key = "World Coin\" & sMessage '5Aug10
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Coin").Nodes("World Coin").Nodes.Add(treeNodeGZ) '5Aug10
-                            DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Coin\" & sMessage & "\")) '27Dec
-                            For Z = 0 To DBFoldget2Array.Count - 1
-                                sMessage = DBFoldget2Array(Z) '16Jun11
+                            DBFolderFilesArray = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Coin\" & sMessage & "\")) '27Dec
+                            For Z = 0 To DBFolderFilesArray.Count - 1
+                                sMessage = DBFolderFilesArray(Z) '16Jun11
                                 sMessage = Mid(sMessage, Len(MyGblMainDirectory & "\StdDB\World Coin\" & treeNodeGZ.Text & "\"), 100) '27Dec
                                 treeNodeGZE = New Infragistics.Win.UltraWinTree.UltraTreeNode '5Aug10
                                 treeNodeGZE.Text = sMessage '5Aug10
@@ -176,9 +176,9 @@ Partial Public Class DisplayDB
                             treeNodeGZ.Key = sMessage
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Ancient Coin").Nodes.Add(treeNodeGZ)
-                            DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\Ancient Coin\" & sMessage & "\"))
-                            For Z = 0 To DBFoldget2Array.Count - 1
-                                sMessage = DBFoldget2Array(Z) '16Jun11
+                            DBFolderFilesArray = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\Ancient Coin\" & sMessage & "\"))
+                            For Z = 0 To DBFolderFilesArray.Count - 1
+                                sMessage = DBFolderFilesArray(Z) '16Jun11
                                 sMessage = Mid(sMessage, Len(MyGblMainDirectory & "\StdDB\Ancient Coin\" & treeNodeGZ.Text & "\"), 100)
                                 treeNodeGZE = New Infragistics.Win.UltraWinTree.UltraTreeNode
                                 treeNodeGZE.Text = sMessage
@@ -201,9 +201,9 @@ Partial Public Class DisplayDB
                             treeNodeGZ.Key = sMessage
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Casino Chip").Nodes.Add(treeNodeGZ)
-                            DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\Casino Chip\" & sMessage & "\"))
-                            For Z = 0 To DBFoldget2Array.Count - 1
-                                sMessage = DBFoldget2Array(Z) '16Jun11
+                            DBFolderFilesArray = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\Casino Chip\" & sMessage & "\"))
+                            For Z = 0 To DBFolderFilesArray.Count - 1
+                                sMessage = DBFolderFilesArray(Z) '16Jun11
                                 sMessage = Mid(sMessage, Len(MyGblMainDirectory & "\StdDB\Casino Chip\" & treeNodeGZ.Text & "\"), 100)
                                 treeNodeGZE = New Infragistics.Win.UltraWinTree.UltraTreeNode
                                 treeNodeGZE.Text = sMessage
@@ -248,9 +248,9 @@ Partial Public Class DisplayDB
                             treeNodeGZ.Key = sMessage
                             'Zeigt jetzt das gesamte Dateinamen
                             UTreeDB.Nodes("Paper Money").Nodes("World Banknote").Nodes.Add(treeNodeGZ)
-                            DBFoldget2Array = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Banknote\" & sMessage & "\"))
-                            For Z = 0 To DBFoldget2Array.Count - 1
-                                sMessage = DBFoldget2Array(Z) '16Jun11
+                            DBFolderFilesArray = ArrayList.Adapter(My.Computer.FileSystem.GetFiles(MyGblMainDirectory & "StdDB\World Banknote\" & sMessage & "\"))
+                            For Z = 0 To DBFolderFilesArray.Count - 1
+                                sMessage = DBFolderFilesArray(Z) '16Jun11
                                 sMessage = Mid(sMessage, Len(MyGblMainDirectory & "\StdDB\World Banknote\" & treeNodeGZ.Text & "\"), 100)
                                 treeNodeGZE = New Infragistics.Win.UltraWinTree.UltraTreeNode
                                 treeNodeGZE.Text = sMessage

@@ -52,10 +52,10 @@ Partial Public Class DisplayDB
 
     Private Sub UBNewYear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UBNewYear.Click
         Dim V51DBrec As New DBSupportV8.V5DB0
-        Dim alp As String
-        Dim aln As String
+        Dim picDigits As String
+        Dim picName As String
         Dim j As Integer
-        Dim jp1 As Integer
+        Dim picNumber As Integer
         Dim i As Long
 
         ' VB array sizes are upper bounds, so New Integer(15) gives 16 slots, indexes 0 to 15.
@@ -113,31 +113,31 @@ Partial Public Class DisplayDB
                         V8CB1Record = V51DBrec.V5CB1DBRec
                         V8CB0Record.DBIL(15) = V8CB0Record.DBIL(15) + 1024
                         If DBFileName = "Quarter-National Parks" Then
-                            aln = Trim(V8CB1Record.DBIS64Pic(1))
-                            alp = ""
+                            picName = Trim(V8CB1Record.DBIS64Pic(1))
+                            picDigits = ""
                             ' The name is rewritten on every pass, but the last pass uses all of
                             ' its digits. So "qusta005" becomes 5 + 5 = 10, giving "qusta010". An
                             ' empty name skips the loop and stays as it is. A name with no digits
                             ' becomes "qusta005".
-                            For j = 1 To Len(aln)
-                                If IsNumeric(Mid(aln, j, 1)) Then
-                                    alp = alp & Mid(aln, j, 1)
+                            For j = 1 To Len(picName)
+                                If IsNumeric(Mid(picName, j, 1)) Then
+                                    picDigits = picDigits & Mid(picName, j, 1)
                                 End If
-                                jp1 = CInt(Val(Format(alp, "General Number")) + 5)
-                                V8CB1Record.DBIS64Pic(1) = "qusta" & Format(jp1, "000")
+                                picNumber = CInt(Val(Format(picDigits, "General Number")) + 5)
+                                V8CB1Record.DBIS64Pic(1) = "qusta" & Format(picNumber, "000")
                             Next
                         End If
                         If DBFileName = "Bullion-Silver ATB5oz" Then
-                            aln = Trim(V8CB1Record.DBIS64Pic(1))
-                            alp = ""
+                            picName = Trim(V8CB1Record.DBIS64Pic(1))
+                            picDigits = ""
                             ' Same digit scan as above with a two-digit suffix: "Silver_BAM05"
                             ' becomes "Silver_BAM10".
-                            For j = 1 To Len(aln)
-                                If IsNumeric(Mid(aln, j, 1)) Then
-                                    alp = alp & Mid(aln, j, 1)
+                            For j = 1 To Len(picName)
+                                If IsNumeric(Mid(picName, j, 1)) Then
+                                    picDigits = picDigits & Mid(picName, j, 1)
                                 End If
-                                jp1 = CInt(Val(Format(alp, "General Number")) + 5)
-                                V8CB1Record.DBIS64Pic(1) = "Silver_BAM" & Format(jp1, "00")
+                                picNumber = CInt(Val(Format(picDigits, "General Number")) + 5)
+                                V8CB1Record.DBIS64Pic(1) = "Silver_BAM" & Format(picNumber, "00")
                             Next
                         End If
 
@@ -288,18 +288,18 @@ Partial Public Class DisplayDB
             Try
                 tvx = ""
                 For i = 1 To Len(myvaluex)
-                    Select Case Mid(myvaluex, CInt(i), 1)
+                    Select Case Mid(myvaluex, i, 1)
                         Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9", "."
-                            tvx = tvx & Mid(myvaluex, CInt(i), 1)
+                            tvx = tvx & Mid(myvaluex, i, 1)
                     End Select
                 Next i
                 vx = Val(tvx)
 
                 tvy = ""
                 For i = 1 To Len(myvaluey)
-                    Select Case Mid(myvaluey, CInt(i), 1)
+                    Select Case Mid(myvaluey, i, 1)
                         Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9", "."
-                            tvy = tvy & Mid(myvaluey, CInt(i), 1)
+                            tvy = tvy & Mid(myvaluey, i, 1)
                     End Select
                 Next i
                 vy = Val(tvy)

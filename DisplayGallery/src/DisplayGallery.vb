@@ -302,58 +302,58 @@ Public Class DisplayGallery
         '   the sequence number references the image being shown      
         '   followed up to a 32 character caption
         ReDim InsertCaps(MyImageMax + 2)                ' size the captions array
-        Dim intoc, inext As Integer                     ' file pointer and control variables
+        Dim capIndex, fileNum As Integer                     ' file pointer and control variables
         ' Only the start column is reset. A start of -1 marks an unused slot.
-        For intoc = 0 To 7
-            Sequences(intoc, 0) = -1                    ' preset array
+        For capIndex = 0 To 7
+            Sequences(capIndex, 0) = -1                    ' preset array
         Next
         Dim nseq As Integer = -1                        ' current sequence structure
         Dim seqName As String = ""
 
         Try
-            intoc = MyStartPic                          ' used as counter here
-            inext = 28
+            capIndex = MyStartPic                          ' used as counter here
+            fileNum = 28
             ' File number 28 is fixed, so it must not be open elsewhere while this runs.
-            FileOpen(inext, Trim(MainDir) & "binp\" & nameFile, OpenMode.Input, , , 1024)
-            Do Until EOF(inext)
+            FileOpen(fileNum, Trim(MainDir) & "binp\" & nameFile, OpenMode.Input, , , 1024)
+            Do Until EOF(fileNum)
                 Select Case nameFile
                     Case "InsertCaps.txt"
-                        InsertCaps(intoc) = LineInput(inext)
-                        InsertCaps(intoc) = Mid(InsertCaps(intoc), 4)
-                        intoc = intoc + 1
+                        InsertCaps(capIndex) = LineInput(fileNum)
+                        InsertCaps(capIndex) = Mid(InsertCaps(capIndex), 4)
+                        capIndex = capIndex + 1
                     Case Else
-                        InsertCaps(intoc) = LineInput(inext)        ' read the next caption line
-                        InsertCaps(intoc) = Mid(InsertCaps(intoc), 13)
+                        InsertCaps(capIndex) = LineInput(fileNum)        ' read the next caption line
+                        InsertCaps(capIndex) = Mid(InsertCaps(capIndex), 13)
 
                         ' For example, names A, A, A, B read from index 1 close sequence 0 at 3
                         ' when B starts sequence 1 at 4.
-                        If seqName <> Mid(InsertCaps(intoc), 1, 13) Then    ' look for a new sequence name 
-                            seqName = Mid(InsertCaps(intoc), 1, 13)
+                        If seqName <> Mid(InsertCaps(capIndex), 1, 13) Then    ' look for a new sequence name 
+                            seqName = Mid(InsertCaps(capIndex), 1, 13)
                             If nseq > -1 Then
-                                Sequences(nseq, 1) = intoc - 1
+                                Sequences(nseq, 1) = capIndex - 1
                             End If
                             ' After eight names, later names reuse slot 7 and overwrite its start.
                             If nseq < 7 Then                                ' up to 8 sequences
                                 nseq = nseq + 1
                             End If
-                            Sequences(nseq, 0) = intoc
+                            Sequences(nseq, 0) = capIndex
                         End If
-                        intoc = intoc + 1
+                        capIndex = capIndex + 1
                 End Select
 
                 ' Reading stops once index MyImageMax is filled, and extra lines are ignored. If
                 ' StartPic exceeds MyImageMax + 2, the first store throws and the error message
                 ' is shown.
-                If intoc > MyImageMax Then      ' stop here if all gallery pictures were captioned
+                If capIndex > MyImageMax Then      ' stop here if all gallery pictures were captioned
                     Exit Do
                 End If
             Loop
             If nseq > -1 Then
-                Sequences(nseq, 1) = intoc      ' fix the last sequence entry
+                Sequences(nseq, 1) = capIndex      ' fix the last sequence entry
             End If
-            FileClose(inext)
+            FileClose(fileNum)
         Catch ex As Exception
-            FileClose(inext)
+            FileClose(fileNum)
             errDG.DisplayMsg(2, 1)              ' program error
         End Try
     End Sub
@@ -522,12 +522,12 @@ Public Class DisplayGallery
             AnimateStart = USBGallery.Value
             AnimateSequence = 0
 
-            Dim intc As Integer
-            For intc = 0 To 7
+            Dim seqIndex As Integer
+            For seqIndex = 0 To 7
                 ' The first sequence whose range holds the current position is used. If none does,
                 ' sequence 0 plays.
-                If AnimateStart >= Sequences(intc, 0) And AnimateStart <= Sequences(intc, 1) Then
-                    AnimateSequence = intc
+                If AnimateStart >= Sequences(seqIndex, 0) And AnimateStart <= Sequences(seqIndex, 1) Then
+                    AnimateSequence = seqIndex
                     Exit For
                 End If
             Next

@@ -6,7 +6,7 @@ Partial Public Class PrintLabels
         Dim lReturnValue As String
 
         Dim occurANum As Integer
-        Dim ExtrStart As Integer
+        Dim fieldType As Integer
         Dim ExtrLength As Integer
         Dim Cnt As Integer
         Dim CalcString As String
@@ -107,20 +107,20 @@ Partial Public Class PrintLabels
                     occurANum = CInt(V8CollDef.GetIndexes(Trim(V8LabelRecord.RepPLCap(Cnt))))
                     ' IndexFieldType and IndexFieldFormat are read after GetIndexes for this
                     ' caption, so keep this order.
-                    ExtrStart = V8CollDef.IndexFieldType
-                    Dim Vedit As Integer = V8CollDef.IndexFieldFormat
-                    Select Case ExtrStart
+                    fieldType = V8CollDef.IndexFieldType
+                    Dim fieldFormat As Integer = V8CollDef.IndexFieldFormat
+                    Select Case fieldType
                         Case Is = 1, 13
                             DisplayString = ReturnValue & " " & Format(V8CB0Record.DBIL(occurANum), "General Number")
                         Case Is = 2
-                            If Vedit = 2 Then
+                            If fieldFormat = 2 Then
                                 ' "$#0.00" keeps two decimals: 12.5 gives "$12.50" and
                                 ' 0.5 gives "$0.50".
                                 CalcString = Format(V8CB0Record.DBIC(occurANum), "$#0.00")
-                            ElseIf Vedit = 1 Then
+                            ElseIf fieldFormat = 1 Then
                                 ' The percent format multiplies by 100: 0.125 gives "12.50%".
                                 CalcString = Format(V8CB0Record.DBIC(occurANum), "###.00%")
-                            ElseIf Vedit = 3 Then
+                            ElseIf fieldFormat = 3 Then
                                 ' Rounds to a whole number with separators: 1234.6 gives "1,235".
                                 CalcString = Format(V8CB0Record.DBIC(occurANum), "#,##0")
                             Else
@@ -189,11 +189,11 @@ Partial Public Class PrintLabels
                         Case Is = 34
                             DisplayString = ReturnValue & " " & Trim(V8CB1Record.DBISNotePlus)
                         Case Is = 17 'calc variable
-                            If Vedit = 2 Then
+                            If fieldFormat = 2 Then
                                 CalcString = Format(V8CB0Record.DBICCalc(occurANum), "$#0.00")
-                            ElseIf Vedit = 1 Then
+                            ElseIf fieldFormat = 1 Then
                                 CalcString = Format(V8CB0Record.DBICCalc(occurANum), "###.00%")
-                            ElseIf Vedit = 3 Then
+                            ElseIf fieldFormat = 3 Then
                                 CalcString = Format(V8CB0Record.DBICCalc(occurANum), "#,##0")
                             Else
                                 CalcString = Format(V8CB0Record.DBICCalc(occurANum), "General Number")

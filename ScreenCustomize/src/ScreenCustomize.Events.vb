@@ -168,7 +168,7 @@ Partial Public Class ScreenCustomize
 	Public Sub OnDataClickMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 		Dim MoveX As Long
 		Dim MoveY As Long
-		Dim currentlintindex As Integer
+		Dim fieldIndex As Integer
 		Dim TagInfo As String
 
 		' A drag only runs after OnDataClickDown has set MoveActive and while the tool panel is
@@ -206,26 +206,26 @@ Partial Public Class ScreenCustomize
 
 							'get the index number of the Edit Box
 							'identify the element in the defields collection
-							currentlintindex = CInt(Val(Format(Mid(TagInfo, 3, 4), "General Number")))
+							fieldIndex = CInt(Val(Format(Mid(TagInfo, 3, 4), "General Number")))
 
 							' Only text and combo fields drag their entry box along with the
 							' label. Any other sender moves alone.
-							Select Case deFields.Item(currentlintindex).MyType
+							Select Case deFields.Item(fieldIndex).MyType
 								Case "TextBox", "TextBoxBig"
 									'if this is a text edit box then we move the label - this may
 									'move the edit box above the group box.
-									deFields.Item(currentlintindex).DataEntry.Left = _
-										deFields.Item(currentlintindex).DataEntry.Left + e.X - MouseStartX - MoveX
+									deFields.Item(fieldIndex).DataEntry.Left = _
+										deFields.Item(fieldIndex).DataEntry.Left + e.X - MouseStartX - MoveX
 									' The entry box is placed 2 pixels above the label's snapped
 									' top, so the pair stays lined up after every step.
-									deFields.Item(currentlintindex).DataEntry.Top = sender.Top - 2
+									deFields.Item(fieldIndex).DataEntry.Top = sender.Top - 2
 
 								Case "ComboBox", "ComboPlus", "ComboChild"
 									'if this is a text edit box then we move the label - this may
 									'move the edit box above the group box.
-									deFields.Item(currentlintindex).DataEntry.Left = _
-										deFields.Item(currentlintindex).DataEntry.Left + e.X - MouseStartX - MoveX
-									deFields.Item(currentlintindex).DataEntry.Top = sender.Top - 2
+									deFields.Item(fieldIndex).DataEntry.Left = _
+										deFields.Item(fieldIndex).DataEntry.Left + e.X - MouseStartX - MoveX
+									deFields.Item(fieldIndex).DataEntry.Top = sender.Top - 2
 
 									'these are the only movable objects
 

@@ -10,7 +10,7 @@ Partial Public Class ScreenCustomize
 
     Public Sub OnDataClickUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim Key As String
-        Dim CureentDataEntry As Integer
+        Dim CurrentDataEntry As Integer
         Dim a As Integer
         Dim j As Integer
         Dim tmpStr As String
@@ -38,12 +38,12 @@ Partial Public Class ScreenCustomize
                 UTELabel.Text = Trim(sender.Text)
                 ' Up to four characters after the two-letter prefix give the field index, so
                 ' "LA12" gives 12. Val returns 0 when the text is not numeric.
-                CureentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
+                CurrentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
                 ' The width shown comes from the data-entry control, not from the label that was
                 ' clicked. Height is left blank for labels.
-                UTEPicWidth.Text = deFields(CureentDataEntry).DataEntry.Width
-                MyCurrentLabelIndex = CureentDataEntry
-                MyCurrentRow = deFields(CureentDataEntry).MyRecord
+                UTEPicWidth.Text = deFields(CurrentDataEntry).DataEntry.Width
+                MyCurrentLabelIndex = CurrentDataEntry
+                MyCurrentRow = deFields(CurrentDataEntry).MyRecord
                 ' MyCurrentRec is only refreshed for a row in range. Otherwise it keeps the
                 ' previous record.
                 If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
@@ -53,7 +53,7 @@ Partial Public Class ScreenCustomize
                     ' The label's own position and its data-entry control's position are both
                     ' sent, since they are stored separately. RT and CK pass the sender's position
                     ' twice because they have one control.
-                    UpdateDataEntry("L", MyCurrentRow, MyCurrentRec, sender.Top, sender.Left, deFields(CureentDataEntry).DataEntry.Top, deFields(CureentDataEntry).DataEntry.Left)
+                    UpdateDataEntry("L", MyCurrentRow, MyCurrentRec, sender.Top, sender.Left, deFields(CurrentDataEntry).DataEntry.Top, deFields(CurrentDataEntry).DataEntry.Left)
                 End If
 
                 ' Any bad row or option index jumps to the catch. The steps after the failing one
@@ -142,12 +142,12 @@ Partial Public Class ScreenCustomize
                         End If
                     Next j
                 Catch ex As Exception
-                    j = j ' this is a bad index so just catch exception so it doesn't crash.
+                    ' this is a bad index so just catch exception so it doesn't crash.
                 End Try
 
                 ' This runs after the try and overrides the combo name set above. Only ComboBox
                 ' and ComboPlus keep the name from cell 23.
-                Select Case (deFields(CureentDataEntry).MyType)
+                Select Case (deFields(CurrentDataEntry).MyType)
                     Case "TextBox", "TextBoxBig"
                         UCELinks.Checked = False
                         UCComboNames.Text = ""
@@ -219,9 +219,9 @@ Partial Public Class ScreenCustomize
                 UTEPicLeft.Enabled = True
                 UOptDEObject.CheckedItem = UOptDEObject.Items(6)
                 UTELabel.Text = sender.Text
-                CureentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
-                MyCurrentLabelIndex = CureentDataEntry
-                MyCurrentRow = deFields(CureentDataEntry).MyRecord
+                CurrentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
+                MyCurrentLabelIndex = CurrentDataEntry
+                MyCurrentRow = deFields(CurrentDataEntry).MyRecord
 
                 If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
                     CEObject = UDSCollectible.Rows(MyCurrentRow).GetCellValue(5)
@@ -252,9 +252,9 @@ Partial Public Class ScreenCustomize
                 UTEPicLeft.Enabled = True
                 UOptDEObject.CheckedItem = UOptDEObject.Items(2)
                 UTELabel.Text = sender.Text
-                CureentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
-                MyCurrentLabelIndex = CureentDataEntry
-                MyCurrentRow = deFields(CureentDataEntry).MyRecord
+                CurrentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
+                MyCurrentLabelIndex = CurrentDataEntry
+                MyCurrentRow = deFields(CurrentDataEntry).MyRecord
                 If MyCurrentRow >= 0 And MyCurrentRow < UDSCollectible.Rows.Count Then
                     MyCurrentRec = UDSCollectible.Rows(MyCurrentRow).Tag
                     If UDSCollectible.Rows(MyCurrentRow).GetCellValue(26) <= 0 Then
@@ -282,9 +282,9 @@ Partial Public Class ScreenCustomize
                 End If
 
             Case "IM"
-                CureentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
-                UTELabel.Text = "Picture " & Format(CureentDataEntry - 1, "General Number")
-                MyCurrentLabelIndex = CureentDataEntry - 1
+                CurrentDataEntry = Val(Format(Mid(Key, 3, 4), "General Number"))
+                UTELabel.Text = "Picture " & Format(CurrentDataEntry - 1, "General Number")
+                MyCurrentLabelIndex = CurrentDataEntry - 1
                 UTEPicTop.Text = Format(sender.Top, "General Number")
                 UTEPicLeft.Text = Format(sender.Left, "General Number")
                 UTEPicHeight.Text = Format(sender.Height, "General Number")
@@ -297,11 +297,11 @@ Partial Public Class ScreenCustomize
                     ' Pictures pass "I" with the picture index where fields pass a record, and
                     ' height and width instead of a second position. MyCurrentRow is not set in
                     ' this branch, so it still holds the value from the last field click.
-                    UpdateDataEntry("I", MyCurrentRow, CureentDataEntry, sender.Top, sender.Left, sender.Height, sender.Width)
+                    UpdateDataEntry("I", MyCurrentRow, CurrentDataEntry, sender.Top, sender.Left, sender.Height, sender.Width)
                 End If
                 ' The tag number is one-based and the options list is zero-based. A tag of "IM3"
                 ' selects item 2 and shows "Picture 2".
-                UOptPicNum.CheckedItem = UOptPicNum.Items(CureentDataEntry - 1)
+                UOptPicNum.CheckedItem = UOptPicNum.Items(CurrentDataEntry - 1)
                 UBChangePic.Enabled = True
                 UBModifyField.Enabled = False
         End Select

@@ -9,38 +9,38 @@ Partial Public Class ScreenCustomize
     Inherits DisplayWin.DisplayWin
 
     Private Sub UTreeDB_AfterSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.SelectEventArgs) Handles UTreeDB.AfterSelect
-        Dim Dbtp As String
+        Dim pickedType As String
         Dim DbName As String = ""
         Dim PrevCollectibleType As String = CollectibleType
         Dim PrevCurrentCollectible As String = CurrentCollectible
         Dim PrevExtension As String = DEExtension
-        Dbtp = "Coin"
+        pickedType = "Coin"
         If UTreeDB.ActiveNode.Nodes.Count > 0 Then                    ''''''''''''''''''''''return when groupname is clicked
             Exit Sub
         End If
 
         Try
-            Dbtp = UTreeDB.ActiveNode.Text
+            pickedType = UTreeDB.ActiveNode.Text
             ' A leading "--" marks a collectible that uses the .vss template. The prefix is
             ' cut off, so "--Stamp" loads "Stamp".
-            If Mid(Dbtp, 1, 2) = "--" Then
+            If Mid(pickedType, 1, 2) = "--" Then
                 DEExtension = ".vss"
-                Dbtp = Mid(Dbtp, 3)
+                pickedType = Mid(pickedType, 3)
             Else
                 DEExtension = ".vsd"
             End If
         Catch ex As Exception
             ' If the node text can't be read, fall back to coins with the .vsd template.
-            Dbtp = "Coin"
+            pickedType = "Coin"
             DEExtension = ".vsd"
         End Try
 
 
         Try
 
-            CollectibleType = Dbtp
-            CurrentCollectible = Dbtp
-            LoadCollectible(Dbtp)
+            CollectibleType = pickedType
+            CurrentCollectible = pickedType
+            LoadCollectible(pickedType)
 
             ' The field lists are refreshed only after LoadCollectible has switched to the
             ' newly picked type.
@@ -59,7 +59,7 @@ Partial Public Class ScreenCustomize
                 UpdateTypes()
             Catch ex2 As Exception
             End Try
-            MsgBox("The collectible " & Dbtp & " could not be loaded: " & ex.Message, MsgBoxStyle.Exclamation)
+            MsgBox("The collectible " & pickedType & " could not be loaded: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub

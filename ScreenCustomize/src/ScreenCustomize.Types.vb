@@ -40,8 +40,8 @@ Partial Public Class ScreenCustomize
     Private Sub UBAddField_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles UBAddField.Click
 
         Dim CurRecNum As Integer
-        Dim Test3 As Integer
-        Dim TmpTyp1 As Integer
+        Dim typeRow As Integer
+        Dim typeCode As Integer
 
         If Trim(UTELabel.Text) = "" Then
             MsgBox("You must enter a label for the field to be added!")
@@ -63,14 +63,14 @@ Partial Public Class ScreenCustomize
         ' file.
         V8CollDef.DB_CollScreenDBInit()
 
-        TmpTyp1 = UDSDataTypes.Rows(UCDataType.SelectedRow.Index).GetCellValue(3)
+        typeCode = UDSDataTypes.Rows(UCDataType.SelectedRow.Index).GetCellValue(3)
 
         ' A negative result means no free field of this type is left.
         CurRecNum = V8CollDef.GetFreeField(UDSDataTypes.Rows(UCDataType.SelectedRow.Index).GetCellValue(3))
 
         ' The caption is set before the check below, so it also shows a failed lookup. Type 12 and
         ' slot 7 give "0012-0007".
-        UGBCustomize.Text = Format(TmpTyp1, "0000") & "-" & Format(CurRecNum, "0000")
+        UGBCustomize.Text = Format(typeCode, "0000") & "-" & Format(CurRecNum, "0000")
         If CurRecNum < 0 Then
             MsgBox("There are no more database fields of this type available. Please select another!")
             Exit Sub
@@ -248,9 +248,9 @@ Partial Public Class ScreenCustomize
 
         ' The free count is lowered locally instead of being queried again, and only on the first
         ' row with this type code.
-        For Test3 = 0 To UDSDataTypes.Rows.Count - 1
-            If TmpTyp1 = UDSDataTypes.Rows(Test3).GetCellValue(3) Then
-                UDSDataTypes.Rows(Test3).SetCellValue(1, UDSDataTypes.Rows(Test3).GetCellValue(1) - 1)
+        For typeRow = 0 To UDSDataTypes.Rows.Count - 1
+            If typeCode = UDSDataTypes.Rows(typeRow).GetCellValue(3) Then
+                UDSDataTypes.Rows(typeRow).SetCellValue(1, UDSDataTypes.Rows(typeRow).GetCellValue(1) - 1)
                 Exit For
             End If
         Next
