@@ -608,7 +608,7 @@ Partial Public Class CollectionProcessing
                         thisLine = thisLine + V8CB0Record.DBIL(6).ToString + "," + V8CB0Record.DBIC(1).ToString + "," + IssueYear + "," + Trim(V8CB0Record.DBIS64(3)) + ","
                         ' The line ends with a comma and a space, so each line has one more
                         ' trailing column after DBIC(11).
-                        thisLine = thisLine + Trim(V8CB0Record.DBIS32(7)).Replace(vbLf, "").Replace(vbCr, "").Replace(",", ";").Replace(Chr(160), " ") + "," + V8CB0Record.DBIC(0).ToString + "," + V8CB0Record.DBIC(11).ToString + ", "
+                        thisLine = thisLine + MacCsvField(V8CB0Record.DBIS32(7)) + "," + V8CB0Record.DBIC(0).ToString + "," + V8CB0Record.DBIC(11).ToString + ", "
                         ' fileExpMob must already be open for writing before this routine is
                         ' called.
                         fileExpMob.WriteLine(thisLine)
