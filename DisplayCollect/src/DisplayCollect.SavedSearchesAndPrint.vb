@@ -420,25 +420,12 @@ AddDateNo:
             ' Keeps the parent form's left edge at 50 or more after printing.
             If Me.ParentForm.Left < 50 Then Me.ParentForm.Left = 50
 
-            If Trim(eMode) = "Current Collection - Selected Items" Then
-
-                ' Cycle thru the rows and show the hidden ones again
-                For i = 0 To (UltraGrid1.Rows.Count - 1)
-
-                    If Not UltraGrid1.Rows(i).Selected = True Then
-
-                        UltraGrid1.Rows(i).Hidden = False
-
-                    End If
-
-                Next
-
-            End If
-
         Catch ex As Exception
 
             ErrorMessage.ErrorCaller = "DisplayCollect:Print " + ex.Message
             ErrorMessage.DisplaySilentMsg(ErrorMsg.ErrorMsg.MsgType.RegularMsg, 0)
+
+        Finally
 
             If Trim(eMode) = "Current Collection - Selected Items" Then
 
