@@ -36,6 +36,24 @@ Public Class PrintLabelsTests
         Return list
     End Function
 
+    ''' <summary>Prints from each start cell (row, column pairs) as the Print button does; the page count of each print's preview.</summary>
+    Private Shared Function PrintedPages(ByVal w As Form, ByVal ParamArray startCells() As Integer) As Integer()
+        Dim preview = Field(Of Infragistics.Win.Printing.UltraPrintPreviewDialog)(w, "UPPLabel")
+        Dim pages As New List(Of Integer)
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        If preview.Visible Then pages.Add(preview.PageCount) : preview.Close()
+                                    End Sub
+            closer.Start()
+            For i As Integer = 0 To startCells.Length - 1 Step 2
+                Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartRow").Value = startCells(i)
+                Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartColumn").Value = startCells(i + 1)
+                Click(w, "UBPrint_Click", "UBPrint")
+            Next
+        End Using
+        Return pages.ToArray()
+    End Function
+
     ''' <summary>Selects a style in the list as a click does.</summary>
     Private Shared Sub SelectStyle(ByVal w As Form, ByVal name As String)
         Dim box = Part(Of Infragistics.Win.UltraWinEditors.UltraComboEditor)(w, "UCStyleName")
@@ -108,19 +126,7 @@ Public Class PrintLabelsTests
             Assert.Equal("1881", w.deLabels(2).DataCap.Text)
             Click(w, "UBPrint_Click", "UBNext")
             Assert.Equal("Dollar-Peace", w.deLabels(1).DataCap.Text)
-            Dim preview = Field(Of Infragistics.Win.Printing.UltraPrintPreviewDialog)(w, "UPPLabel")
-            Dim pages As New List(Of Integer)
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        If preview.Visible Then pages.Add(preview.PageCount) : preview.Close()
-                                    End Sub
-            closer.Start()
-            Click(w, "UBPrint_Click", "UBPrint")
-            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartRow").Value = 10
-            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartColumn").Value = 3
-            Click(w, "UBPrint_Click", "UBPrint")
-            closer.Dispose()
-            Assert.Equal(New Integer() {1, 2}, pages.ToArray())
+            Assert.Equal(New Integer() {1, 2}, PrintedPages(w, 1, 1, 10, 3))
 
             ' The first page as printed against the two items' texts drawn where the style puts them.
             Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartRow").Value = 1
@@ -238,18 +244,7 @@ Public Class PrintLabelsTests
             Dim w = host.ShowPrintLabels("Coin")
             Pump(Function() Field(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(w, "UDSStyleNames").Rows.Count = 1, 3000)
             SelectStyle(w, "Plain")
-            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartRow").Value = 2
-            Part(Of Infragistics.Win.UltraWinEditors.UltraNumericEditor)(w, "UNEStartColumn").Value = 2
-            Dim preview = Field(Of Infragistics.Win.Printing.UltraPrintPreviewDialog)(w, "UPPLabel")
-            Dim pages As New List(Of Integer)
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        If preview.Visible Then pages.Add(preview.PageCount) : preview.Close()
-                                    End Sub
-            closer.Start()
-            Click(w, "UBPrint_Click", "UBPrint")
-            closer.Dispose()
-            Assert.Equal(New Integer() {2}, pages.ToArray())
+            Assert.Equal(New Integer() {2}, PrintedPages(w, 2, 2))
             host.Close()
         End Using
     End Sub
