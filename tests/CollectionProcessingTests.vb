@@ -195,4 +195,65 @@ Public Class CollectionProcessingTests
             host.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A note's historical values: each year folder of the currency price guide gives a column and
+    ''' each grade of the note a row with the paper money label, for a Paper Money and a Currency
+    ''' collection alike.
+    ''' </summary>
+    <Fact>
+    Public Sub HistoricalValuesOfANoteListItsGradesByYear()
+        Using t As New TestFolder
+            Dim host = StartHost(t)
+            For Each year As Integer In {2019, 2020}
+                Directory.CreateDirectory(t.Path & "Program/StdDB/United States Currency/values/" & year)
+                Dim v As New ValueDB
+                v.MainDir = t.Dir & "Program\StdDB\United States Currency\values\" & year & "\"
+                v.FileName = "Legal Tender Note"
+                v.FileExt = ".vl8"
+                v.DB_ValueDBCInit()
+                Dim r As ValueDB.V5CurrencyValueRecord = v.ValueDBCRec
+                r.ValueID = "100"
+                r.ValueLatestQuarter = 1
+                r.ValueGrades(1, 1) = 63
+                r.ValueVals(1, 1) = If(year = 2019, 150, 175)
+                r.ValueGrades(1, 2) = 65
+                r.ValueVals(1, 2) = 300
+                v.AddRecC(r)
+            Next
+            For Each collectible As String In {"Paper Money", "Currency"}
+                Dim w = host.OpenProcessing("Historical Values", "My Collections", 100, collectible)
+                Application.DoEvents()
+                Dim grid As UltraGrid = Part(Of UltraGrid)(w, "UltraGrid1")
+                Dim rows = grid.Rows.Cast(Of UltraGridRow).ToDictionary(Function(g) CStr(g.Cells(0).Value), Function(g) g)
+                Assert.Equal(New String() {"Ch CU", "Gem CU"}, rows.Keys.ToArray())
+                Assert.Equal(150D, CDec(rows("Ch CU").Cells("2019").Value))
+                Assert.Equal(175D, CDec(rows("Ch CU").Cells("2020").Value))
+                Assert.Equal(300D, CDec(rows("Gem CU").Cells("2020").Value))
+                w.Close()
+            Next
+            host.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A run on a group whose folder is gone (renamed by the user) stops, and the user is told.</summary>
+    <Fact>
+    Public Sub ProcessingStoppedByAnErrorIsReported()
+        Using t As New TestFolder
+            Dim host = Start(t, "1|2|10|15")
+            Directory.Move(t.Path & "MyData/My Collections", t.Path & "MyData/Coins")
+            Dim shown As Integer = 0
+            Using closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                                If f.GetType().Name = "MessageBoxForm" Then shown += 1 : f.Close()
+                                            Next
+                                        End Sub
+                closer.Start()
+                Run(host, "Recalculate All Totals")
+            End Using
+            Assert.Equal(1, shown)
+            host.Close()
+        End Using
+    End Sub
 End Class

@@ -864,6 +864,7 @@ Partial Public Class CollectionProcessing
             If fileExpMob IsNot Nothing Then
                 fileExpMob.Close()
             End If
+            MsgBox("Processing stopped: " + ex.Message)
         End Try
     End Sub
 

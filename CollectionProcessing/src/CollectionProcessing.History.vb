@@ -76,11 +76,13 @@ Partial Public Class CollectionProcessing
                 nextYear = UDSResults.Band.Columns(i).Key
 
                 Select Case thisCollType
-                    Case "Paper Money"
+                    Case "Paper Money", "Currency"
 
-                        DBValue.MainDir = MyGblMainDirectory & "StdDB\United States Currency\values\" & Format(nextYear, "0000") & "\"
+                        DBValue.MainDir = MyGblMainDirectory
                         DBValue.FileExt = ".vlu"
                         DBValue.DB_ValueDBCInit()
+                        DBValue.CurrentCollectible = thisCollType
+                        DBValue.ValueYear = CLng(Val(nextYear))
                         DBValue.DBGetValue(0, Format(thisCoinNum, "General Number"), "all", "Dollar", Weight, Coinage, "PM", False)
                         DBValueCRecord = DBValue.ValueDBCRec
 
@@ -94,7 +96,7 @@ Partial Public Class CollectionProcessing
                                 ' years fills one row. A grade first seen in a later year gets a
                                 ' new row with the earlier years left empty.
                                 For irow = 0 To UDSResults.Rows.Count - 1
-                                    If UDSResults.Rows(irow).GetCellValue(0) = DBValue.GradeString(DBValueCRecord.ValueGrades(qtr, ij), DBValueRecord.ValueSpec(qtr, ij)) Then
+                                    If UDSResults.Rows(irow).GetCellValue(0) = DBValue.GradeString(DBValueCRecord.ValueGrades(qtr, ij), "") Then
                                         UDSResults.Rows(irow).SetCellValue(i, DBValueCRecord.ValueVals(qtr, ij))
                                         JustSet = True
                                         Exit For
@@ -102,7 +104,7 @@ Partial Public Class CollectionProcessing
                                 Next irow
                                 If Not JustSet Then
                                     UDSResults.Rows.Add()
-                                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(0, DBValue.GradeString(DBValueCRecord.ValueGrades(qtr, ij), DBValueRecord.ValueSpec(qtr, ij)))
+                                    UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(0, DBValue.GradeString(DBValueCRecord.ValueGrades(qtr, ij), ""))
                                     UDSResults.Rows(UDSResults.Rows.Count - 1).SetCellValue(i, DBValueCRecord.ValueVals(qtr, ij))
                                 End If
                             End If
@@ -113,8 +115,6 @@ Partial Public Class CollectionProcessing
                         DBValue.FileExt = ".vl8"
                         DBValue.DB_ValueDBInit()
                         DBValue.CurrentCollectible = thisCollType
-                        ' Coin values share one folder and pick the year through ValueYear, while
-                        ' currency values open a separate folder per year.
                         DBValue.ValueYear = CLng(Val(nextYear))
                         ' Item numbers from 400,000,000 to 410,000,000 are priced as a set from
                         ' the 32 child values of V8CB1Record. If the copy fails partway, the
