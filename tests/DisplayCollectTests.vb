@@ -564,4 +564,102 @@ Public Class DisplayCollectTests
             host.Close()
         End Using
     End Sub
+
+    ' Collection window: pictures and sets
+
+    <Fact>
+    Public Sub ShortCataloguePictureNameIsShown()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S", "Dollar-Morgan|1921|D")
+            ' Bare catalogue picture names: five characters on the first item, three on the second.
+            GalleriesTests.Picture(t.Path & "Program/StdDB/United States Coin/Images/12345.a01", 12)
+            GalleriesTests.Picture(t.Path & "Program/StdDB/United States Coin/Images/123.a01", 24)
+            Dim db = Items(t)
+            For Each item In {New With {.Rec = 4, .Pic = "12345"}, New With {.Rec = 6, .Pic = "123"}}
+                db.DBFileGet(item.Rec)
+                Dim r1 = db.V5CB1DBRec
+                r1.DBIS64Pic(0) = item.Pic
+                db.DBFilePut(item.Rec, db.V5CB0DBRec, r1)
+            Next
+            Dim w = OpenMyCoins(host, 2)
+            Dim box = Part(Of Control)(w, "UGB0").Controls.OfType(Of Infragistics.Win.UltraWinEditors.UltraPictureBox)().First(Function(b) CStr(b.Tag) = "0")
+            Dim rowOf = Function(rec As Integer) Grid(w).Rows.Cast(Of UltraGridRow)().First(Function(r) Val(r.Cells(0).Text) = rec).Index
+            SelectRow(w, rowOf(4))
+            Assert.Equal(12, CType(box.Image, Drawing.Image).Width)
+            SelectRow(w, rowOf(6))
+            Assert.NotNull(box.Image)
+            Assert.Equal(24, CType(box.Image, Drawing.Image).Width)
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScanImageStoresOnlyCapturedPicture()
+        Using t As New TestFolder
+            Dim host = Start(t, "Dollar-Morgan|1881|S")
+            Dim w = OpenMyCoins(host, 1)
+            SelectRow(w, 0)
+            Dim capture As Boolean = False
+            Dim tick As New Timer With {.Interval = 100}
+            AddHandler tick.Tick, Sub()
+                                      For Each f As Object In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "VideoForm").ToList()
+                                          If capture Then GalleriesTests.Picture(CStr(f.StorePath & "My Images\" & f.FileName).Replace("\", "/"), 16)
+                                          f.Close()
+                                      Next
+                                  End Sub
+            tick.Start()
+            Dim scan = Sub() w.GetType().GetMethod("AttachPicture_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, New Object() {MenuItem(w, "ScanImageMenuItem"), EventArgs.Empty})
+            Dim db = Items(t)
+            ' The capture form closed without capturing: the item keeps no picture.
+            scan()
+            db.DBFileGet(4)
+            Assert.Equal("", Trim(db.V5CB1DBRec.DBIS64Pic(0)))
+            ' A picture captured: its path is stored.
+            capture = True
+            scan()
+            tick.Dispose()
+            db.DBFileGet(4)
+            Assert.Equal(host.DataDir & "My Images\Dollar-Morgan1881S000.jpg", Trim(db.V5CB1DBRec.DBIS64Pic(0)))
+            host.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SetRollUpFillsDenominationField()
+        Using t As New TestFolder
+            Dim host = StartHost(t)
+            ' The catalogue's set, and in My Coins a set item (no denomination) with one component.
+            Dim sets As New V5DB0 With {.MainDir = t.Dir & "Program\StdDB\United States Coin\", .FileName = "Commemorative-Sets", .FileExt = ".ty8"}
+            sets.DB_V5CB0DBInit()
+            sets.ClearRecord()
+            Dim s0 = sets.V5CB0DBRec
+            s0.DBIS32(3) = "Mint Set"
+            s0.DBIS8(1) = "1881"
+            sets.AddRec(s0, sets.V5CB1DBRec)
+            Dim db = Items(t)
+            For Each item In {New With {.Type = 1, .Name = "Mint Set", .Denom = "", .Other = ""}, New With {.Type = -1, .Name = "Dollar-Morgan", .Denom = "$1", .Other = "Other"}}
+                db.ClearRecord()
+                Dim r0 = db.V5CB0DBRec
+                r0.DB0Type = item.Type
+                r0.DBIS32(3) = item.Name
+                r0.DBIS8(1) = "1881"
+                r0.DBIS32(29) = item.Denom
+                r0.DBIS32(0) = item.Other
+                r0.DBIL(1) = 1
+                db.AddRec(r0, db.V5CB1DBRec)
+            Next
+            ' Opening asks to convert the sets; OK rolls the component up into the set.
+            Using a As New Answerer
+                OpenMyCoins(host, 1)
+                Assert.Equal(1, a.Count)
+            End Using
+            Assert.Equal(1, ItemCount(t))
+            db = Items(t)
+            db.DBFileGet(4)
+            Assert.Equal("Mint Set", Trim(db.V5CB0DBRec.DBIS32(3)))
+            Assert.Equal("$1", Trim(db.V5CB0DBRec.DBIS32(29)))
+            Assert.Equal("", Trim(db.V5CB0DBRec.DBIS32(0)))
+            host.Close()
+        End Using
+    End Sub
 End Class

@@ -22,7 +22,7 @@ Public Class GalleriesTests
     End Sub
 
     ' A blank picture whose width tells it apart.
-    Private Shared Sub Picture(file As String, width As Integer)
+    Friend Shared Sub Picture(file As String, width As Integer)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         Using b As New Bitmap(width, 8)
             b.Save(file, ImageFormat.Jpeg)
@@ -162,6 +162,24 @@ Public Class GalleriesTests
             Assert.Equal(17, markers.Count)
             Assert.All(markers, Sub(m) Assert.NotEmpty(tips.GetUltraToolTip(m).ToolTipText))
             Assert.Equal("Photograde by James F. Ruddy is published", tips.GetUltraToolTip(Part(t, "UltraLabel17")).ToolTipText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HugeGalleryTypeComboKeepsThatType()
+        Using dir As New TestFolder
+            Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")
+            For Each name As String In {"IDT-Cent-Lincoln-o-n-001", "IDT-Nickel-Jefferson-o-n-002", "IDT-Nickel-Buffalo-o-n-003"}
+                Picture(Path.Combine(tools, name & ".jpg"), 8)
+            Next
+            File.WriteAllText(Path.Combine(tools, "CDCapsTI.txt"), "")
+            Using g As New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = dir.Dir, .Contents = "Coin Type Identification"}
+                g.Show()
+                Dim cards = CType(Part(g, "UltraDataSource1"), UltraDataSource)
+                Part(g, "UCType").Text = "Nickel-Jefferson"
+                Raise(g, "UltraButton4_Click")
+                Assert.Equal({"Nickel-Jefferson Obv"}, cards.Rows.Cast(Of UltraDataRow).Select(Function(r) CStr(r.GetCellValue(1))).ToArray())
+            End Using
         End Using
     End Sub
 End Class

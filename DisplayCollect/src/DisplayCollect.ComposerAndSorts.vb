@@ -321,6 +321,9 @@ Partial Public Class DisplayCollect
         addQtyF = V8CollDef.GetIndexes("Quantity")
         ' A negative index means "Quantity" was not found, so the shorter field name is tried.
         If addQtyF < 0 Then addQtyF = V8CollDef.GetIndexes("Qty")
+        addMintMark = V8CollDef.GetIndexes("Denomination")
+        ' A screen without a Description field gives -1, and its roll-up is then skipped.
+        addDescriptionF = V8CollDef.GetIndexes("Description")
         firstLineX = False
 
         ' This pass reads every second record index from 4 up, the same stride
@@ -363,7 +366,7 @@ Partial Public Class DisplayCollect
                             V8CB0Record.DBICCalc(addPriceF) = (V8CB0Record.DBIL(addQtyF) * TotalWeight)
                         End If
                         V8CB0Record.DBIS32(addMintMark) = DenomStr
-                        V8CB0Record.DBIS256(addDescriptionF) = DescStr
+                        If addDescriptionF >= 0 Then V8CB0Record.DBIS256(addDescriptionF) = DescStr
                         V8CB1Record.DBISNote = noteStr
                         V8CB0Record.DBIS12(addGradeF) = GradeStr
 
@@ -379,7 +382,7 @@ Partial Public Class DisplayCollect
                         firstLineX = True
                         GradeStr = V8CB0Record.DBIS12(addGradeF)
                         DenomStr = V8CB0Record.DBIS32(addMintMark)
-                        DescStr = V8CB0Record.DBIS256(addDescriptionF)
+                        DescStr = If(addDescriptionF < 0, "", V8CB0Record.DBIS256(addDescriptionF))
                         noteStr = V8CB1Record.DBISNote
                         x = I
                         ' The set is matched on its trimmed type, date and variety fields. On a
@@ -424,7 +427,7 @@ Partial Public Class DisplayCollect
                     ' that has a non-blank value, and only when the set record had none.
                     If Trim(GradeStr) = "" And Trim(V8CB0Record.DBIS12(addGradeF)) <> "" Then GradeStr = V8CB0Record.DBIS12(addGradeF)
                     If Trim(DenomStr) = "" And Trim(V8CB0Record.DBIS32(addMintMark)) <> "" Then DenomStr = V8CB0Record.DBIS32(addMintMark)
-                    If Trim(DescStr) = "" And Trim(V8CB0Record.DBIS256(addDescriptionF)) <> "" Then DescStr = V8CB0Record.DBIS256(addDescriptionF)
+                    If addDescriptionF >= 0 AndAlso Trim(DescStr) = "" AndAlso Trim(V8CB0Record.DBIS256(addDescriptionF)) <> "" Then DescStr = V8CB0Record.DBIS256(addDescriptionF)
                     If Trim(noteStr) = "" And Trim(V8CB1Record.DBISNote) <> "" Then noteStr = V8CB1Record.DBISNote
 
                     If DeleteSetCollection = True Then
@@ -459,7 +462,7 @@ Partial Public Class DisplayCollect
                 V8CB0Record.DBICCalc(addPriceF) = (V8CB0Record.DBIL(addQtyF) * TotalWeight)
             End If
             V8CB0Record.DBIS32(addMintMark) = DenomStr
-            V8CB0Record.DBIS256(addDescriptionF) = DescStr
+            If addDescriptionF >= 0 Then V8CB0Record.DBIS256(addDescriptionF) = DescStr
             V8CB1Record.DBISNote = noteStr
             V8CB0Record.DBIS12(addGradeF) = GradeStr
 

@@ -88,12 +88,14 @@ Partial Public Class DisplayCollect
                             Return
                         End If
                     End While
-                    ' The capture form is shown modeless, so the path below is stored before
-                    ' any image is captured into it.
-                    MyVideoCapture.Show()
+                    ' The path is stored only when the capture form, closed again, left an
+                    ' image under that name.
+                    MyVideoCapture.ShowDialog()
 
-                    V8CB1Record.DBIS64Pic(CurrentPicture) = MyVideoCapture.StorePath & "My Images\" & MyVideoCapture.FileName
-                    V8CollectDB.DBFilePut(DBCnum, V8CB0Record, V8CB1Record)
+                    If FileIO.FileSystem.FileExists(MyVideoCapture.StorePath & "My Images\" & MyVideoCapture.FileName) = True Then
+                        V8CB1Record.DBIS64Pic(CurrentPicture) = MyVideoCapture.StorePath & "My Images\" & MyVideoCapture.FileName
+                        V8CollectDB.DBFilePut(DBCnum, V8CB0Record, V8CB1Record)
+                    End If
                 Case "Attach Grading Picture"
                     Try
                         Dim GStyle As String = ""

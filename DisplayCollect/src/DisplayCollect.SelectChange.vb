@@ -243,6 +243,12 @@ Partial Public Class DisplayCollect
                                     Else
                                         s = s & ".b01"
                                     End If
+
+                                    If System.IO.File.Exists(s) Then
+                                        CtrlImage.DataImageBox.Image = System.Drawing.Image.FromFile(s.Replace("\", "/"))
+                                    Else
+                                        CtrlImage.DataImageBox.Image = ""
+                                    End If
                                 Else
                                     ' A picture value of two characters or fewer counts as no
                                     ' picture.
