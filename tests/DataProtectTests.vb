@@ -48,4 +48,21 @@ Public Class DataProtectTests
             host.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub BackupWhoseCombosCopyFailsIsReportedAsFailed()
+        Using t As New TestFolder, answer As New UpdatesTests.MessageCloser
+            Dim host = StartHost(t, "Program/MyData")
+            Dim w As Form = host.ShowDataProtect()
+            ' A file already named Combos in the chosen folder stops the last copy, after Video.
+            Directory.CreateDirectory(t.Path & "Backup")
+            File.WriteAllText(t.Path & "Backup/Combos", "")
+            Run(w, 0, t.Dir & "Backup")
+            Assert.NotEmpty(Directory.GetFiles(t.Path & "Backup/Video", "*.vsd"))
+            Assert.True(answer.Saw("Backup Failed"), String.Join("|", answer.Texts))
+            Assert.False(answer.Saw("Backup Successful"))
+            Assert.False(CType(UpdatesTests.Part(w, "UPBFiles"), Control).Visible)
+            host.Close()
+        End Using
+    End Sub
 End Class

@@ -275,13 +275,8 @@ Public Class DataProtect
                UPBFiles.Visible = False
                MsgBox("Backup Successful")
             Catch ex As Exception
-               ' At 67 or more, the user data and Video have already been copied, so an exception
-               ' there is still reported as a success.
-               If UPBFiles.Value < 66 Then
-                  MsgBox("Backup Failed")
-               Else
-                  MsgBox("Backup Successful")
-               End If
+               UPBFiles.Visible = False
+               MsgBox("Backup Failed")
             End Try
 
       End Select
