@@ -267,4 +267,18 @@ Public Class ScreenCustomizeTests
             Next
         End Using
     End Sub
+
+    ''' <summary>The admin text type shown as 64 characters makes a field of 64.</summary>
+    <Fact>
+    Public Sub AdminTextFieldHoldsSixtyFourCharacters()
+        Using f As New TestFolder, t = DisplayDBTests.CloseMessageBoxes(), sc = OpenScreen(MakeMain(f))
+            Part(sc, "UTELabel").Text = "Appraiser"
+            Dim types = CType(Part(sc, "UCDataType"), Infragistics.Win.UltraWinGrid.UltraCombo)
+            types.SelectedRow = types.Rows(14)
+            Click(sc, "UBAddField_Click_1")
+            Dim r = Field(f.Dir, 7)
+            Assert.Equal(30, r.CSRSMDN)
+            Assert.Equal(64, r.CSRFieldLength)
+        End Using
+    End Sub
 End Class
