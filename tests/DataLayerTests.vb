@@ -262,4 +262,36 @@ Public Class DataLayerTests
             Assert.Equal({"New Error Log", "Function:LoadGrid"}, File.ReadAllLines(f.Path & "CAErrorLog.txt"))
         End Using
     End Sub
+
+    ''' <summary>A listing format and a label style keep a sort string of two fields.</summary>
+    <Fact>
+    Public Sub FormatRecordsKeepTheirSortString()
+        Using f As New TestFolder
+            Dim sort As String = "|Date" & vbTab & "!Mint"
+            Dim lst As New ListFormatDB With {.MainDir = f.Dir, .FileName = "Coin", .FileExt = ".rpt"}
+            lst.DB_ListFmtDBInit()
+            Dim n As Integer = lst.DBInfo.DBNumRecords
+            Dim r = lst.ListFmtDBRec
+            r.RepName = "Sorted"
+            r.RepSort = sort
+            r.RepPrtHeader = "Coins"
+            lst.AddRec(r)
+            Assert.True(lst.Status)
+            lst.DBFileGet(n)
+            Assert.Equal(sort, lst.ListFmtDBRec.RepSort)
+            Assert.Equal("Coins", Trim(lst.ListFmtDBRec.RepPrtHeader))
+            Dim lbl As New ListFormatDB With {.MainDir = f.Dir, .FileName = "Coin", .FileExt = ".lbl"}
+            lbl.DB_LabelFmtDBInit()
+            n = lbl.DBInfo.DBNumRecords
+            Dim l = lbl.LabelFormatRec
+            l.LSDesc = "Sorted"
+            l.RepSort = sort
+            l.LSVersion = "V8"
+            lbl.AddRecLabel(l)
+            Assert.True(lbl.Status)
+            lbl.DBFileGetLabel(n)
+            Assert.Equal(sort, lbl.LabelFormatRec.RepSort)
+            Assert.Equal("V8", lbl.LabelFormatRec.LSVersion)
+        End Using
+    End Sub
 End Class

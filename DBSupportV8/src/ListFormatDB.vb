@@ -80,7 +80,7 @@ Public Class ListFormatDB
         ''' This fixed filler sits at the end of the record. A field added before it changes the
         ''' record size unless this string shrinks by the same number of bytes.
         ''' </summary>
-        <VBFixedString(252), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=252)> Public LSExtra As String
+        <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public LSExtra As String
     End Structure
     
     ''' <summary>
@@ -118,7 +118,7 @@ Public Class ListFormatDB
         Dim RepTotalsOnly As Boolean
         <VBFixedString(80), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public RepPrtHeader As String
         Dim RepIncludePageNo As Boolean
-        <VBFixedString(45), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=45)> Public RepExtra As String
+        <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public RepExtra As String
     End Structure
     
     ''' <summary>
@@ -178,8 +178,10 @@ Public Class ListFormatDB
             ReDim .RepFooter(2)
             ReDim .RepColors(8)
         End With
-        ' This is measured after the ReDims, so the arrays count at their declared sizes.
-        Me.RealRecLength = Len(MyLabelFormatRec)
+        ' This is measured after the ReDims, so the arrays count at their declared sizes. RepSort
+        ' counts here only at its length prefix, so the 251 bytes taken from LSExtra are added as
+        ' room for its text.
+        Me.RealRecLength = Len(MyLabelFormatRec) + 251
         If Me.FileName = "" Then
             Me.FileName = "Generic"
         End If
