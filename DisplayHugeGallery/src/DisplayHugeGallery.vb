@@ -363,12 +363,13 @@ Public Class DisplayHugeGallery
 
 
                         'see if it is time do something with this entry
-                        If UCase(DenominationValue) = UCase(UCDenom.Text) Or Trim(UCDenom.Text) = "" Then
+                        If (UCase(DenominationValue) = UCase(UCDenom.Text) Or Trim(UCDenom.Text) = "") And (UCase(DenominationValue & "-" & thisCoinValue) = UCase(UCType.Text) Or Trim(UCType.Text) = "") Then
                             'qualifies for the coin type
                             If GraphicValue = nG Then
                                 ' Reached only when the denomination segment equals UCDenom.Text
-                                ' ignoring case, or the combo is blank. The graphics segment must
-                                ' also equal nG exactly, compared case-sensitively.
+                                ' and "denomination-coin value" equals UCType.Text, ignoring case,
+                                ' or the combo is blank. The graphics segment must also equal nG
+                                ' exactly, compared case-sensitively.
                                 found = True
 
                             End If
