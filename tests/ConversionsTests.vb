@@ -18,6 +18,21 @@ Public Class ConversionsTests
         FileClose(fn)
     End Sub
 
+    ''' <summary>Runs a conversion step, closing and counting the message boxes it shows.</summary>
+    Private Shared Function Messages(run As Action) As Integer
+        Using m As New UpdatesTests.MessageCloser
+            run()
+            Return m.Texts.Count
+        End Using
+    End Function
+
+    ''' <summary>The old preferences Default.mst: the template record 3 left empty, one record a user from record 4.</summary>
+    Private Shared Sub OldPrefs(oldDir As String, ParamArray users() As DBSupport.DBSupport.Defaults.DefaultRecordV7)
+        Dim old As New DBSupport.DBSupport.Defaults With {.MainDir = oldDir, .FileName = "Default", .FileExt = ".mst"}
+        old.DB_DefaultDBInit()
+        PutRecords(old, New ValueType() {Nothing}.Concat(users.Cast(Of ValueType)).ToArray)
+    End Sub
+
     <Fact>
     Public Sub OldCollectionConvertsToCl8()
         Using tf As New TestFolder
@@ -133,4 +148,89 @@ Public Class ConversionsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OldUserPreferencesKeepTheirFlagsAndFolders()
+        Using tf As New TestFolder
+            Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
+            Directory.CreateDirectory(tf.Path & "old/Bob/Notes")
+            Directory.CreateDirectory(tf.Path & "old/Bob/My Collections")
+            Directory.CreateDirectory(tf.Path & "new")
+            File.WriteAllText(tf.Path & "old/Bob/Notes/wants.txt", "1909-S VDB")
+            OldPrefs(oldDir, New DBSupport.DBSupport.Defaults.DefaultRecordV7 With {.DefUserName = "Bob", .DefAltVal = {0, -1, 0, -1}})
+
+            Dim cm As New Conversions.ConvertManage
+            cm.OldDirectory = oldDir
+            cm.NewDirectory = newDir
+            cm.ConvertPrefs()
+
+            Dim prefs As New DBSupportV8.Defaults With {.MainDir = newDir}
+            prefs.DB_DefaultDBInit()
+            prefs.DBFileGet(4)
+            Assert.Equal("Bob", Trim(prefs.DefaultDBRec.DefUserName))
+            Assert.Equal({False, True, False, True}, prefs.DefaultDBRec.DefAltVal)
+            Assert.Equal("1909-S VDB", File.ReadAllText(tf.Path & "new/Bob/Notes/wants.txt"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailedConversionStepsShowTheConversionMessage()
+        Using tf As New TestFolder
+            Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
+            Directory.CreateDirectory(tf.Path & "old/Video")
+            Directory.CreateDirectory(tf.Path & "new")
+            File.WriteAllText(tf.Path & "old/Video/Standard.rpt", "")
+            Dim cm As New Conversions.ConvertManage
+            cm.OldDirectory = oldDir
+            cm.NewDirectory = newDir
+            ' No new Video folder to copy the report into.
+            cm.ConvertMode = "Mselect" & "RF"
+            Assert.Equal(1, Messages(AddressOf cm.ConvertAll))
+            ' One collection named without its user and group folders.
+            cm.ConvertMode = "Mselect" & "SC"
+            cm.SelectedCollection = "Coins.clu"
+            cm.GblOldDataDirectory = "Coins.clu"
+            cm.GblDataDirectory = newDir & "Bob\"
+            Assert.Equal(1, Messages(AddressOf cm.ConvertAll))
+            ' No RenamePics folder in the old folder.
+            cm.ConvertMode = "Mselect" & "PE"
+            Assert.Equal(1, Messages(AddressOf cm.ConvertAll))
+            ' The old user Ann has no folder.
+            OldPrefs(oldDir, New DBSupport.DBSupport.Defaults.DefaultRecordV7 With {.DefUserName = "Ann", .DefAltVal = New Integer(3) {}})
+            Assert.Equal(1, Messages(AddressOf cm.ConvertPrefs))
+            ' No old Combos folder.
+            Assert.Equal(1, Messages(AddressOf cm.CreateFolderStructures))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConvertingChoiceListsAgainBacksUpTheLinkedLists()
+        Using tf As New TestFolder
+            Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
+            Directory.CreateDirectory(tf.Path & "old/Combos/France")
+            Directory.CreateDirectory(tf.Path & "new/Combos/France")
+            ' LocationsLink is written as LinkContainers, a country's CountriesLink as LinkDenominations.
+            Dim lists = {New String() {"Combos\", "LocationsLink", "LinkContainers"}, New String() {"Combos\France\", "CountriesLink", "LinkDenominations"}}
+            For Each l In lists
+                Dim old As New DBSupportOld.ComboDB With {.MainDir = oldDir & l(0), .FileName = l(1), .FileExt = ".cb5"}
+                old.DB_ComboDBInit()
+                PutRecords(old, New DBSupportOld.ComboDB.ComboDBRecord With {.ParentComboDesc = "Safe", .Desc = "Box 1"},
+                           New DBSupportOld.ComboDB.ComboDBRecord With {.ParentComboDesc = "Safe", .Desc = "Box 2"})
+            Next
+            For run = 1 To 2
+                Dim cm As New Conversions.ConvertManage
+                cm.OldDirectory = oldDir
+                cm.NewDirectory = newDir
+                cm.ConvertMode = "Mselect" & "CL"
+                cm.ConvertAll()
+            Next
+            For Each l In lists
+                Assert.True(File.Exists((newDir & l(0) & l(2) & ".cb_").Replace("\", "/")))
+                Dim cb8 As New DBSupportV8.ComboDB With {.MainDir = newDir & l(0), .FileName = l(2), .FileExt = ".cb8"}
+                cb8.DB_ComboDBInit()
+                Assert.Equal(4, cb8.DBInfo.DBNumRecords)
+                cb8.DBFileGet(3)
+                Assert.Equal({"Box 1", "Box 2"}, cb8.ComboDBRec.ComboDesc.Take(2).Select(Function(s) Trim(s)).ToArray)
+            Next
+        End Using
+    End Sub
 End Class

@@ -48,6 +48,7 @@ Public Class CVCombo
         Dim D2Folders As New ArrayList
         Dim ComboFile As Long
         Dim ComboName As String
+        Dim NewComboName As String
 
         Try
 
@@ -71,9 +72,10 @@ Public Class CVCombo
 
                 ' An existing new-format file is renamed to .cb_ before being rewritten. An
                 ' existing .cb_ is never overwritten, so the first backup is kept.
-                If My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + ComboName + ".cb8") Then
-                    If Not My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + ComboName + ".cb_") Then
-                        My.Computer.FileSystem.RenameFile(MyNewDirectory + "Combos\" + ComboName + ".cb8", ComboName + ".cb_")
+                NewComboName = If(ComboName = "LocationsLink", "LinkContainers", ComboName)
+                If My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + NewComboName + ".cb8") Then
+                    If Not My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + NewComboName + ".cb_") Then
+                        My.Computer.FileSystem.RenameFile(MyNewDirectory + "Combos\" + NewComboName + ".cb8", NewComboName + ".cb_")
                     End If
                 End If
 
@@ -273,9 +275,9 @@ Public Class CVCombo
                                         Exit For
                                     End If
                                 Next
-                                If My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + GovStr + "\" + ComboName + ".cb8") Then
-                                    If Not My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + GovStr + "\" + ComboName + ".cb_") Then
-                                        My.Computer.FileSystem.RenameFile(MyNewDirectory + "Combos\" + GovStr + "\" + ComboName + ".cb8", ComboName + ".cb_")
+                                If My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + GovStr + "\LinkDenominations.cb8") Then
+                                    If Not My.Computer.FileSystem.FileExists(MyNewDirectory + "Combos\" + GovStr + "\LinkDenominations.cb_") Then
+                                        My.Computer.FileSystem.RenameFile(MyNewDirectory + "Combos\" + GovStr + "\LinkDenominations.cb8", "LinkDenominations.cb_")
                                     End If
                                 End If
                                 V8Combo.MainDir = MyNewDirectory + "Combos\" + GovStr + "\"

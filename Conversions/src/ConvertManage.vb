@@ -324,6 +324,7 @@ Public Class ConvertManage
             End If
 
         Catch e As System.Exception
+            errSM.DisplayMsg(15, 0)
         End Try
     End Sub
     ''' <summary>
@@ -378,7 +379,7 @@ Public Class ConvertManage
                         If UserDirName <> "My Collections" And UserDirName <> "My Home Inventory" Then
                             ' CopyDirectory without overwrite throws if a target file already
                             ' exists. That also ends the loop through the catch below.
-                            My.Computer.FileSystem.CopyDirectory(ListOfDirs(UserFileSub), MyNewDirectory + Trim(OldPrefsRec.DefUserName))
+                            My.Computer.FileSystem.CopyDirectory(ListOfDirs(UserFileSub), MyNewDirectory + Trim(OldPrefsRec.DefUserName) + "\" + UserDirName)
                         End If
                     Next UserFileSub
                     Directory.CreateDirectory(MyNewDirectory + Trim(OldPrefsRec.DefUserName) + "\My Collections")
@@ -452,22 +453,22 @@ Public Class ConvertManage
                 If OldPrefsRec.DefAltVal(0) <> 0 Then
                     NewPrefsRec.DefAltVal(0) = True
                 Else
-                    NewPrefsRec.DefAltVal(0) = True
+                    NewPrefsRec.DefAltVal(0) = False
                 End If
                 If OldPrefsRec.DefAltVal(1) <> 0 Then
                     NewPrefsRec.DefAltVal(1) = True
                 Else
-                    NewPrefsRec.DefAltVal(1) = True
+                    NewPrefsRec.DefAltVal(1) = False
                 End If
                 If OldPrefsRec.DefAltVal(2) <> 0 Then
                     NewPrefsRec.DefAltVal(2) = True
                 Else
-                    NewPrefsRec.DefAltVal(2) = True
+                    NewPrefsRec.DefAltVal(2) = False
                 End If
                 If OldPrefsRec.DefAltVal(3) <> 0 Then
                     NewPrefsRec.DefAltVal(3) = True
                 Else
-                    NewPrefsRec.DefAltVal(3) = True
+                    NewPrefsRec.DefAltVal(3) = False
                 End If
                 NewPrefsRec.DefSpotGold = Decimal.FromOACurrency(OldPrefsRec.DefSpotGold)
                 NewPrefsRec.DefSpotSilver = Decimal.FromOACurrency(OldPrefsRec.DefSpotSilver)
@@ -493,6 +494,7 @@ Public Class ConvertManage
                 NewPrefDB.AddRec(NewPrefsRec)
             Next
         Catch e As System.Exception
+            errSM.DisplayMsg(15, 0)
         End Try
     End Sub
     ''' <summary>
@@ -552,6 +554,7 @@ Public Class ConvertManage
 NextFile:
             Next
         Catch e As System.Exception
+            errSM.DisplayMsg(15, 0)
         End Try
     End Sub
     ''' <summary>
@@ -649,6 +652,7 @@ NextFile:
             Next SubDir
 
         Catch e As System.Exception
+            errSM.DisplayMsg(15, 0)
         End Try
     End Sub
     ''' <summary>
@@ -695,6 +699,7 @@ NextFile:
             Next
 
         Catch e As System.Exception
+            errSM.DisplayMsg(15, 0)
         End Try
     End Sub
     ''' <summary>
