@@ -242,17 +242,10 @@ Public Class CollectionProcessingTests
         Using t As New TestFolder
             Dim host = Start(t, "1|2|10|15")
             Directory.Move(t.Path & "MyData/My Collections", t.Path & "MyData/Coins")
-            Dim shown As Integer = 0
-            Using closer As New Timer With {.Interval = 200}
-                AddHandler closer.Tick, Sub()
-                                            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                                If f.GetType().Name = "MessageBoxForm" Then shown += 1 : f.Close()
-                                            Next
-                                        End Sub
-                closer.Start()
+            Using closer As New UpdatesTests.MessageCloser
                 Run(host, "Recalculate All Totals")
+                Assert.Equal(1, closer.Texts.Count)
             End Using
-            Assert.Equal(1, shown)
             host.Close()
         End Using
     End Sub
