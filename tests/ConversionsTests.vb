@@ -207,7 +207,8 @@ Public Class ConversionsTests
         Using tf As New TestFolder
             Dim oldDir = tf.Dir & "old\", newDir = tf.Dir & "new\"
             Directory.CreateDirectory(tf.Path & "old/Combos/France")
-            Directory.CreateDirectory(tf.Path & "new/Combos/France")
+            ' The new France folder is made by the conversion, whichever of its lists comes first.
+            Directory.CreateDirectory(tf.Path & "new/Combos")
             ' LocationsLink is written as LinkContainers, a country's CountriesLink as LinkDenominations.
             Dim lists = {New String() {"Combos\", "LocationsLink", "LinkContainers"}, New String() {"Combos\France\", "CountriesLink", "LinkDenominations"}}
             For Each l In lists

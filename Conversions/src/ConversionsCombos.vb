@@ -281,6 +281,9 @@ Public Class CVCombo
                                     End If
                                 End If
                                 V8Combo.MainDir = MyNewDirectory + "Combos\" + GovStr + "\"
+                                If Not My.Computer.FileSystem.DirectoryExists(V8Combo.MainDir) Then
+                                    My.Computer.FileSystem.CreateDirectory(V8Combo.MainDir)
+                                End If
                                 V7Combo.FileName = ComboName
                                 V7Combo.FileExt = ".cb5"
                                 V8Combo.FileName = "LinkDenominations"
