@@ -137,6 +137,10 @@ Public Class GalleriesTests
                 Assert.Equal(1, cards.Rows.Count)
                 Assert.Equal("Nickel-Jefferson Obv", cards.Rows(0).GetCellValue(1))
                 Part(g, "UCDenom").Text = ""
+                Part(g, "UCType").Text = "Cent-Lincoln"
+                Raise(g, "UltraButton4_Click")
+                Assert.Equal(2, cards.Rows.Count)
+                Part(g, "UCType").Text = ""
                 Part(g, "optGallery").CheckedIndex = 2
                 Assert.Equal(1, cards.Rows.Count)
                 Assert.Equal("Dime-Roosevelt Obv", cards.Rows(0).GetCellValue(1))
@@ -162,24 +166,6 @@ Public Class GalleriesTests
             Assert.Equal(17, markers.Count)
             Assert.All(markers, Sub(m) Assert.NotEmpty(tips.GetUltraToolTip(m).ToolTipText))
             Assert.Equal("Photograde by James F. Ruddy is published", tips.GetUltraToolTip(Part(t, "UltraLabel17")).ToolTipText)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub HugeGalleryTypeComboKeepsThatType()
-        Using dir As New TestFolder
-            Dim tools As String = Path.Combine(dir.Path, "StdDB", "United States Coin", "Images-Tools")
-            For Each name As String In {"IDT-Cent-Lincoln-o-n-001", "IDT-Nickel-Jefferson-o-n-002", "IDT-Nickel-Buffalo-o-n-003"}
-                Picture(Path.Combine(tools, name & ".jpg"), 8)
-            Next
-            File.WriteAllText(Path.Combine(tools, "CDCapsTI.txt"), "")
-            Using g As New DisplayHugeGallery.DisplayHugeGallery With {.MainDir = dir.Dir, .Contents = "Coin Type Identification"}
-                g.Show()
-                Dim cards = CType(Part(g, "UltraDataSource1"), UltraDataSource)
-                Part(g, "UCType").Text = "Nickel-Jefferson"
-                Raise(g, "UltraButton4_Click")
-                Assert.Equal({"Nickel-Jefferson Obv"}, cards.Rows.Cast(Of UltraDataRow).Select(Function(r) CStr(r.GetCellValue(1))).ToArray())
-            End Using
         End Using
     End Sub
 End Class
