@@ -308,6 +308,8 @@ Public Class DisplayCollectTests
 
     ''' <summary>Types a file name into the next file dialog and presses Enter (xdotool, as a user would).</summary>
     Private Shared Sub AnswerFileDialog(ByVal name As String)
+        ' Mono's file dialog opens on the Desktop folder, and stops with a message where there is none.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Dim tick As New Timer With {.Interval = 300}
         AddHandler tick.Tick, Sub()
                                   If Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name.Contains("DialogForm")) Then
